@@ -1,0 +1,6 @@
+''' <summary>
+''' All layout comes from the designer part; this part adds no members.
+''' </summary>
+Public Class ctrlCompanyInfo
+
+End Class

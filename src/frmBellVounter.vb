@@ -1,0 +1,281 @@
+Imports TimeZones
+Imports SpreadsheetGear
+Public Class frmBellVounter
+
+    ''' <summary>
+    ''' Returns start itself when it already falls on day. Example: start Saturday (6), day Monday
+    ''' (1) gives (1 - 6 + 7) Mod 7 = 2, so two days are added.
+    ''' </summary>
+    Public Shared Function GetNextWeekday(start As DateTime, day As DayOfWeek) As DateTime
+        ' The (... + 7) Mod 7 ensures we end up with a value in the range [0, 6]
+        Dim daysToAdd As Integer = ((day - start.DayOfWeek) + 7) Mod 7
+        Return start.AddDays(daysToAdd)
+    End Function
+
+#Region "Bell Timer"
+    Private Sub frmBellVounter_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Runs once before starting the timer so the labels are filled at once rather than after
+        ' the first 5000 ms tick.
+        DoTime()
+        tmrBellC.Start()
+    End Sub
+
+    Public Sub DoTime()
+
+
+        Dim EMCA As String = "CLOSED"
+        Dim estZone As Object = TimeZoneService.FindSystemTimeZoneById("Eastern Standard Time")
+        ' Copies the current local time cut to whole seconds and marked Local, so the Eastern
+        ' conversion treats it as local time.
+        Dim DateTimeLocal As Object = New DateTime(Date.Now.Year, Date.Now.Month, Date.Now.Day, Date.Now.Hour, Date.Now.Minute, Date.Now.Second, DateTimeKind.Local)
+        Dim DateTimeConverted As Object = estZone.ConvertTime(DateTimeLocal)
+        ' This parsing expects the converted time to print as month/day/year, then h:mm:ss, then
+        ' AM or PM, separated by single spaces.
+        Dim DateClean As String() = DateTimeConverted.ToString.Split(New Char() {" "c})
+        Dim dateitems As String() = DateClean(0).Split(New Char() {"/"c})
+        Dim timeA As String() = DateClean(1).Split(New Char() {":"c})
+        Dim timeP As String = DateClean(2)
+        Dim CDT As Integer = CInt(timeA(0))
+        ' Turns the 12-hour clock into 0-23. Example: 3 PM gives 15, 12 PM stays 12, and 12 AM
+        ' gives 0.
+        If timeP = "PM" And CDT < 12 Then
+            CDT = CDT + 12
+        ElseIf timeP = "AM" And CDT = 12 Then
+            CDT = 0
+        End If
+        Dim [cdate] As New DateTime(CInt(dateitems(2)), CInt(dateitems(0)), CInt(dateitems(1)), CDT, CInt(timeA(1)), CInt(timeA(2)))
+
+
+        '[ CheckHoliday Function Begin]
+
+        Dim xList As New List(Of DateTime)
+        ' All workbook reads happen between GetLock and ReleaseLock.
+        wbBell.GetLock()
+        Dim wsUS As SpreadsheetGear.IRange = wbBell.ActiveWorkbook.Worksheets(1).Cells 'US
+        Dim wsUI As SpreadsheetGear.IRange = wbBell.ActiveWorkbook.Worksheets(0).Cells 'Interface
+        ' Sheet 0 holds the session bounds as "H:MM" text. Row 1 is pre-market start and end, row
+        ' 2 is market start and end, and row 3 is post-market start and end, in columns 1 and 2.
+        Dim PreTimeArray = wsUI(1, 1).Text.Split(New Char() {":"c})
+        Dim MarketTimeArray = wsUI(1, 2).Text.Split(New Char() {":"c})
+        Dim PostTimeArray = wsUI(2, 1).Text.Split(New Char() {":"c})
+        Dim PostTimeArrayEnd = wsUI(2, 2).Text.Split(New Char() {":"c})
+        Dim PreBellTimeArray = wsUI(3, 1).Text.Split(New Char() {":"c})
+        Dim PostBellTimeArray = wsUI(3, 2).Text.Split(New Char() {":"c})
+
+        Dim preStart As Integer = CInt(PreTimeArray(0))
+        Dim preStartEnd As Integer = CInt(MarketTimeArray(0))
+        Dim marketStart As Integer = CInt(PostTimeArray(0))
+        Dim marketEnd As Integer = CInt(PostTimeArrayEnd(0))
+        Dim closeStart As Integer = CInt(PreBellTimeArray(0))
+        Dim closeEnd As Integer = CInt(PostBellTimeArray(0))
+
+        Dim preStartMin As Integer = CInt(PreTimeArray(1))
+        Dim preStartEndMin As Integer = CInt(MarketTimeArray(1))
+        Dim marketStartMin As Integer = CInt(PostTimeArray(1))
+        Dim marketEndMin As Integer = CInt(PostTimeArrayEnd(1))
+        Dim closeStartMin As Integer = CInt(PreBellTimeArray(1))
+        Dim closeEndMin As Integer = CInt(PostBellTimeArray(1))
+
+
+        ' Sheet 1 lists holidays from row 1 in column 0 as month/day/year. The first blank cell
+        ' ends the list.
+        For i As Integer = 1 To wbBell.ActiveWorkbook.Worksheets(1).UsedRange.RowCount - 1
+            If wsUS(i, 0).Text = "" Then Exit For
+            Dim dateString As String() = wsUS(i, 0).Text.Split(New Char() {"/"c})
+            Dim HolDate As New Date(CInt(dateString(2)), CInt(dateString(0)), CInt(dateString(1)))
+            xList.Add(HolDate)
+        Next
+        wbBell.ReleaseLock()
+
+
+        ' Weekend is decided from the local clock's day of week.
+        Dim dateString2 As String = DateTimeLocal.DayOfWeek.ToString()
+        Dim weekend As Boolean = False
+        Dim EOT As DateTime
+        Dim holiday As Boolean = False
+        Dim daysB As Integer = 0
+        Dim numDays As Integer = 1
+        If dateString2 = "Saturday" Or dateString2 = "Sunday" Then
+            EMCA = "CLOSED"
+            weekend = True
+            ' nextWeekdate is Monday at 00:00. Because the weekday loop lands only on Monday, the
+            ' days passed here are always Saturday or Sunday.
+            Dim nextWeekdate As DateTime = GetNextWeekday(New DateTime([cdate].Year, [cdate].Month, [cdate].Day), DayOfWeek.Monday)
+            Dim days As Integer = nextWeekdate.Subtract([cdate]).Days
+            Dim hours As Integer = nextWeekdate.Subtract([cdate]).Hours
+            Dim minutes As Integer = nextWeekdate.Subtract([cdate]).Minutes
+            Dim seconds As Integer = nextWeekdate.Subtract([cdate]).Seconds
+            ' Total seconds from now until Monday 00:00, rebuilt from the span's parts.
+            daysB = (days * 24 * 60 * 60) + (hours * 60 * 60) + (minutes * 60) + seconds
+            Dim yyy As New DateTime(nextWeekdate.Year, nextWeekdate.Month, nextWeekdate.Day)
+            ' A holiday only extends the span if it equals the current target date. Consecutive
+            ' holidays are therefore counted only when they are listed in ascending order.
+            For Each xDate As DateTime In xList
+                If Date.Compare(xDate, yyy) = 0 Then
+                    daysB = daysB + 86400
+                    yyy = yyy.AddDays(1)
+                    holiday = True
+                    numDays = numDays + 1
+                End If
+            Next
+            Dim lastdayBalance As New DateTime([cdate].Year, [cdate].Month, [cdate].Day, [cdate].Hour, [cdate].Minute, [cdate].Second)
+            Dim nextdaysBalance As DateTime = New DateTime([cdate].Year, [cdate].Month, [cdate].Day, 0, 0, 0).AddDays(1)
+
+
+            Dim subTResDay As TimeSpan = nextdaysBalance.Subtract(lastdayBalance)
+
+            ' Adds the seconds left until the next midnight. Example: at 15:30:00, 30600 s is
+            ' added, and cdate plus 30600 s is 00:00 of the following day.
+            daysB = CInt(daysB + subTResDay.TotalSeconds)
+
+            Dim CFromArray As DateTime
+            CFromArray = [cdate].AddSeconds(daysB)
+            ' Each session time is the base date plus the configured hours and minutes. Example:
+            ' "9:30" adds 32400 s and then 1800 s.
+            CFromArray = CFromArray.AddSeconds(preStart * 60 * 60)
+            Dim PreStartTime As DateTime = CFromArray.AddSeconds(preStartMin * 60)
+
+            'Market Open Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(preStartEnd * 60 * 60)
+            Dim PreCloseTime As DateTime = CFromArray.AddSeconds(preStartEndMin * 60)
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(marketStart * 60 * 60)
+            Dim MarketOpenTime As DateTime = CFromArray.AddSeconds(marketStartMin * 60)
+
+            'Market Close Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(marketEnd * 60 * 60)
+            Dim PostOpenTime As DateTime = CFromArray.AddSeconds(marketEndMin * 60)
+
+
+            'Pre Bell Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(closeStart * 60 * 60)
+            Dim PostCloseTime As DateTime = CFromArray.AddSeconds(closeStartMin * 60)
+
+            'Post Bell Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(closeEnd * 60 * 60)
+            EOT = CFromArray.AddSeconds(closeEndMin * 60)
+
+
+            ' Countdowns are the configured times minus the current Eastern time.
+            Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])
+            Dim subTRes As TimeSpan = MarketOpenTime.Subtract([cdate])
+            Dim subTResB As TimeSpan = PostCloseTime.Subtract([cdate])
+
+            lblMarketStatus.Text = EMCA
+
+            lblCurrESTTime.Text = [cdate].ToString
+            lblCurrLocalTime.Text = Date.Now.ToString
+            lblMarketCountdown.Text = subTRes.Days & " Days - " & subTRes.Hours & " Hours : " & subTRes.Minutes & " Minutes : " & subTRes.Seconds & " Seconds"
+            lblPreCountDown.Text = subTResA.Days & " Days - " & subTResA.Hours & " Hours : " & subTResA.Minutes & " Minutes : " & subTResA.Seconds & " Seconds"
+            lblPostCountDown.Text = subTResB.Days & " Days - " & subTResB.Hours & " Hours : " & subTResB.Minutes & " Minutes : " & subTResB.Seconds & " Seconds"
+
+
+        Else
+
+            Dim tDate As New DateTime([cdate].Year, [cdate].Month, [cdate].Day)
+
+            ' Each holiday that matches the current target date adds 86400 s and moves the target
+            ' on by one day.
+            For Each xDate As DateTime In xList
+                If Date.Compare(xDate, tDate) = 0 Then
+                    daysB = daysB + 86400
+                    tDate = tDate.AddDays(1)
+                    holiday = True
+                    EMCA = "CLOSED"
+                    numDays = numDays + 1
+                End If
+            Next
+            Dim lastdayBalance As New DateTime([cdate].Year, [cdate].Month, [cdate].Day, [cdate].Hour, [cdate].Minute, [cdate].Second)
+            Dim nextdaysBalance As DateTime = New DateTime([cdate].Year, [cdate].Month, [cdate].Day, 0, 0, 0).AddDays(1)
+            Dim subTResDay As TimeSpan = nextdaysBalance.Subtract(lastdayBalance)
+
+            ' Here daysB becomes 86400 s per holiday plus the seconds to the next midnight, so the
+            ' countdowns aim at the next day's sessions.
+            daysB = CInt(daysB + subTResDay.TotalSeconds)
+
+            Dim CFromArray As DateTime
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(preStart * 60 * 60)
+            Dim PreStartTime As DateTime = CFromArray.AddSeconds(preStartMin * 60)
+
+            'Market Open Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(preStartEnd * 60 * 60)
+            Dim PreCloseTime As DateTime = CFromArray.AddSeconds(preStartEndMin * 60)
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(marketStart * 60 * 60)
+            Dim MarketOpenTime As DateTime = CFromArray.AddSeconds(marketStartMin * 60)
+
+            'Market Close Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(marketEnd * 60 * 60)
+            Dim PostOpenTime As DateTime = CFromArray.AddSeconds(marketEndMin * 60)
+
+
+            'Pre Bell Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(closeStart * 60 * 60)
+            Dim PostCloseTime As DateTime = CFromArray.AddSeconds(closeStartMin * 60)
+
+            'Post Bell Time
+
+            CFromArray = [cdate].AddSeconds(daysB)
+            CFromArray = CFromArray.AddSeconds(closeEnd * 60 * 60)
+            EOT = CFromArray.AddSeconds(closeEndMin * 60)
+
+            'Determine Status
+
+            Dim HourX As Integer = [cdate].Hour
+            Dim MinX As Integer = [cdate].Minute
+            Dim DayMinX As Integer = HourX * 60 + MinX
+
+            ' Both bounds are inclusive and compared in whole minutes. The checks run in order, so
+            ' a minute that falls in several windows shows the last match: POST over OPEN over
+            ' PRE.
+            If DayMinX >= preStart * 60 + preStartMin And DayMinX <= preStartEnd * 60 + preStartEndMin Then
+                EMCA = "PRE"
+            End If
+            If DayMinX >= marketStart * 60 + marketStartMin And DayMinX <= marketEnd * 60 + marketEndMin Then
+                EMCA = "OPEN"
+            End If
+            If DayMinX >= closeStart * 60 + closeStartMin And DayMinX <= closeEnd * 60 + closeEndMin Then
+                EMCA = "POST"
+            End If
+
+            Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])
+            Dim subTRes As TimeSpan = MarketOpenTime.Subtract([cdate])
+            Dim subTResB As TimeSpan = PostCloseTime.Subtract([cdate])
+
+            lblMarketStatus.Text = EMCA
+
+            lblCurrESTTime.Text = [cdate].ToString
+            lblCurrLocalTime.Text = Date.Now.ToString
+            lblMarketCountdown.Text = subTRes.Days & " Days - " & subTRes.Hours & " Hours : " & subTRes.Minutes & " Minutes : " & subTRes.Seconds & " Seconds"
+            lblPreCountDown.Text = subTResA.Days & " Days - " & subTResA.Hours & " Hours : " & subTResA.Minutes & " Minutes : " & subTResA.Seconds & " Seconds"
+            lblPostCountDown.Text = subTResB.Days & " Days - " & subTResB.Hours & " Hours : " & subTResB.Minutes & " Minutes : " & subTResB.Seconds & " Seconds"
+
+
+        End If
+
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles tmrBellC.Tick
+        DoTime()
+    End Sub
+
+#End Region
+
+End Class
