@@ -142,7 +142,7 @@ Partial Public Class Form1
         Next
 
         For index As Integer = 2 To lastrow
-            Dim txFill = lstStocks.Find(Function(x) x.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).Text)
+            Dim txFill = lstStocks.Find(Function(x) x.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 1).Text)
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 7).Value = Math.Round(txFill.xLastSale, 2)
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 2).Value = txFill.xName
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 3).Value = txFill.xIndustry

@@ -64,9 +64,9 @@ Partial Public Class Form1
                                 ' Answering No keeps isFound False, so the scan goes on to the
                                 ' next row with the same symbol. If no row is accepted, a new-row
                                 ' prompt follows.
-                                If mbr = Windows.Forms.DialogResult.No Then
+                                If mbr = DialogResult.No Then
                                     isFound = False
-                                ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                                ElseIf mbr = DialogResult.Yes Then
                                     isFound = True
 
                                     wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value += trrecQTY
@@ -94,9 +94,9 @@ Partial Public Class Form1
                                                                                                   " From " & wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Text & "?", "Confirm", _
                                                                                                   MessageBoxButtons.YesNo, _
                                                                                                   MessageBoxIcon.Question)
-                                        If mbr = Windows.Forms.DialogResult.No Then
+                                        If mbr = DialogResult.No Then
                                             isFound = False
-                                        ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                                        ElseIf mbr = DialogResult.Yes Then
                                             isFound = True
                                             ' Math.Round rounds midpoints to the even digit by
                                             ' default.
@@ -133,9 +133,9 @@ Partial Public Class Form1
                                                                                                   MessageBoxButtons.YesNo, _
                                                                                                   MessageBoxIcon.Question)
 
-                                        If mbr = Windows.Forms.DialogResult.No Then
+                                        If mbr = DialogResult.No Then
                                             isFound = False
-                                        ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                                        ElseIf mbr = DialogResult.Yes Then
                                             isFound = True
 
                                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value += trrecQTY
@@ -162,9 +162,9 @@ Partial Public Class Form1
                     Dim mbr As DialogResult = MetroSetMessageBox.Show(Me, "Add New Trade Recording?", "Confirm", _
                             MessageBoxButtons.YesNo, _
                             MessageBoxIcon.Question)
-                    If mbr = Windows.Forms.DialogResult.No Then
+                    If mbr = DialogResult.No Then
                         isFound = False
-                    ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                    ElseIf mbr = DialogResult.Yes Then
                         If isFound = False Then
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 0).Value = trrecDate
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 1).Value = currSym
@@ -203,9 +203,9 @@ Partial Public Class Form1
                                                                                               " From " & wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Text & "?", "Confirm", _
                                                                                               MessageBoxButtons.YesNo, _
                                                                                               MessageBoxIcon.Question)
-                                    If mbr = Windows.Forms.DialogResult.No Then
+                                    If mbr = DialogResult.No Then
                                         isFound = False
-                                    ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                                    ElseIf mbr = DialogResult.Yes Then
                                         isFound = True
                                         wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 9).Value = Math.Round(trrecCost, 2)
                                         wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 10).Value = trrecDate
@@ -229,9 +229,9 @@ Partial Public Class Form1
                                                                                               " From " & wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Text & "?", "Confirm", _
                                                                                               MessageBoxButtons.YesNo, _
                                                                                               MessageBoxIcon.Question)
-                                    If mbr = Windows.Forms.DialogResult.No Then
+                                    If mbr = DialogResult.No Then
                                         isFound = False
-                                    ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                                    ElseIf mbr = DialogResult.Yes Then
                                         isFound = True
 
                                         ' On a short row the quantity is negative, so subtracting
@@ -259,9 +259,9 @@ Partial Public Class Form1
                     Dim mbr As DialogResult = MetroSetMessageBox.Show(Me, "Add New Recording?", "Confirm", _
                             MessageBoxButtons.YesNo, _
                             MessageBoxIcon.Question)
-                    If mbr = Windows.Forms.DialogResult.No Then
+                    If mbr = DialogResult.No Then
                         isFound = False
-                    ElseIf mbr = Windows.Forms.DialogResult.Yes Then
+                    ElseIf mbr = DialogResult.Yes Then
                         If isFound = False Then
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 0).Value = trrecDate
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 1).Value = currSym

@@ -93,7 +93,7 @@ Partial Public Class Form1
                     wbPortfolio.ReleaseLock()
 
                     If blnFoundRows Then
-                        frmHistoricl.SetNew(currPortfolioSym, x, z, y)
+                        frmHistoricl.SetNew(currSym, x, z, y)
                     Else
                         MetroSetMessageBox.Show(Me, "No previous trades found", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If

@@ -101,9 +101,9 @@ Partial Public Class Form1
 
             ' The dialog offers only Yes and No, so TPSLCheck is always set by one of these
             ' branches.
-            If input = Windows.Forms.DialogResult.No Then
+            If input = DialogResult.No Then
                 TPSLCheck = False
-            ElseIf input = Windows.Forms.DialogResult.Yes Then
+            ElseIf input = DialogResult.Yes Then
                 TPSLCheck = True
             End If
 
@@ -129,12 +129,12 @@ Partial Public Class Form1
         End If
 
         WorkbookView1.GetLock()
-        WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("Jalrano")
+        WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
 
         Dim cells = WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
-        ' activeRow is zero-based and the symbol lives in column I, hence activeRow + 1 in the A1
+        ' activeRow is zero-based and the symbol lives in column A, hence activeRow + 1 in the A1
         ' reference.
-        currStock = lstStocks.Find(Function(p) p.xSymbol = cells("I" & activeRow + 1).Text)
+        currStock = lstStocks.Find(Function(p) p.xSymbol = cells("A" & activeRow + 1).Text)
 
         Dim strInput As String = currStock.xSymbol.ToUpper
 
@@ -149,7 +149,7 @@ Partial Public Class Form1
 
         ' Exchange and symbol are joined by a colon, both upper-cased.
         strHTMLStock = currStock.xExchange.ToUpper & ":" & strInput
-        WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("Jalrano")
+        WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
         WorkbookView1.ReleaseLock()
 
         'check if open
@@ -182,7 +182,7 @@ Partial Public Class Form1
             ' Rows 0 and 1 are header rows; only data rows can be marked.
             If activeRow > 1 Then
                 WorkbookView1.GetLock()
-                WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("Jalrano")
+                WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
 
                 Dim cells = WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
                 ' The fill toggles: a light-green row is cleared, any other fill turns light
@@ -193,7 +193,7 @@ Partial Public Class Form1
                     cells("A" & CStr(activeRow + 1) & ":E" & CStr(activeRow + 1)).Interior.Color = Colors.LightGreen
                 End If
 
-                WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("Jalrano")
+                WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
                 WorkbookView1.ReleaseLock()
             End If
         Else
@@ -243,7 +243,7 @@ Partial Public Class Form1
 
         For i = 2 To istopUsedRan
             'test for pos or neg next
-            Dim currStock As sharedparams.StockItem = lstStocks.Find(Function(p) p.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 9).Text)
+            Dim currStock As sharedparams.StockItem = lstStocks.Find(Function(p) p.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text)
 
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 7).Value = currStock.xLastSale
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 2).Value = currStock.xName

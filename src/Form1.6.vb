@@ -31,14 +31,14 @@ Partial Public Class Form1
 		Dim strDate As String = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 0).Text
 
 
-		Dim objStock As StockItem = lstStocks.Find(Function(x) x.sSym = strTicker)
+		Dim objStock As StockItem = lstStocks.Find(Function(x) x.xSymbol = strTicker)
 
 
 		If Not wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 5).Text.Contains("-") Then
 			If bProfit Then
 				Dim dsMa As DialogResult = MetroSetMessageBox.Show(Me, "Close out position(s) on " & strTicker & " From " & strDate & " at TP: $" & xTP & "?" & vbCrLf & strMess, "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-				If dsMa = Windows.Forms.DialogResult.No Then
-				ElseIf dsMa = Windows.Forms.DialogResult.Yes Then
+				If dsMa = DialogResult.No Then
+				ElseIf dsMa = DialogResult.Yes Then
 					' Math.Round defaults to round-half-to-even, so 2.125 is stored as 2.12.
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 9).Value = Math.Round(xTP, 2)
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 10).Value = dSellDate
@@ -59,8 +59,8 @@ Partial Public Class Form1
 				End If
 			Else
 				Dim dsMa As DialogResult = MetroSetMessageBox.Show(Me, "Close out position(s) on " & strTicker & " From " & strDate & " at SL: $" & xSL & "?" & vbCrLf & strMess, "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-				If dsMa = Windows.Forms.DialogResult.No Then
-				ElseIf dsMa = Windows.Forms.DialogResult.Yes Then
+				If dsMa = DialogResult.No Then
+				ElseIf dsMa = DialogResult.Yes Then
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 9).Value = Math.Round(xSL, 2)
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 10).Value = dSellDate
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 11).Value = "=(J" & (jk + 1) & "-G" & (jk + 1) & ")*F" & (jk + 1)
@@ -76,8 +76,8 @@ Partial Public Class Form1
 		Else
 			If bProfit Then
 				Dim dsMa As DialogResult = MetroSetMessageBox.Show(Me, "Close out position(s) on " & strTicker & " From " & strDate & " at TP: $" & xTP & "?" & vbCrLf & strMess, "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-				If dsMa = Windows.Forms.DialogResult.No Then
-				ElseIf dsMa = Windows.Forms.DialogResult.Yes Then
+				If dsMa = DialogResult.No Then
+				ElseIf dsMa = DialogResult.Yes Then
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 9).Value = Math.Round(xTP, 2)
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 10).Value = dSellDate
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 11).Value = "=(J" & (jk + 1) & "-G" & (jk + 1) & ")*F" & (jk + 1)
@@ -91,8 +91,8 @@ Partial Public Class Form1
 				End If
 			Else
 				Dim dsMa As DialogResult = MetroSetMessageBox.Show(Me, "Close out position(s) on " & strTicker & " From " & strDate & " at SL: $" & xSL & "?" & vbCrLf & strMess, "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-				If dsMa = Windows.Forms.DialogResult.No Then
-				ElseIf dsMa = Windows.Forms.DialogResult.Yes Then
+				If dsMa = DialogResult.No Then
+				ElseIf dsMa = DialogResult.Yes Then
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 9).Value = Math.Round(xSL, 2)
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 10).Value = dSellDate
 					wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 11).Value = "=(J" & (jk + 1) & "-G" & (jk + 1) & ")*F" & (jk + 1)

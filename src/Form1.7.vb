@@ -262,7 +262,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnCountDown_Click(sender As Object, e As EventArgs)
-        Dim dlg As New frmCountDown()
+        Dim dlg As New frmBellVounter()
         dlg.Show()
     End Sub
 

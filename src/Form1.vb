@@ -52,7 +52,7 @@ Partial Public Class Form1
         ' paired with a ReleaseLock.
         WorkbookView1.GetLock()
         WorkbookView1.ActiveWorkbook = SpreadsheetGear.Factory.GetWorkbook(Application.StartupPath & "\data\MarketInvestorPro.xlsx")
-        WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("<sheet-password>")
+        WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
         WorkbookView1.ReleaseLock()
         wbPortfolio.GetLock()
         wbPortfolio.ActiveWorkbook = SpreadsheetGear.Factory.GetWorkbook(Application.StartupPath & "\data\Portfolio.xlsx")
@@ -100,7 +100,7 @@ Partial Public Class Form1
         With WorkbookView1
             .GetLock()
             With .ActiveWorkbook.Worksheets(0).Cells
-                WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("<sheet-password>")
+                WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
                 For i As Integer = 2 To WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
                     If .Item(i, 0).Text.Length > 0 Then
                         Dim xx As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = .Item(i, 0).Text)
@@ -113,7 +113,7 @@ Partial Public Class Form1
                     End If
                 Next
                 ' The sheet is protected again before Save, so the file on disk stays protected.
-                WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("<sheet-password>")
+                WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
                 WorkbookView1.ActiveWorkbook.Save()
             End With
             .ReleaseLock()
@@ -147,10 +147,10 @@ Partial Public Class Form1
                 Dim wsx As SpreadsheetGear.IWorksheet = wbx.Worksheets(0)
 
                 WorkbookView1.GetLock()
-                WorkbookView1.ActiveWorkbook.ActiveWorksheet.Unprotect("<sheet-password>")
+                WorkbookView1.ActiveWorkbook.ActiveWorksheet.Unprotect("SHEET_PASSWORD")
 
                 ' Unprotect sheets
-                wsx.Unprotect("<sheet-password>")
+                wsx.Unprotect("SHEET_PASSWORD")
                 For i As Integer = 2 To WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount - 1
                     If WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(i, 0).Text = "" Then
                         Exit For
@@ -164,8 +164,8 @@ Partial Public Class Form1
                     End If
                 Next
 
-                WorkbookView1.ActiveWorkbook.ActiveWorksheet.Protect("<sheet-password>")
-                wsx.Protect("<sheet-password>")
+                WorkbookView1.ActiveWorkbook.ActiveWorksheet.Protect("SHEET_PASSWORD")
+                wsx.Protect("SHEET_PASSWORD")
                 ' The open watchlist workbook is closed before SaveAs writes the merged file over
                 ' MarketInvestorPro.xlsx.
                 WorkbookView1.ActiveWorkbook.Close()
@@ -247,7 +247,7 @@ Partial Public Class Form1
             Dim portfolioCells As SpreadsheetGear.IRange = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
             ' Formatting needs the sheet unprotected. It is protected again before the locks are
             ' released.
-            .ActiveWorkbook.Worksheets(0).Unprotect("<sheet-password>")
+            .ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
             ' All rows are reset to black first, so a stock no longer held loses its blue colour.
             For i As Integer = 2 To .ActiveWorkbook.Worksheets(0).UsedRange.RowCount - 1
                 watchCells(i, 0).EntireRow.Font.Color = SpreadsheetGear.Colors.Black
@@ -262,7 +262,7 @@ Partial Public Class Form1
                     Next
                 End If
             Next
-            .ActiveWorkbook.Worksheets(0).Protect("<sheet-password>")
+            .ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
             .ReleaseLock()
             wbPortfolio.ReleaseLock()
         End With

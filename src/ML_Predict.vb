@@ -296,7 +296,7 @@ Public Class ML_Predict
         ' The arguments are the data file and the model file, then the prediction row's open
         ' (column 1), stochastic signal (column 10) and MACD line (column 12).
         Dim ProcArg As String =
-            QuoteArg(Application.StartupPath & "\mlnet\data\MLDat.csv") & " " &
+            QuoteArg(Application.StartupPath & "\mlnet\netcoreapp3.1\MLDat.csv") & " " &
             QuoteArg(Application.StartupPath & "\mlnet\netcoreapp3.1\MLModel.zip") & " " & QuoteArg(sSheet(iLast, 1).Value) & " " & QuoteArg(sSheet(iLast, 10).Value) & " " & QuoteArg(sSheet(iLast, 12).Value) & " ML_ACCESS_KEY_PLACEHOLDER"
 
         WorkbookView1.ReleaseLock()
@@ -533,7 +533,7 @@ Public Class ML_Predict
         consoleControl.InternalRichTextBox.Text = "Machine Learning Prediction Started..."
         Dim ProcStart As String = Application.StartupPath & "\mlnet\netcoreapp3.1\mlopenML.ConsoleApp.exe"
         Dim ProcArg As String =
-            QuoteArg(Application.StartupPath & "\mlnet\data\MLDat.csv") & " " &
+            QuoteArg(Application.StartupPath & "\mlnet\netcoreapp3.1\MLDat.csv") & " " &
             QuoteArg(Application.StartupPath & "\mlnet\netcoreapp3.1\MLModel.zip") & " " & QuoteArg(sSheet(iLast, 1).Value) & " " & QuoteArg(sSheet(iLast, 10).Value) & " " & QuoteArg(sSheet(iLast, 12).Value) & " ML_ACCESS_KEY_PLACEHOLDER"
 
         WorkbookView1.ReleaseLock()

@@ -50,8 +50,8 @@ Public Class ctrlStoch
         ' Walks backwards from the newest result: i = 1 is the last item. This needs q.Count >=
         ' Days, or the index goes out of range.
         For i = 1 To My.Settings.Days
-            vals.Add(Math.Round(q(q.Count - i).Oscillator, 2))
-            vals1.Add(Math.Round(q(q.Count - i).Signal, 2))
+            vals.Add(Math.Round(CDbl(q(q.Count - i).Oscillator), 2))
+            vals1.Add(Math.Round(CDbl(q(q.Count - i).Signal), 2))
             dts.Add(q(q.Count - i).Date)
             top.Add(My.Settings.StochUpper)
             bot.Add(My.Settings.StochLower)

@@ -210,7 +210,7 @@ Public Class frmAnalysisSettings
         ' The main form's view is given the same workbook object, so both views are locked while
         ' it is swapped and saved.
         Form1.wbBell.ActiveWorkbook = wbBell.ActiveWorkbook
-        wbBell.ActiveWorkbook.SaveAs((Application.StartupPath() & "\data\mtime.xlsx"), FileFormat.Excel8)
+        wbBell.ActiveWorkbook.SaveAs((Application.StartupPath() & "\data\mtime.xlsx"), FileFormat.OpenXMLWorkbook)
         Form1.wbBell.ReleaseLock()
         wbBell.ReleaseLock()
         ' This runs after the swap so that the main form uses the edited market times.

@@ -403,10 +403,13 @@ Public Class frmFinder
 
         ' The portfolio workbook is locked only while reading the owned symbols, so the long scan
         ' below does not hold the lock.
-        Form1.wbPortfolio.GetLock()
+        ' The owned symbols come from the open main window: on this worker thread the name Form1
+        ' would give a new, hidden instance.
+        Dim mainForm As Form1 = Application.OpenForms.OfType(Of Form1)().First()
+        mainForm.wbPortfolio.GetLock()
         Dim Owned As New List(Of String)
-        Dim cells As SpreadsheetGear.IRange = Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
-        Dim lastrw As Integer = Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.RowCount - 1
+        Dim cells As SpreadsheetGear.IRange = mainForm.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
+        Dim lastrw As Integer = mainForm.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.RowCount - 1
         ' Rows are read from 2 up to the first row with an empty column 0. A row counts as owned
         ' unless column 8 contains "--", and the owned symbol is taken from column 1.
         For i = 2 To lastrw
@@ -418,7 +421,7 @@ Public Class frmFinder
                 End If
             End If
         Next
-        Form1.wbPortfolio.ReleaseLock()
+        mainForm.wbPortfolio.ReleaseLock()
 
         If lstSearchStocks.Count > 0 Then
             Dim foundCtr As Integer = 0
