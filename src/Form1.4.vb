@@ -547,7 +547,7 @@ Partial Public Class Form1
 
         ' The updater receives the application folder as its argument, and this form closes so the
         ' files can be replaced.
-        Shell(Application.StartupPath & "\Updater\miproupdate.exe """ & Application.StartupPath & "\", AppWinStyle.NormalFocus)
+        Shell(Application.StartupPath & "\Updater\miproupdate.exe """ & Application.StartupPath & """", AppWinStyle.NormalFocus)
         Me.Close()
     End Sub
 
