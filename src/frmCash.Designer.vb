@@ -88,6 +88,7 @@ Partial Class frmCash
         Me.Controls.Add(Me.txtAmount)
         Me.Controls.Add(Me.Label1)
         Me.Name = "frmCash"
+        Me.ShowBorder = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Cash In / Out"
         CType(Me.txtAmount, System.ComponentModel.ISupportInitialize).EndInit()

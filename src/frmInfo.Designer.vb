@@ -68,6 +68,7 @@ Partial Class frmInfo
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblProduct)
         Me.Name = "frmInfo"
+        Me.ShowBorder = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "MiPro Info"
         Me.ResumeLayout(False)

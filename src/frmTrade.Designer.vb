@@ -154,6 +154,7 @@ Partial Class frmTrade
         Me.Controls.Add(Me.rbBuy)
         Me.Controls.Add(Me.lblSymbol)
         Me.Name = "frmTrade"
+        Me.ShowBorder = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Trade"
         CType(Me.txtPrice, System.ComponentModel.ISupportInitialize).EndInit()

@@ -42,6 +42,7 @@ Partial Class frmTradingView
         Me.ClientSize = New System.Drawing.Size(1100, 700)
         Me.Controls.Add(Me.pnlBrowser)
         Me.Name = "frmTradingView"
+        Me.ShowBorder = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "TradingView"
         Me.ResumeLayout(False)

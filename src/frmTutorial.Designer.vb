@@ -49,6 +49,7 @@ Partial Class frmTutorial
         Me.ClientSize = New System.Drawing.Size(600, 500)
         Me.Controls.Add(Me.txtTutorial)
         Me.Name = "frmTutorial"
+        Me.ShowBorder = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "MiPro Quick Tutorial"
         Me.ResumeLayout(False)

@@ -82,11 +82,11 @@ Namespace SpreadsheetGear
             File.WriteAllText(path, csv.ToString())
         End Sub
 
+        ' The stream stays open: ClosedXML reads the stream it last saved to when it saves again.
         Friend Function ToBytes() As Byte()
-            Using stream As New MemoryStream()
-                XL.SaveAs(stream)
-                Return stream.ToArray()
-            End Using
+            Dim stream As New MemoryStream()
+            XL.SaveAs(stream)
+            Return stream.ToArray()
         End Function
 
         Friend Function ActiveSheet() As IXLWorksheet
