@@ -1,0 +1,174 @@
+Imports System.IO
+Imports System.Threading
+Imports MarketInvestorPro
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's forms on one UI thread with a message loop, as the program runs them, with
+''' the MarketData stand-in serving the online services. Modal dialogs are answered from a queue
+''' of replies; every message box text is kept in Seen.
+''' </summary>
+Friend Module Harness
+    Friend ReadOnly Property Settings As Global.MarketInvestorPro.My.MySettings = Global.MarketInvestorPro.My.MySettings.Default
+    Private host As Form
+    Private port As Integer
+    Private ReadOnly replies As New Queue(Of Action(Of Form))
+    Private ReadOnly answered As New HashSet(Of Form)
+    Friend ReadOnly Seen As New List(Of String)
+
+    ''' <summary>Runs a test body on the UI thread and rethrows what it throws.</summary>
+    Sub Run(body As Action)
+        If host Is Nothing Then Start()
+        Dim failure As Exception = Nothing
+        host.Invoke(Sub()
+                        Try
+                            body()
+                        Catch ex As Exception
+                            failure = ex
+                        Finally
+                            CloseAll()
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub Start()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        MarketData.Server.Start(port)
+        WebHostRedirect.Register("http://127.0.0.1:" & port)
+        Dim ready As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 host = New Form()
+                                 Dim handle = host.Handle
+                                 Dim answerTimer As New Windows.Forms.Timer With {.Interval = 50}
+                                 AddHandler answerTimer.Tick, AddressOf AnswerDialogs
+                                 answerTimer.Start()
+                                 ready.Set()
+                                 Application.Run()
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>The stand-in stops answering (offline) until Online is called.</summary>
+    Sub Offline()
+        MarketData.Server.Stop()
+    End Sub
+
+    Sub Online()
+        MarketData.Server.Start(port)
+    End Sub
+
+    ''' <summary>Queues the answer to the next modal dialog.</summary>
+    Sub Reply(answer As Action(Of Form))
+        replies.Enqueue(answer)
+    End Sub
+
+    ''' <summary>Queues a click on the button with this text in the next message box.</summary>
+    Sub Reply(button As String)
+        Reply(Sub(box) box.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick())
+    End Sub
+
+    ' A modal dialog that is new gets the next queued answer, run from the message loop; one that
+    ' no answer was queued for is recorded and closed.
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        For Each dialog In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not dialog.Modal OrElse Not dialog.Visible OrElse answered.Contains(dialog) Then Continue For
+            answered.Add(dialog)
+            Dim text = String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+            If dialog.GetType() Is GetType(MetroSet_UI.Forms.MetroSetForm) Then Seen.Add(text)
+            If replies.Count > 0 Then
+                Dim answer = replies.Dequeue()
+                host.BeginInvoke(Sub() answer(dialog))
+            Else
+                Seen.Add("UNEXPECTED " & dialog.Text & ": " & text)
+                host.BeginInvoke(Sub() dialog.Close())
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Pumps the message loop until the condition holds.</summary>
+    Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim until = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > until Then Throw New TimeoutException("condition not met")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Sub Pump(milliseconds As Integer)
+        Dim until = Date.Now.AddMilliseconds(milliseconds)
+        WaitFor(Function() Date.Now > until)
+    End Sub
+
+    ''' <summary>A control's protected On-method, as a user's click or key raises it.</summary>
+    Sub Raise(target As Control, onMethod As String, args As EventArgs)
+        GetType(Control).GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {args})
+    End Sub
+
+    Sub Click(target As Control)
+        Raise(target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ReadOnly Property AppPath As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Starts the program's main window as the program does, on fresh data files and settings,
+    ''' behind the licence check (licensed) or in front of it, and waits until its start has run.
+    ''' </summary>
+    Function StartApp(Optional licensed As Boolean = True) As Form1
+        Dim source = Path.Combine(RepoRoot(), "src", "data")
+        For Each f In Directory.GetFiles(source, "*.xlsx")
+            File.Copy(f, Path.Combine(AppPath, "data", Path.GetFileName(f)), True)
+        Next
+        For Each f In Directory.GetFiles(Path.Combine(AppPath, "data"), "*-new.xlsx")
+            File.Delete(f)
+        Next
+        Settings.Reset()
+        Settings.CashVal = 10000
+        Settings.infoupshown = Settings.AppVer
+        isLicensed = licensed
+        currSym = Nothing
+        Seen.Clear()
+        answered.Clear()
+        replies.Clear()
+        Dim main As Form1 = Global.MarketInvestorPro.My.MyProject.Forms.Form1
+        main.Show()
+        WaitFor(Function() main.Text.Contains(If(licensed, "|   " & licensedat, "Not Licensed")) AndAlso main.tmrFetchData.Enabled = licensed)
+        Return main
+    End Function
+
+    ''' <summary>Selects a watchlist row as a click would and waits for its data.</summary>
+    Sub SelectStock(main As Form1, row As Integer)
+        main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(row, 0).Select()
+        WaitFor(Function() lstCandles IsNot Nothing AndAlso lstCandles.Count > 0 AndAlso main.lblStat.Text = "" AndAlso Not main.bwFetchData.IsBusy)
+    End Sub
+
+    ' Closes every window the test left open, the main window last.
+    Private Sub CloseAll()
+        For Each f In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+            If f IsNot host Then f.Close()
+        Next
+        Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
+        Application.DoEvents()
+    End Sub
+
+    Function RepoRoot() As String
+        Dim dir = AppPath
+        Do Until Directory.Exists(Path.Combine(dir, "src", "data"))
+            dir = Path.GetDirectoryName(dir)
+        Loop
+        Return dir
+    End Function
+End Module
