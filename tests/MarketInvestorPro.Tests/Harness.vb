@@ -16,6 +16,7 @@ Friend Module Harness
     Private ReadOnly replies As New Queue(Of Action(Of Form))
     Private ReadOnly answered As New HashSet(Of Form)
     Friend ReadOnly Seen As New List(Of String)
+    Private ReadOnly uiErrors As New List(Of Exception)
 
     ''' <summary>Runs a test body on the UI thread and rethrows what it throws.</summary>
     Sub Run(body As Action)
@@ -29,6 +30,8 @@ Friend Module Harness
                         Finally
                             CloseAll()
                         End Try
+                        If failure Is Nothing AndAlso uiErrors.Count > 0 Then failure = uiErrors(0)
+                        uiErrors.Clear()
                     End Sub)
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
@@ -42,6 +45,9 @@ Friend Module Harness
         WebHostRedirect.Register("http://127.0.0.1:" & port)
         Dim ready As New ManualResetEvent(False)
         Dim ui As New Thread(Sub()
+                                 ' An exception in a message handler fails the test instead of ending the loop.
+                                 Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                                 AddHandler Application.ThreadException, Sub(o, e) uiErrors.Add(e.Exception)
                                  host = New Form()
                                  Dim handle = host.Handle
                                  Dim answerTimer As New Windows.Forms.Timer With {.Interval = 50}
@@ -139,6 +145,8 @@ Friend Module Harness
         Settings.CashVal = 10000
         Settings.infoupshown = Settings.AppVer
         isLicensed = licensed
+        ' A licensed session has a licence client, which closing the window releases.
+        xlic = If(licensed, New cumulusgate.services("", "", ""), Nothing)
         currSym = Nothing
         Seen.Clear()
         answered.Clear()
@@ -171,4 +179,37 @@ Friend Module Harness
         Loop
         Return dir
     End Function
+End Module
+
+''' <summary>Steps a user takes in the main window, used by several tests.</summary>
+Friend Module Steps
+    Function Watch(main As Form1) As SpreadsheetGear.IRange
+        Return main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
+    End Function
+
+    Function Book(main As Form1) As SpreadsheetGear.IRange
+        Return main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells
+    End Function
+
+    Sub ShowPortfolio(main As Form1)
+        main.tabMain.SelectedTab = main.MetroSetSetTabPage2
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Records a trade of the selected stock through the trade ticket.</summary>
+    Sub Trade(main As Form1, buy As Boolean, price As Double, qty As Integer, ParamArray confirm() As String)
+        Reply(Sub(f)
+                  Dim ticket = CType(f, frmTrade)
+                  ticket.rbBuy.Checked = buy
+                  ticket.rbSell.Checked = Not buy
+                  ticket.txtPrice.Value = CDec(price)
+                  ticket.txtQTY.Value = qty
+                  Click(ticket.btnOK)
+              End Sub)
+        For Each answer In confirm
+            Reply(answer)
+        Next
+        main.btnNewStock.PerformClick()
+        Application.DoEvents()
+    End Sub
 End Module

@@ -1,3 +1,6 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+
 ''' <summary>One test per job of the program, driven from its entry as a user drives it.</summary>
 Public Class JobTests
     <Fact>
@@ -6,10 +9,167 @@ Public Class JobTests
                 Reply(Sub(f) f.Close())
                 Dim main = StartApp(licensed:=False)
                 Assert.Contains("|   Not Licensed", main.Text)
-                Assert.Equal("AAPL", main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(2, 0).Text)
-                Assert.Equal("Apple Inc.", main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(2, 1).Text)
+                Assert.Equal("AAPL", Watch(main)(2, 0).Text)
+                Assert.Equal("Apple Inc.", Watch(main)(2, 1).Text)
                 Assert.False(main.rbpWatch.Enabled)
                 Assert.True(main.rbpApp.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectStock_ShowsPriceAndLoadsHistory()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 3)
+                Assert.Equal("MSFT", currSym)
+                Assert.Matches("^(Current Market|Pre-Market|Post-Market) Price: \$\d+\.\d\d \(-?\d+\.\d\d%\)" & vbCrLf & "Bid: .* \| Ask: .* \| Day Range: ", main.lblStockPrice.Text)
+                Assert.True(lstCandles.Count > 400)
+                Assert.Equal("MSFT", main.btnSelectedStock.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PortfolioTab_SwitchesCaptions()
+        Run(Sub()
+                Dim main = StartApp()
+                ShowPortfolio(main)
+                Assert.Equal("Add Trade", main.btnNewStock.Text)
+                Assert.Equal("Remove Trade", main.btnRemStock.Text)
+                Assert.Equal("Current Price", main.btnFinder.Text)
+                main.tabMain.SelectedTab = main.MetroSetSetTabPage1
+                Assert.Equal("Add Stock", main.btnNewStock.Text)
+                Assert.Equal("Stock Finder", main.btnFinder.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddStock_BySymbol_AddsRowDropDownEntryAndTicker()
+        Run(Sub()
+                Dim main = StartApp()
+                Reply(Sub(f)
+                          Dim dlg = CType(f, frmNewStock)
+                          dlg.txtSymbol.Text = "NVDA"
+                          WaitFor(Function() dlg.dgStocks.Rows.Count = 1)
+                          Click(dlg.btnOK)
+                          dlg.Close()
+                      End Sub)
+                main.btnNewStock.PerformClick()
+                Assert.Equal("NVDA", Watch(main)(7, 0).Text)
+                Assert.Equal("NVIDIA Corporation", Watch(main)(7, 1).Text)
+                Assert.Equal("NASDAQ", Watch(main)(7, 4).Text)
+                Assert.Contains(main.btnSelectedStock.DropDownItems.Cast(Of RibbonButton)(), Function(b) b.Text = "NVDA")
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveStock_RemovesRowAndDropDownEntry()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 6)
+                Reply("Yes")
+                main.btnRemStock.PerformClick()
+                Assert.Equal("", Watch(main)(6, 0).Text)
+                Assert.Equal(4, main.btnSelectedStock.DropDownItems.Count)
+                Assert.DoesNotContain(Seen, Function(s) s.StartsWith("UNEXPECTED"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MoveRow_UpAndDown_SwapsRows()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 3)
+                main.btnMoveUp.PerformClick()
+                Assert.Equal("MSFT", Watch(main)(2, 0).Text)
+                Assert.Equal("AAPL", Watch(main)(3, 0).Text)
+                SelectStock(main, 4)
+                main.btnMoveDown.PerformClick()
+                Assert.Equal("KO", Watch(main)(4, 0).Text)
+                Assert.Equal("IBM", Watch(main)(5, 0).Text)
+                Assert.Equal("MSFT", CType(main.btnSelectedStock.DropDownItems(0), RibbonButton).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkRow_TogglesLightGreenFill()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 4)
+                main.btnMark.PerformClick()
+                Assert.Equal(SpreadsheetGear.Colors.LightGreen, Watch(main)("A5:E5").Interior.Color)
+                main.btnMark.PerformClick()
+                Assert.NotEqual(SpreadsheetGear.Colors.LightGreen, Watch(main)("A5:E5").Interior.Color)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PositionSize_ShowsQuantityTargetAndStop()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 2)
+                Reply("OK")
+                main.btnPL.PerformClick()
+                Dim price = lstStocks.Find(Function(x) x.xSymbol = "AAPL").xLastSale
+                Dim qty = Math.Floor(1000 / price)
+                Assert.Equal("Quantity:        " & qty & vbCrLf & "Target Price: " & Math.Round(500 / qty + price, 2) & vbCrLf & "Stop Loss:     " & Math.Round(price - 250 / qty, 2), Seen.Last())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ManualTrade_BuyThenSell_OpensAndClosesRow()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 2)
+                ShowPortfolio(main)
+                Trade(main, True, 100, 10, "Yes")
+                Dim today = Date.Today.ToString("yyyy-MM-dd")
+                Assert.Equal({today, "AAPL", "10", "100"}, {Book(main)(2, 0).Text, Book(main)(2, 1).Text, Book(main)(2, 5).Text, Book(main)(2, 6).Text})
+                Dim price = CDbl(Book(main)(2, 7).Text)
+                Assert.Equal(Math.Round((price - 100) * 10, 2), Math.Round(CDbl(Book(main)(2, 8).Value), 2))
+                Assert.Equal(10000 - 1000, Settings.TotalAvailable)
+                Trade(main, False, 110, 10, "Yes")
+                Assert.Equal("Close out position(s) on AAPL From " & today & "?", Seen.Last())
+                Assert.Equal({"--", "110", today, "100", "in 0 Day(s)"}, {Book(main)(2, 8).Text, Book(main)(2, 9).Text, Book(main)(2, 10).Text, Book(main)(2, 11).Text, Book(main)(2, 12).Text})
+                Assert.Equal("100", Book(main)(0, 11).Text)
+                Assert.Equal(10100, Settings.TotalAvailable)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTrade_RemovesRowAndSnapshotFolder()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 2)
+                ShowPortfolio(main)
+                Trade(main, True, 100, 10, "Yes")
+                Dim folder = Path.Combine(AppPath, "images", "charts", "AAPL", Date.Today.ToString("yyyy-MM-dd"))
+                Directory.CreateDirectory(folder)
+                main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells(2, 1).Select()
+                Reply("Yes")
+                main.btnRemStock.PerformClick()
+                Assert.Equal("", Book(main)(2, 1).Text)
+                Assert.False(Directory.Exists(folder))
+                Assert.Equal(10000, Settings.TotalAvailable)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TradeTargetAndStop_SetThenEdit()
+        Run(Sub()
+                Dim main = StartApp()
+                SelectStock(main, 2)
+                ShowPortfolio(main)
+                Trade(main, True, 100, 10, "Yes")
+                main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells(2, 1).Select()
+                main.btnPL.PerformClick()
+                Assert.Equal("Manual Trade - TP: 150 | SL: 75", Book(main)(2, 13).Text)
+                Reply(Sub(f)
+                          Dim dlg = CType(f, frmTPAL)
+                          dlg.txtTP.Text = "160"
+                          Click(dlg.btnOK)
+                      End Sub)
+                main.btnPL.PerformClick()
+                Assert.Equal("Manual Trade - TP: 160.00 | SL: 75.00", Book(main)(2, 13).Text)
             End Sub)
     End Sub
 End Class
