@@ -23,6 +23,9 @@ Friend Module Harness
         If host Is Nothing Then Start()
         Dim failure As Exception = Nothing
         host.Invoke(Sub()
+                        Seen.Clear()
+                        answered.Clear()
+                        replies.Clear()
                         Try
                             body()
                         Catch ex As Exception
@@ -133,7 +136,7 @@ Friend Module Harness
     ''' Starts the program's main window as the program does, on fresh data files and settings,
     ''' behind the licence check (licensed) or in front of it, and waits until its start has run.
     ''' </summary>
-    Function StartApp(Optional licensed As Boolean = True) As Form1
+    Function StartApp(Optional licensed As Boolean = True, Optional prepare As Action = Nothing) As Form1
         Dim source = Path.Combine(RepoRoot(), "src", "data")
         For Each f In Directory.GetFiles(source, "*.xlsx")
             File.Copy(f, Path.Combine(AppPath, "data", Path.GetFileName(f)), True)
@@ -144,13 +147,11 @@ Friend Module Harness
         Settings.Reset()
         Settings.CashVal = 10000
         Settings.infoupshown = Settings.AppVer
+        If prepare IsNot Nothing Then prepare()
         isLicensed = licensed
         ' A licensed session has a licence client, which closing the window releases.
         xlic = If(licensed, New cumulusgate.services("", "", ""), Nothing)
         currSym = Nothing
-        Seen.Clear()
-        answered.Clear()
-        replies.Clear()
         Dim main As Form1 = Global.MarketInvestorPro.My.MyProject.Forms.Form1
         main.Show()
         WaitFor(Function() main.Text.Contains(If(licensed, "|   " & licensedat, "Not Licensed")) AndAlso main.tmrFetchData.Enabled = licensed)
