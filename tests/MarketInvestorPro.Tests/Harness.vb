@@ -160,6 +160,7 @@ Friend Module Harness
 
     ''' <summary>Selects a watchlist row as a click would and waits for its data.</summary>
     Sub SelectStock(main As Form1, row As Integer)
+        lstCandles = Nothing
         main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(row, 0).Select()
         WaitFor(Function() lstCandles IsNot Nothing AndAlso lstCandles.Count > 0 AndAlso main.lblStat.Text = "" AndAlso Not main.bwFetchData.IsBusy)
     End Sub
