@@ -51,10 +51,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             MyBase.OnResize(e)
         End Sub
 
+        ' The callers pass Windows paths (StartupPath & "\images\charts\x.png"): the file is written
+        ' through a FileStream, whose path Mono maps (MONO_IOMAP) where GDI+ would take it literally.
         Public Sub SaveImage(imageFileName As String, format As ChartImageFormat)
-            Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height)), g = Graphics.FromImage(bmp)
+            Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height)), g = Graphics.FromImage(bmp),
+                  file As New IO.FileStream(imageFileName, IO.FileMode.Create)
                 Build(g, bmp.Size).Draw(g)
-                bmp.Save(imageFileName, Imaging.ImageFormat.Png)
+                bmp.Save(file, Imaging.ImageFormat.Png)
             End Using
         End Sub
 
