@@ -169,79 +169,79 @@ Public Class frmHistory
         ' lists stay on screen.
         If My.Computer.FileSystem.DirectoryExists(myFolder) Then
             Try
-                picCandles.Image = Image.FromFile(myFolder & "\candles.png")
+                picCandles.Image = LoadChart(myFolder & "\candles.png")
 
             Catch ex As Exception
-                picCandles.Image = Image.FromFile(Application.StartupPath & "\images\charts\candlesnf.png")
+                picCandles.Image = LoadChart(Application.StartupPath & "\images\charts\candlesnf.png")
             End Try
             Try
-                picStoch.Image = Image.FromFile(myFolder & "\stoch.png")
+                picStoch.Image = LoadChart(myFolder & "\stoch.png")
 
             Catch ex As Exception
-                picStoch.Image = Image.FromFile(Application.StartupPath & "\images\charts\stochnf.png")
+                picStoch.Image = LoadChart(Application.StartupPath & "\images\charts\stochnf.png")
             End Try
             Try
-                picMACD.Image = Image.FromFile(myFolder & "\macd.png")
+                picMACD.Image = LoadChart(myFolder & "\macd.png")
 
             Catch ex As Exception
-                picMACD.Image = Image.FromFile(Application.StartupPath & "\images\charts\macdnf.png")
+                picMACD.Image = LoadChart(Application.StartupPath & "\images\charts\macdnf.png")
             End Try
             Try
-                picATR.Image = Image.FromFile(myFolder & "\atr.png")
+                picATR.Image = LoadChart(myFolder & "\atr.png")
 
             Catch ex As Exception
-                picATR.Image = Image.FromFile(Application.StartupPath & "\images\charts\atrnf.png")
+                picATR.Image = LoadChart(Application.StartupPath & "\images\charts\atrnf.png")
             End Try
             Try
-                picRSI.Image = Image.FromFile(myFolder & "\rsi.png")
+                picRSI.Image = LoadChart(myFolder & "\rsi.png")
 
             Catch ex As Exception
-                picRSI.Image = Image.FromFile(Application.StartupPath & "\images\charts\rsinf.png")
+                picRSI.Image = LoadChart(Application.StartupPath & "\images\charts\rsinf.png")
             End Try
 
             ' Each chart is paired with a .txt caption. If either file fails, the "nf" placeholder
             ' image and a fixed caption are used.
             Try
-                picCandles.Image = Image.FromFile(myFolder & "\candles.png")
+                picCandles.Image = LoadChart(myFolder & "\candles.png")
                 Dim PatternRead As String = My.Computer.FileSystem.ReadAllText(myFolder & "\candles.txt")
                 lblCandles.Text = PatternRead
             Catch ex As Exception
-                picCandles.Image = Image.FromFile(Application.StartupPath & "\images\charts\candlesnf.png")
+                picCandles.Image = LoadChart(Application.StartupPath & "\images\charts\candlesnf.png")
                 lblCandles.Text = "Candlstick Chart"
             End Try
             Try
-                picStoch.Image = Image.FromFile(myFolder & "\stoch.png")
+                picStoch.Image = LoadChart(myFolder & "\stoch.png")
                 Dim StochsRead As String = My.Computer.FileSystem.ReadAllText(myFolder & "\stoch.txt")
                 lblStoch.Text = StochsRead
             Catch ex As Exception
-                picStoch.Image = Image.FromFile(Application.StartupPath & "\images\charts\stochnf.png")
+                picStoch.Image = LoadChart(Application.StartupPath & "\images\charts\stochnf.png")
                 lblStoch.Text = "Stochastics"
             End Try
 
             Try
-                picMACD.Image = Image.FromFile(myFolder & "\macd.png")
+                picMACD.Image = LoadChart(myFolder & "\macd.png")
                 Dim MACDRead As String = My.Computer.FileSystem.ReadAllText(myFolder & "\macd.txt")
                 lblMACD.Text = MACDRead
             Catch ex As Exception
-                picMACD.Image = Image.FromFile(Application.StartupPath & "\images\charts\macdnf.png")
+                picMACD.Image = LoadChart(Application.StartupPath & "\images\charts\macdnf.png")
                 lblMACD.Text = "MACD"
             End Try
 
             Try
-                picATR.Image = Image.FromFile(myFolder & "\atr.png")
+                picATR.Image = LoadChart(myFolder & "\atr.png")
                 Dim ATRRead As String = My.Computer.FileSystem.ReadAllText(myFolder & "\atr.txt")
                 lblATR.Text = ATRRead
             Catch ex As Exception
-                picATR.Image = Image.FromFile(Application.StartupPath & "\images\charts\atrnf.png")
+                picATR.Image = LoadChart(Application.StartupPath & "\images\charts\atrnf.png")
                 lblATR.Text = "ATR"
             End Try
 
             Try
-                picRSI.Image = Image.FromFile(myFolder & "\rsi.png")
+                picRSI.Image = LoadChart(myFolder & "\rsi.png")
                 Dim RsiRead As String = My.Computer.FileSystem.ReadAllText(myFolder & "\rsi.txt")
                 lblRSI.Text = RsiRead
             Catch ex As Exception
-                picRSI.Image = Image.FromFile(Application.StartupPath & "\images\charts\rsinf.png")
+                picRSI.Image = LoadChart(Application.StartupPath & "\images\charts\rsinf.png")
                 lblRSI.text = "RSI"
             End Try
 
@@ -343,6 +343,14 @@ Public Class frmHistory
         End If
         Me.Text = "Recorded Indicators for: " & yySym & " on " & IO.Path.GetFileName(myFolder)
     End Sub
+
+    ''' <summary>
+    ''' Image.FromFile hands the path to GDI+ as it is, and Mono's GDI+ does not take "\" as a
+    ''' separator: the path is given with the platform's separator.
+    ''' </summary>
+    Private Function LoadChart(file As String) As Image
+        Return Image.FromFile(file.Replace("\", IO.Path.DirectorySeparatorChar))
+    End Function
 
     Private Sub txtPeriod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtPeriod.SelectedIndexChanged
         btnSwitch.Text = "View Closing Trade  >>"
