@@ -318,8 +318,9 @@ Public Class ctrlCandles
     End Sub
 
     Public Sub AddSupport(xpx As Integer, xval As Double)
-        ' Adds no button and leaves TimeSeriesI unchanged, so this line cannot be removed from the
-        ' indicator panel.
+        ' Adds no button, so this line cannot be removed from the indicator panel; it still counts
+        ' in TimeSeriesI, which numbers the overlay buttons by their series index.
+        TimeSeriesI = TimeSeriesI + 1
         Dim series1 As DataVisualization.Charting.Series = Chart1.Series.Add("Support - Resistance - " & xpx)
         With series1
             .Color = Color.Firebrick
