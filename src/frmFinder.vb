@@ -33,6 +33,7 @@ Public Class frmFinder
         ' At least 180 entries in lstCandles are required before any chart is built.
         If 180 > lstCandles.Count Then
             MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "Not enough historical data to create technical charts at this stage.", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MyBase.Show()
             Exit Sub
         End If
 
