@@ -429,7 +429,7 @@ Public Class frmFinder
             Dim recCtr As Integer = 0
             Dim stochCtr As Integer = 0
 
-            dgStocks.Rows.Clear()
+            Me.Invoke(Sub() dgStocks.Rows.Clear())
 
             Dim foundLst As New List(Of String)
             Dim ignorelist As New List(Of String)
@@ -451,8 +451,10 @@ Public Class frmFinder
                 If Owned.Contains(stk.xsym) Then
                 Else
                     foundCtr = foundCtr + 1
-                    Me.Text = "Scanned: " + foundCtr.ToString + " From: " + lstSearchStocks.Count.ToString + " - Found: " + recCtr.ToString
-                    lblAdding.Text = stk.xname
+                    Me.Invoke(Sub()
+                                  Me.Text = "Scanned: " + foundCtr.ToString + " From: " + lstSearchStocks.Count.ToString + " - Found: " + recCtr.ToString
+                                  lblAdding.Text = stk.xname
+                              End Sub)
 
                     ' Only the max close bound is applied here. Cached stocks already passed both
                     ' bounds when they were fetched. Comparing a number with the text box content
@@ -540,7 +542,7 @@ Public Class frmFinder
                                         Dim st As StockItem = lstStocks.Find(Function(x) x.xSymbol = stk.xsym)
                                         resStr = resStr + " - " + st.xIndustry
 
-                                        dgStocks.Rows.Add(New String() {stk.xsym, stk.xLastSale, st.xIndustry})
+                                        Me.Invoke(Sub() dgStocks.Rows.Add(New String() {stk.xsym, stk.xLastSale, st.xIndustry}))
 
                                         recCtr = recCtr + 1
                                     End If
