@@ -33,6 +33,7 @@ Public Class frmFinder
         ' At least 180 entries in lstCandles are required before any chart is built.
         If 180 > lstCandles.Count Then
             MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "Not enough historical data to create technical charts at this stage.", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MyBase.Show()
             Exit Sub
         End If
 
@@ -428,7 +429,7 @@ Public Class frmFinder
             Dim recCtr As Integer = 0
             Dim stochCtr As Integer = 0
 
-            dgStocks.Rows.Clear()
+            Me.Invoke(Sub() dgStocks.Rows.Clear())
 
             Dim foundLst As New List(Of String)
             Dim ignorelist As New List(Of String)
@@ -450,8 +451,10 @@ Public Class frmFinder
                 If Owned.Contains(stk.xsym) Then
                 Else
                     foundCtr = foundCtr + 1
-                    Me.Text = "Scanned: " + foundCtr.ToString + " From: " + lstSearchStocks.Count.ToString + " - Found: " + recCtr.ToString
-                    lblAdding.Text = stk.xname
+                    Me.Invoke(Sub()
+                                  Me.Text = "Scanned: " + foundCtr.ToString + " From: " + lstSearchStocks.Count.ToString + " - Found: " + recCtr.ToString
+                                  lblAdding.Text = stk.xname
+                              End Sub)
 
                     ' Only the max close bound is applied here. Cached stocks already passed both
                     ' bounds when they were fetched. Comparing a number with the text box content
@@ -539,7 +542,7 @@ Public Class frmFinder
                                         Dim st As StockItem = lstStocks.Find(Function(x) x.xSymbol = stk.xsym)
                                         resStr = resStr + " - " + st.xIndustry
 
-                                        dgStocks.Rows.Add(New String() {stk.xsym, stk.xLastSale, st.xIndustry})
+                                        Me.Invoke(Sub() dgStocks.Rows.Add(New String() {stk.xsym, stk.xLastSale, st.xIndustry}))
 
                                         recCtr = recCtr + 1
                                     End If
