@@ -167,6 +167,11 @@ Friend Module Harness
 
     ' Closes every window the test left open, the main window last.
     Private Sub CloseAll()
+        ' A fetch still running would reach for a main window again once this one is gone.
+        For Each main In Application.OpenForms.OfType(Of Form1)().ToList()
+            main.tmrFetchData.Stop()
+            WaitFor(Function() Not main.bwFetchData.IsBusy)
+        Next
         For Each f In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
             If f IsNot host Then f.Close()
         Next
