@@ -642,7 +642,7 @@ Module modYHData
         Dim tingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
         Dim fln As String = Application.StartupPath & "\stocks\quotes\" & strSym & ".csv"
         If My.Computer.FileSystem.FileExists(fln) Then
-            My.Computer.FileSystem.DeleteFile(fln)
+            My.Computer.FileSystem.DeleteFile(fln, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
         End If
         Using downloader As New WebClient()
