@@ -12,7 +12,7 @@ Public Class AnalysisRuleTests
                 Dim main = StartApp()
                 Dim byPrice = lstStocks.OrderBy(Function(s) s.xLastSale).ToList()
                 Dim cheapest = byPrice.First().xSymbol, dearest = byPrice.Last().xSymbol
-                Choose(main, Enumerable.Range(2, 4).First(Function(r) Watch(main)(r, 0).Text <> cheapest AndAlso Watch(main)(r, 0).Text <> dearest))
+                SelectStock(main, Enumerable.Range(2, 4).First(Function(r) Watch(main)(r, 0).Text <> cheapest AndAlso Watch(main)(r, 0).Text <> dearest))
                 Dim owned = currSym
                 ShowPortfolio(main)
                 Trade(main, True, 100, 10, "Yes")
@@ -108,7 +108,7 @@ Public Class AnalysisRuleTests
         Run(Sub()
                 Dim main = StartApp()
                 Settings.YearsBack = 0
-                Choose(main, 3)
+                SelectStock(main, 3)
                 Reply("OK")
                 main.btnCurrentIndicators.PerformClick()
                 Assert.Equal("Not enough historical data to create technical charts at this stage.", Seen.Last())
@@ -123,7 +123,7 @@ Public Class AnalysisRuleTests
                 Dim today = Date.Today.ToString("yyyy-MM-dd")
                 Dim folder = Path.Combine(AppPath, "images", "charts", "MSFT", today)
                 If Directory.Exists(folder) Then Directory.Delete(folder, True)
-                Choose(main, 3)
+                SelectStock(main, 3)
                 Reply("OK")
                 main.btnHistoricalIndicators.PerformClick()
                 Assert.Equal("No previous trades found", Seen.Last())

@@ -45,7 +45,7 @@ Public Class AnalysisTests
     Public Sub CurrentIndicators_ChartsScansOverlaysAndPngs()
         Run(Sub()
                 Dim main = StartApp()
-                Choose(main, 2)
+                SelectStock(main, 2)
                 Dim started = Date.Now.AddSeconds(-1)
                 main.btnCurrentIndicators.PerformClick()
                 Dim win = Form1.frmTechIndicators
@@ -97,7 +97,7 @@ Public Class AnalysisTests
                 Dim today = Date.Today.ToString("yyyy-MM-dd")
                 Dim folder = Path.Combine(AppPath, "images", "charts", "AAPL", today)
                 If Directory.Exists(folder) Then Directory.Delete(folder, True)
-                Choose(main, 2)
+                SelectStock(main, 2)
                 main.btnCurrentIndicators.PerformClick()
                 Dim recorded = LabelTexts(Form1.frmTechIndicators.fpanelPat)
                 ShowPortfolio(main)
@@ -124,7 +124,7 @@ Public Class AnalysisTests
     Public Sub WindowStrip_BringsToolWindowsBack()
         Run(Sub()
                 Dim main = StartApp()
-                Choose(main, 2)
+                SelectStock(main, 2)
                 Dim finder = OpenFinder(main)
                 Pump(500)
                 main.btnCurrentIndicators.PerformClick()
@@ -180,19 +180,6 @@ Friend Module AnalysisSteps
     End Sub
 
     ''' <summary>Waits until the price fetch that selecting a row starts has finished, as a user waits for the price.</summary>
-    Sub Settle(main As Form1)
-        WaitFor(Function() Not main.tmrFetchData.Enabled AndAlso Not main.bwFetchData.IsBusy AndAlso main.lblStat.Text = "")
-    End Sub
-
-    ''' <summary>
-    ''' Selects a watchlist row and waits for its fetch to end: unlike SelectStock it does not take
-    ''' the history left by an earlier test for this one, so no fetch is still running when the test ends.
-    ''' </summary>
-    Sub Choose(main As Form1, row As Integer)
-        Watch(main)(row, 0).Select()
-        Settle(main)
-    End Sub
-
     Function LabelTexts(panel As Control) As List(Of String)
         Return panel.Controls.OfType(Of Label)().Select(Function(l) l.Text).ToList()
     End Function

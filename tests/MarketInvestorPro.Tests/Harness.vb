@@ -158,11 +158,15 @@ Friend Module Harness
         Return main
     End Function
 
-    ''' <summary>Selects a watchlist row as a click would and waits for its data.</summary>
+    ''' <summary>Selects a watchlist row as a click would and waits until the fetch it starts has run.</summary>
     Sub SelectStock(main As Form1, row As Integer)
-        lstCandles = Nothing
         main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(row, 0).Select()
-        WaitFor(Function() lstCandles IsNot Nothing AndAlso lstCandles.Count > 0 AndAlso main.lblStat.Text = "" AndAlso Not main.bwFetchData.IsBusy)
+        Settle(main)
+    End Sub
+
+    ''' <summary>Waits until no price fetch is due or running.</summary>
+    Sub Settle(main As Form1)
+        WaitFor(Function() Not main.tmrFetchData.Enabled AndAlso Not main.bwFetchData.IsBusy AndAlso main.lblStat.Text = "")
     End Sub
 
     ' Closes every window the test left open, the main window last.

@@ -88,7 +88,7 @@ Public Class LiveRuleTests
     Public Sub QuotePage_PriceLabelPerMarketStateWithFallbacks()
         Run(Sub()
                 Dim main = StartApp()
-                SelectFetched(main, 2)
+                SelectStock(main, 2)
                 Dim pre = Obj(123.1, "123.10"), prePct = Obj(0.0051, "0.51%"), post = Obj(124, "124.00"), postPct = Obj(-0.0012, "-0.12%")
                 ' Page, market state, then the price line shown and its colour.
                 Dim cases = {(QuotePage(pre, prePct, post, postPct), "Pre", "Pre-Market Price: $123.10 (0.51%)", Color.Green),
@@ -117,7 +117,7 @@ Public Class LiveRuleTests
     Public Sub Prediction_DeclinedOpenPriceThenRunsAveragedAndConfidenceBanded()
         Run(Sub()
                 Dim main = StartApp()
-                SelectFetched(main, 2)
+                SelectStock(main, 2)
                 main.btnPredict.PerformClick()
                 Dim ml = Form1.frmml
                 Dim rowOpen = ml.txtOpen.Text
@@ -159,7 +159,7 @@ Public Class LiveRuleTests
     Public Sub Guards_OfflineMessages()
         Run(Sub()
                 Dim main = StartApp()
-                SelectFetched(main, 2)
+                SelectStock(main, 2)
                 Offline()
                 Try
                     Dim online = {main.btnTradingViewIn, main.btnOverSold, main.btnOverbought, main.btnMostVolatile, main.btnMostActive, main.btnTopLosers, main.btnTopGainers, main.btnFundamental}

@@ -14,7 +14,7 @@ Public Class LiveTests
         Run(Sub()
                 Dim main = StartApp()
                 Settings.simsrun = 1
-                SelectFetched(main, 2)
+                SelectStock(main, 2)
                 main.btnPredict.PerformClick()
                 Dim ml = Form1.frmml
                 Assert.Equal("Price Prediction: AAPL", ml.lblTitle.Text)
@@ -60,7 +60,7 @@ Public Class LiveTests
     Public Sub TradingViewIndicators_LoadsSixPanesForExchangeAndSymbol()
         Run(Sub()
                 Dim main = StartApp()
-                SelectFetched(main, 4)
+                SelectStock(main, 4)
                 main.btnTradingViewIn.PerformClick()
                 Dim tv = Form1.frmTDView
                 Assert.True(tv.Visible)
@@ -95,7 +95,7 @@ Public Class LiveTests
         Run(Sub()
                 Dim main = StartApp()
                 Settings.newsdate = Date.Today.AddDays(-30)
-                SelectFetched(main, 2)
+                SelectStock(main, 2)
                 main.btnFundamental.PerformClick()
                 Dim panels = main.SplitContainer1.Panel2.Controls.Cast(Of Control)().ToList()
                 Assert.False(main.SplitContainer1.Panel2Collapsed)
@@ -176,12 +176,4 @@ Friend Module LiveHelp
         Return TimeZoneInfo.ConvertTime(Date.Now, NewYork)
     End Function
 
-    ''' <summary>
-    ''' Selects a watchlist row and waits until the fetch it starts has run: SelectStock may return
-    ''' before the fetch timer ticks when an earlier test left candles behind.
-    ''' </summary>
-    Sub SelectFetched(main As Form1, row As Integer)
-        SelectStock(main, row)
-        WaitFor(Function() Not main.tmrFetchData.Enabled AndAlso Not main.bwFetchData.IsBusy AndAlso main.lblStat.Text = "")
-    End Sub
 End Module
