@@ -138,6 +138,9 @@ End Class
 Friend Module PortfolioSteps
     ''' <summary>Starts the program and waits for its first market-state check.</summary>
     Function Begin() As Form1
+        ' A fetch or market-state check still pending when the last test closed its window may
+        ' have made a new default Form1 since; StartApp must make its own.
+        Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
         ysMarketState = Nothing
         Dim main = StartApp()
         WaitFor(Function() ysMarketState IsNot Nothing)
