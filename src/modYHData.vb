@@ -642,9 +642,7 @@ Module modYHData
         Dim tingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
         Dim fln As String = Application.StartupPath & "\stocks\quotes\" & strSym & ".csv"
         If My.Computer.FileSystem.FileExists(fln) Then
-            ' The one-argument overload has the same defaults; Mono's overload with UIOption looks
-            ' for a directory of that name and throws.
-            My.Computer.FileSystem.DeleteFile(fln)
+            My.Computer.FileSystem.DeleteFile(fln, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
         End If
         Using downloader As New WebClient()

@@ -152,6 +152,9 @@ Friend Module Harness
         ' A licensed session has a licence client, which closing the window releases.
         xlic = If(licensed, New cumulusgate.services("", "", ""), Nothing)
         currSym = Nothing
+        ' A fetch or market-state check still pending when the last test closed its window may
+        ' have made a new default Form1 since; the test gets a fresh one.
+        Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
         Dim main As Form1 = Global.MarketInvestorPro.My.MyProject.Forms.Form1
         main.Show()
         WaitFor(Function() main.Text.Contains(If(licensed, "|   " & licensedat, "Not Licensed")) AndAlso main.tmrFetchData.Enabled = licensed)

@@ -138,9 +138,6 @@ End Class
 Friend Module PortfolioSteps
     ''' <summary>Starts the program and waits for its first market-state check.</summary>
     Function Begin() As Form1
-        ' A fetch or market-state check still pending when the last test closed its window may
-        ' have made a new default Form1 since; StartApp must make its own.
-        Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
         ysMarketState = Nothing
         Dim main = StartApp()
         WaitFor(Function() ysMarketState IsNot Nothing)
@@ -160,9 +157,8 @@ Friend Module PortfolioSteps
 
     ' Picks a stock from the Select drop-down and waits for its data.
     Sub Choose(main As Form1, symbol As String)
-        lstCandles = Nothing
         main.btnSelectedStock.DropDownItems.Cast(Of RibbonButton)().First(Function(b) b.Text = symbol).PerformClick()
-        WaitFor(Function() lstCandles IsNot Nothing AndAlso lstCandles.Count > 0 AndAlso main.lblStat.Text = "" AndAlso Not main.bwFetchData.IsBusy)
+        Settle(main)
     End Sub
 
     Sub PickTrade(main As Form1, row As Integer)
