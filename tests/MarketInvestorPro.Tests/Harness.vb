@@ -212,8 +212,14 @@ Friend Module Steps
 
     ''' <summary>Records a trade of the selected stock through the trade ticket.</summary>
     Sub Trade(main As Form1, buy As Boolean, price As Double, qty As Integer, ParamArray confirm() As String)
+        TradeOn(main, Date.Today, buy, price, qty, confirm)
+    End Sub
+
+    ''' <summary>Records a trade of the selected stock dated on the given day.</summary>
+    Sub TradeOn(main As Form1, day As Date, buy As Boolean, price As Double, qty As Integer, ParamArray confirm() As String)
         Reply(Sub(f)
                   Dim ticket = CType(f, frmTrade)
+                  ticket.dtTrade.Value = day
                   ticket.rbBuy.Checked = buy
                   ticket.rbSell.Checked = Not buy
                   ticket.txtPrice.Value = CDec(price)

@@ -221,24 +221,6 @@ End Class
 
 ''' <summary>Steps of the portfolio rule tests.</summary>
 Friend Module PortfolioRuleSteps
-    ''' <summary>Records a trade of the selected stock dated on the given day.</summary>
-    Sub TradeOn(main As Form1, day As Date, buy As Boolean, price As Double, qty As Integer, ParamArray confirm() As String)
-        Reply(Sub(f)
-                  Dim ticket = CType(f, frmTrade)
-                  ticket.dtTrade.Value = day
-                  ticket.rbBuy.Checked = buy
-                  ticket.rbSell.Checked = Not buy
-                  ticket.txtPrice.Value = CDec(price)
-                  ticket.txtQTY.Value = qty
-                  Click(ticket.btnOK)
-              End Sub)
-        For Each answer In confirm
-            Reply(answer)
-        Next
-        main.btnNewStock.PerformClick()
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>A trade row as a user types it into the portfolio sheet (date, symbol, quantity, cost, note).</summary>
     Sub Hold(main As Form1, row As Integer, symbol As String, qty As Integer, cost As Double, Optional day As String = Nothing, Optional note As String = "Manual Trade")
         Dim cells = Book(main)
