@@ -123,6 +123,8 @@ Public Class LiveTests
                 titles = NewsTitles(coNews.pnlNews)
                 Assert.InRange(titles.Count, 1, 5)
                 Assert.All(titles, Sub(t) Assert.InRange(Date.Parse(Regex.Match(t, "\(([^)]+)\)$").Groups(1).Value), from.AddDays(-1), Date.Today.AddDays(-1)))
+                ' Closing the panels drops the news controls without stopping them, so they are paused first.
+                Click(coNews.btnRenew)
 
                 main.btnFundamental.PerformClick()
                 Assert.True(main.SplitContainer1.Panel2Collapsed)
