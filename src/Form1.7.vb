@@ -22,7 +22,11 @@ Partial Public Class Form1
             'MARKET INFORMATION/DATA
             lstCtrlHeights = New List(Of Integer)
             ' The panels are rebuilt on every check, so Panel2 and the height list start empty.
+            ' Mono lays Panel2 out after each removal, which resizes the remaining panels while the
+            ' height list is empty; the layout waits until all are gone.
+            SplitContainer1.Panel2.SuspendLayout()
             SplitContainer1.Panel2.Controls.Clear()
+            SplitContainer1.Panel2.ResumeLayout()
             panelTicker = New ExpandCollapsePanel
             panelCoNews = New ExpandCollapsePanel
             panelGenNews = New ExpandCollapsePanel

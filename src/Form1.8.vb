@@ -358,46 +358,30 @@ Partial Public Class Form1
         Next
         wbBell.ReleaseLock()
 
+        ' The next time a session time comes round: today while it is still ahead, otherwise the
+        ' next day that is neither a Saturday, a Sunday nor in the holiday list.
+        Dim NextBell = Function(hh As Integer, mm As Integer) As DateTime
+                           Dim bell As DateTime = dEST.Date.AddHours(hh).AddMinutes(mm)
+                           While bell <= dEST OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse lstHolidays.Contains(bell.Date)
+                               bell = bell.AddDays(1)
+                           End While
+                           Return bell
+                       End Function
+
         ' The weekend test uses the day of the local clock, not of dEST.
         Dim day As String = currentDateTime.DayOfWeek.ToString()
 
         Dim boolIsWeekday As Boolean = False
-        Dim boolIsHoliday As Boolean = False
-        Dim secondsDiffToNextMarket As Integer = 0
-        Dim iHolidayCount As Integer = 1
+        Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM)
+        Dim CurrPreETA As DateTime = NextBell(OPEN_HH, OPEN_MM)
+        Dim currOpen As DateTime = NextBell(OPEN_HH2, OPEN_MM2)
+        Dim CurrOpenETA As DateTime = NextBell(CLOSE_HH, CLOSE_MM)
+        Dim currPost As DateTime = NextBell(POST_HH, POST_MM)
+        Dim CurrPostETA As DateTime = NextBell(POST_HH2, POST_MM2)
         If day = "Saturday" Or day = "Sunday" Then
             strState = "CLOSED"
             ' Set True on weekends so the weekday branch below is skipped.
             boolIsWeekday = True
-            Dim monday As DateTime = GetNextWeekday(New DateTime(dEST.Year, dEST.Month, dEST.Day), DayOfWeek.Monday)
-            ' Monday here is midnight, so these parts add up to the whole seconds left. For
-            ' example, Saturday 10:00:00 gives 1 D 14 H, which is 136800 s.
-            Dim daysLeft As Integer = monday.Subtract(dEST).Days
-            Dim hoursLeft As Integer = monday.Subtract(dEST).Hours
-            Dim minutesLeft As Integer = monday.Subtract(dEST).Minutes
-            Dim secondsLeft As Integer = monday.Subtract(dEST).Seconds
-            secondsDiffToNextMarket = daysLeft * 24 * 60 * 60 + hoursLeft * 60 * 60 + minutesLeft * 60 + secondsLeft
-            Dim dtTmp As DateTime = New DateTime(monday.Year, monday.Month, monday.Day)
-            ' This is a single pass in list order. Each match moves dtTmp forward one day, so
-            ' back-to-back holidays are all skipped only if they are stored in ascending order.
-            For Each aHolidayCheck As DateTime In lstHolidays
-                If aHolidayCheck = dtTmp Then
-                    secondsDiffToNextMarket = secondsDiffToNextMarket + 86400 'add back a day
-                    dtTmp = dtTmp.AddDays(1) 'add back a day
-                    boolIsHoliday = True
-                    iHolidayCount = iHolidayCount + 1
-                End If
-            Next
-            Dim dtTmp1 As DateTime = New DateTime(dEST.Year, dEST.Month, dEST.Day, dEST.Hour, dEST.Minute, dEST.Second)
-            Dim endOfDayTime As DateTime = New DateTime(dEST.Year, dEST.Month, dEST.Day).AddDays(1)
-            Dim timToEndDay As TimeSpan = endOfDayTime.Subtract(dtTmp1)
-            secondsDiffToNextMarket = secondsDiffToNextMarket + timToEndDay.TotalSeconds
-            Dim currPre As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(PRE_HH).AddMinutes(PRE_MM)
-            Dim CurrPreETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(OPEN_HH).AddMinutes(OPEN_MM)
-            Dim currOpen As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(OPEN_HH2).AddMinutes(OPEN_MM2)
-            Dim CurrOpenETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(CLOSE_HH).AddMinutes(CLOSE_MM)
-            Dim currPost As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(POST_HH).AddMinutes(POST_MM)
-            Dim CurrPostETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket).AddHours(POST_HH2).AddMinutes(POST_MM2)
             Dim currOpenSpan As TimeSpan = currPre.Subtract(dEST)
             Dim currPreSpan As TimeSpan = currOpen.Subtract(dEST)
             Dim currPostSpan As TimeSpan = currPost.Subtract(dEST)
@@ -410,38 +394,6 @@ Partial Public Class Form1
         End If
 
         If boolIsWeekday = False Then
-            Dim dDateOnly As New DateTime(dEST.Year, dEST.Month, dEST.Day)
-            ' Same single ascending pass as the weekend case; each matched day adds 86400 s.
-            For Each aHolidayCheck As DateTime In lstHolidays
-                If aHolidayCheck = dDateOnly Then
-                    secondsDiffToNextMarket = secondsDiffToNextMarket + 86400 'add a day
-                    dDateOnly = dDateOnly.AddDays(1) 'add a day
-                    boolIsHoliday = True
-                    strState = "CLOSED"
-                    iHolidayCount = iHolidayCount + 1
-                End If
-            Next
-            Dim dtTmp1 As DateTime = New DateTime(dEST.Year, dEST.Month, dEST.Day, dEST.Hour, dEST.Minute, dEST.Second)
-            Dim endOfDayTime As DateTime = New DateTime(dEST.Year, dEST.Month, dEST.Day).AddDays(1)
-            Dim timToEndDay As TimeSpan = endOfDayTime.Subtract(dtTmp1)
-            secondsDiffToNextMarket = secondsDiffToNextMarket + timToEndDay.TotalSeconds
-            ' In this branch, dEST plus secondsDiffToNextMarket always lands on the midnight after
-            ' today, plus one day per matched holiday. The bell times are then added as offsets
-            ' from that midnight. For example, Wednesday 15:30:00 with no holiday adds 30600 s to
-            ' reach Thursday 00:00, and a 4:00 premarket start gives Thursday 04:00.
-            Dim currPre As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(PRE_HH).AddMinutes(PRE_MM)
-            Dim CurrPreETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(OPEN_HH).AddMinutes(OPEN_MM)
-            Dim currOpen As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(OPEN_HH2).AddMinutes(OPEN_MM2)
-            Dim CurrOpenETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(CLOSE_HH).AddMinutes(CLOSE_MM)
-            Dim currPost As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(POST_HH).AddMinutes(POST_MM)
-            Dim CurrPostETA As DateTime = dEST.AddSeconds(secondsDiffToNextMarket) _
-               .AddHours(POST_HH2).AddMinutes(POST_MM2)
-
             'now set the markets active state
             Dim nHour As Integer = dEST.Hour
             Dim nMinute As Integer = dEST.Minute

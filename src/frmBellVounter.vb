@@ -87,83 +87,30 @@ Public Class frmBellVounter
         Next
         wbBell.ReleaseLock()
 
+        ' The next time a session time comes round: today while it is still ahead, otherwise the
+        ' next day that is neither a Saturday, a Sunday nor in the holiday list.
+        Dim NextBell = Function(hh As Integer, mm As Integer) As DateTime
+                           Dim bell As DateTime = [cdate].Date.AddHours(hh).AddMinutes(mm)
+                           While bell <= [cdate] OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse xList.Contains(bell.Date)
+                               bell = bell.AddDays(1)
+                           End While
+                           Return bell
+                       End Function
+
 
         ' Weekend is decided from the local clock's day of week.
         Dim dateString2 As String = DateTimeLocal.DayOfWeek.ToString()
         Dim weekend As Boolean = False
         Dim EOT As DateTime
-        Dim holiday As Boolean = False
-        Dim daysB As Integer = 0
-        Dim numDays As Integer = 1
+        Dim PreStartTime As DateTime = NextBell(preStart, preStartMin)
+        Dim PreCloseTime As DateTime = NextBell(preStartEnd, preStartEndMin)
+        Dim MarketOpenTime As DateTime = NextBell(marketStart, marketStartMin)
+        Dim PostOpenTime As DateTime = NextBell(marketEnd, marketEndMin)
+        Dim PostCloseTime As DateTime = NextBell(closeStart, closeStartMin)
+        EOT = NextBell(closeEnd, closeEndMin)
         If dateString2 = "Saturday" Or dateString2 = "Sunday" Then
             EMCA = "CLOSED"
             weekend = True
-            ' nextWeekdate is Monday at 00:00. Because the weekday loop lands only on Monday, the
-            ' days passed here are always Saturday or Sunday.
-            Dim nextWeekdate As DateTime = GetNextWeekday(New DateTime([cdate].Year, [cdate].Month, [cdate].Day), DayOfWeek.Monday)
-            Dim days As Integer = nextWeekdate.Subtract([cdate]).Days
-            Dim hours As Integer = nextWeekdate.Subtract([cdate]).Hours
-            Dim minutes As Integer = nextWeekdate.Subtract([cdate]).Minutes
-            Dim seconds As Integer = nextWeekdate.Subtract([cdate]).Seconds
-            ' Total seconds from now until Monday 00:00, rebuilt from the span's parts.
-            daysB = (days * 24 * 60 * 60) + (hours * 60 * 60) + (minutes * 60) + seconds
-            Dim yyy As New DateTime(nextWeekdate.Year, nextWeekdate.Month, nextWeekdate.Day)
-            ' A holiday only extends the span if it equals the current target date. Consecutive
-            ' holidays are therefore counted only when they are listed in ascending order.
-            For Each xDate As DateTime In xList
-                If Date.Compare(xDate, yyy) = 0 Then
-                    daysB = daysB + 86400
-                    yyy = yyy.AddDays(1)
-                    holiday = True
-                    numDays = numDays + 1
-                End If
-            Next
-            Dim lastdayBalance As New DateTime([cdate].Year, [cdate].Month, [cdate].Day, [cdate].Hour, [cdate].Minute, [cdate].Second)
-            Dim nextdaysBalance As DateTime = New DateTime([cdate].Year, [cdate].Month, [cdate].Day, 0, 0, 0).AddDays(1)
-
-
-            Dim subTResDay As TimeSpan = nextdaysBalance.Subtract(lastdayBalance)
-
-            ' Adds the seconds left until the next midnight. Example: at 15:30:00, 30600 s is
-            ' added, and cdate plus 30600 s is 00:00 of the following day.
-            daysB = CInt(daysB + subTResDay.TotalSeconds)
-
-            Dim CFromArray As DateTime
-            CFromArray = [cdate].AddSeconds(daysB)
-            ' Each session time is the base date plus the configured hours and minutes. Example:
-            ' "9:30" adds 32400 s and then 1800 s.
-            CFromArray = CFromArray.AddSeconds(preStart * 60 * 60)
-            Dim PreStartTime As DateTime = CFromArray.AddSeconds(preStartMin * 60)
-
-            'Market Open Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(preStartEnd * 60 * 60)
-            Dim PreCloseTime As DateTime = CFromArray.AddSeconds(preStartEndMin * 60)
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(marketStart * 60 * 60)
-            Dim MarketOpenTime As DateTime = CFromArray.AddSeconds(marketStartMin * 60)
-
-            'Market Close Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(marketEnd * 60 * 60)
-            Dim PostOpenTime As DateTime = CFromArray.AddSeconds(marketEndMin * 60)
-
-
-            'Pre Bell Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(closeStart * 60 * 60)
-            Dim PostCloseTime As DateTime = CFromArray.AddSeconds(closeStartMin * 60)
-
-            'Post Bell Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(closeEnd * 60 * 60)
-            EOT = CFromArray.AddSeconds(closeEndMin * 60)
-
 
             ' Countdowns are the configured times minus the current Eastern time.
             Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])
@@ -180,61 +127,6 @@ Public Class frmBellVounter
 
 
         Else
-
-            Dim tDate As New DateTime([cdate].Year, [cdate].Month, [cdate].Day)
-
-            ' Each holiday that matches the current target date adds 86400 s and moves the target
-            ' on by one day.
-            For Each xDate As DateTime In xList
-                If Date.Compare(xDate, tDate) = 0 Then
-                    daysB = daysB + 86400
-                    tDate = tDate.AddDays(1)
-                    holiday = True
-                    EMCA = "CLOSED"
-                    numDays = numDays + 1
-                End If
-            Next
-            Dim lastdayBalance As New DateTime([cdate].Year, [cdate].Month, [cdate].Day, [cdate].Hour, [cdate].Minute, [cdate].Second)
-            Dim nextdaysBalance As DateTime = New DateTime([cdate].Year, [cdate].Month, [cdate].Day, 0, 0, 0).AddDays(1)
-            Dim subTResDay As TimeSpan = nextdaysBalance.Subtract(lastdayBalance)
-
-            ' Here daysB becomes 86400 s per holiday plus the seconds to the next midnight, so the
-            ' countdowns aim at the next day's sessions.
-            daysB = CInt(daysB + subTResDay.TotalSeconds)
-
-            Dim CFromArray As DateTime
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(preStart * 60 * 60)
-            Dim PreStartTime As DateTime = CFromArray.AddSeconds(preStartMin * 60)
-
-            'Market Open Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(preStartEnd * 60 * 60)
-            Dim PreCloseTime As DateTime = CFromArray.AddSeconds(preStartEndMin * 60)
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(marketStart * 60 * 60)
-            Dim MarketOpenTime As DateTime = CFromArray.AddSeconds(marketStartMin * 60)
-
-            'Market Close Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(marketEnd * 60 * 60)
-            Dim PostOpenTime As DateTime = CFromArray.AddSeconds(marketEndMin * 60)
-
-
-            'Pre Bell Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(closeStart * 60 * 60)
-            Dim PostCloseTime As DateTime = CFromArray.AddSeconds(closeStartMin * 60)
-
-            'Post Bell Time
-
-            CFromArray = [cdate].AddSeconds(daysB)
-            CFromArray = CFromArray.AddSeconds(closeEnd * 60 * 60)
-            EOT = CFromArray.AddSeconds(closeEndMin * 60)
 
             'Determine Status
 

@@ -58,7 +58,7 @@ Partial Class frmCash
         '
         Me.rbWithdraw.Location = New System.Drawing.Point(110, 110)
         Me.rbWithdraw.Name = "rbWithdraw"
-        Me.rbWithdraw.Size = New System.Drawing.Size(90, 24)
+        Me.rbWithdraw.Size = New System.Drawing.Size(120, 24)
         Me.rbWithdraw.Text = "Withdraw"
         '
         'btnOK
@@ -77,7 +77,7 @@ Partial Class frmCash
         '
         'frmCash
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(10.0!, 20.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(297, 190)

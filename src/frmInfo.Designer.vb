@@ -46,23 +46,23 @@ Partial Class frmInfo
         '
         Me.lblInfo.Location = New System.Drawing.Point(15, 140)
         Me.lblInfo.Name = "lblInfo"
-        Me.lblInfo.Size = New System.Drawing.Size(370, 80)
+        Me.lblInfo.Size = New System.Drawing.Size(370, 110)
         Me.lblInfo.Text = "Keeps a stock watchlist and a trade portfolio, fetches quotes and price history, draws" & _
     " technical indicators, scans for stocks and predicts prices. Trade data comes from online services."
         '
         'btnOK
         '
-        Me.btnOK.Location = New System.Drawing.Point(305, 230)
+        Me.btnOK.Location = New System.Drawing.Point(305, 260)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(80, 30)
         Me.btnOK.Text = "OK"
         '
         'frmInfo
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(10.0!, 20.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(400, 275)
+        Me.ClientSize = New System.Drawing.Size(400, 305)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.lblInfo)
         Me.Controls.Add(Me.lblVersion)

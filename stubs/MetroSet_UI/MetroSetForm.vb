@@ -15,7 +15,10 @@ Namespace MetroSet_UI.Forms
         Private Const HeaderHeight As Integer = 70
         Private grip As Point?
 
+        ' The callers' designers record AutoScaleDimensions of 10 x 20 for the form's font; this
+        ' font measures 10 x 20 here, so their forms keep their designed sizes.
         Public Sub New()
+            Font = New Font("Microsoft Sans Serif", 12.25F)
             FormBorderStyle = FormBorderStyle.None
             Padding = New Padding(12, HeaderHeight, 12, 12)
             SetStyle(ControlStyles.ResizeRedraw, True)

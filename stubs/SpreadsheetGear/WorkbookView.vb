@@ -24,6 +24,7 @@ Namespace SpreadsheetGear.Windows.Forms
             Controls.Add(tabs)
             AddHandler grid.CellValueNeeded, AddressOf GridCellValueNeeded
             AddHandler grid.CellFormatting, AddressOf GridCellFormatting
+            AddHandler grid.CellPainting, AddressOf GridCellPainting
             AddHandler grid.CellBeginEdit, AddressOf GridCellBeginEdit
             AddHandler grid.CellValuePushed, AddressOf GridCellValuePushed
             AddHandler grid.CurrentCellChanged, AddressOf GridCurrentCellChanged
@@ -119,7 +120,10 @@ Namespace SpreadsheetGear.Windows.Forms
                     Next
                     grid.RowCount = rows + 30
                     Dim active = sheet.XL.ActiveCell
-                    If active IsNot Nothing AndAlso active.Address.RowNumber <= grid.RowCount AndAlso active.Address.ColumnNumber <= grid.ColumnCount Then
+                    ' Mono's grid throws when it moves the current cell while it is too short to show
+                    ' a whole row (the main window's small bell view, once Settings has moved the
+                    ' active cell of the workbook they share).
+                    If active IsNot Nothing AndAlso grid.DisplayedRowCount(False) > 0 AndAlso active.Address.RowNumber <= grid.RowCount AndAlso active.Address.ColumnNumber <= grid.ColumnCount Then
                         grid.CurrentCell = grid(active.Address.ColumnNumber - 1, active.Address.RowNumber - 1)
                     End If
                 Else
@@ -154,6 +158,16 @@ Namespace SpreadsheetGear.Windows.Forms
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.RowIndex >= texts.GetLength(0) OrElse e.ColumnIndex >= texts.GetLength(1) Then Return
             If Not fores(e.RowIndex, e.ColumnIndex).IsEmpty Then e.CellStyle.ForeColor = fores(e.RowIndex, e.ColumnIndex)
             If Not fills(e.RowIndex, e.ColumnIndex).IsEmpty Then e.CellStyle.BackColor = fills(e.RowIndex, e.ColumnIndex)
+        End Sub
+
+        ' Cell text is drawn as it is: the grid's own drawing takes "&" as a mnemonic prefix.
+        Private Sub GridCellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+            Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+            TextRenderer.DrawText(e.Graphics, CStr(e.FormattedValue), e.CellStyle.Font, New Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 2, e.CellBounds.Height - 2),
+                                  If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), TextFormatFlags.NoPrefix Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.TextBoxControl)
+            e.Handled = True
         End Sub
 
         ' A protected sheet takes no edits.

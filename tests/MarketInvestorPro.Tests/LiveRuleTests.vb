@@ -18,15 +18,19 @@ Public Class LiveRuleTests
                 ' A case must not run across midnight in New York.
                 WaitFor(Function() EasternNow().TimeOfDay.TotalSeconds < 86370)
                 Dim m = CInt(Math.Floor(EasternNow().TimeOfDay.TotalMinutes))
+                Dim at = Function(minutes As Integer) (minutes + 1440) Mod 1440
                 Dim atNow = (Math.Max(0, m - 2), Math.Min(1439, m + 2))
-                Dim f1 = ((m + 600) Mod 1440, (m + 600) Mod 1440), f2 = ((m + 700) Mod 1440, (m + 700) Mod 1440), f3 = ((m + 800) Mod 1440, (m + 800) Mod 1440)
-                ' Sessions (pre, market, post), a holiday today or not, then the title, the session
-                ' start counted down to (minutes after the next midnight) and the bell window's state.
-                Dim cases = {(atNow, f2, f3, False, "Market ETA:", f2.Item1, "PRE"),
-                             (f1, atNow, f3, False, "Post-Market ETA:", f3.Item1, "OPEN"),
-                             (f1, f2, atNow, False, "Pre-Market ETA:", f1.Item1, "POST"),
-                             (f1, f2, f3, False, "Pre-Market ETA:", f1.Item1, "CLOSED"),
-                             (f1, f2, f3, True, "Pre-Market ETA:", f1.Item1 + 1440, "CLOSED")}
+                Dim later = Function(minutes As Integer) (at(m + minutes), at(m + minutes + 60))
+                Dim today = EasternNow().Date
+                ' Sessions (pre, market, post), the holiday, then the title, the session start
+                ' counted down to and the bell window's state: market open 59 minutes before the
+                ' post-market, pre-market 44 minutes before the open, closed 39 minutes before the
+                ' pre-market, and post-market with tomorrow or today a holiday.
+                Dim cases = {(later(500), atNow, later(59), Date.MinValue, "Post-Market ETA:", at(m + 59), "OPEN"),
+                             (atNow, later(44), later(300), Date.MinValue, "Market ETA:", at(m + 44), "PRE"),
+                             (later(39), later(300), later(500), Date.MinValue, "Pre-Market ETA:", at(m + 39), "CLOSED"),
+                             (later(-100), later(300), atNow, today.AddDays(1), "Pre-Market ETA:", at(m - 100), "POST"),
+                             (later(-100), later(300), atNow, today, "Pre-Market ETA:", at(m - 100), "POST")}
                 Dim countDown = Sub(day As DayOfWeek)
                                     main.lblCountDownTitle.Text = ""
                                     main.lblCountDown.Text = ""
@@ -38,22 +42,30 @@ Public Class LiveRuleTests
                                 End Sub
                 For Each c In cases
                     For Each view In {main.wbBell, bell.wbBell}
-                        SetSessions(view, c.Item1, c.Item2, c.Item3, If(c.Item4, EasternNow().ToString("M/d/yyyy"), "1/1/2001"))
+                        SetSessions(view, c.Item1, c.Item2, c.Item3, c.Item4.ToString("M/d/yyyy"))
                     Next
                     countDown(DayOfWeek.Wednesday)
-                    Dim est = Date.Parse(main.lblCurrESTTime.Text)
-                    Dim span = est.Date.AddDays(1).AddMinutes(c.Item6) - est
+                    Dim span = Until(Date.Parse(main.lblCurrESTTime.Text), c.Item6, c.Item4)
                     Assert.Equal(c.Item5, main.lblCountDownTitle.Text)
                     Assert.Equal(span.Days & " D - " & span.Hours & " H : " & span.Minutes & " M : " & span.Seconds & " S", main.lblCountDown.Text)
                     Assert.Equal(c.Item7, bell.lblMarketStatus.Text)
                 Next
+                ' The bell window counts to the same times: the post-market of the first case.
+                For Each view In {main.wbBell, bell.wbBell}
+                    SetSessions(view, later(500), atNow, later(59), "1/1/2001")
+                Next
+                countDown(DayOfWeek.Wednesday)
+                Dim post = Until(Date.Parse(bell.lblCurrESTTime.Text), at(m + 59), Date.MinValue)
+                Assert.Equal(post.Days & " Days - " & post.Hours & " Hours : " & post.Minutes & " Minutes : " & post.Seconds & " Seconds", bell.lblPostCountDown.Text)
 
                 ' On a weekend the market is closed whatever the time.
                 For Each view In {main.wbBell, bell.wbBell}
-                    SetSessions(view, f1, atNow, f3, "1/1/2001")
+                    SetSessions(view, later(-100), atNow, later(300), "1/1/2001")
                 Next
                 countDown(DayOfWeek.Saturday)
+                Dim pre = Until(Date.Parse(main.lblCurrESTTime.Text), at(m - 100), Date.MinValue)
                 Assert.Equal("Pre-Market ETA:", main.lblCountDownTitle.Text)
+                Assert.Equal(pre.Days & " D - " & pre.Hours & " H : " & pre.Minutes & " M : " & pre.Seconds & " S", main.lblCountDown.Text)
                 Assert.Equal("CLOSED", bell.lblMarketStatus.Text)
                 Dim saturday = New Date(2026, 1, 3, 10, 0, 0)
                 Assert.Equal(saturday.AddDays(2), Form1.GetNextWeekday(saturday, DayOfWeek.Monday))
@@ -61,6 +73,18 @@ Public Class LiveRuleTests
                 Assert.Equal(saturday.AddDays(2), Form1.GetNextWeekday(saturday.AddDays(2), DayOfWeek.Monday))
             End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The time from est to the next time the session minute comes round on a day that is neither
+    ''' a Saturday, a Sunday nor the holiday: today while it is still ahead.
+    ''' </summary>
+    Private Shared Function Until(est As Date, minute As Integer, holiday As Date) As TimeSpan
+        Dim bell = est.Date.AddMinutes(minute)
+        Do While bell <= est OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse bell.Date = holiday
+            bell = bell.AddDays(1)
+        Loop
+        Return bell - est
+    End Function
 
     <Fact>
     Public Sub MarketStatus_MapsYahooStatesToButtonAndQuoteState()

@@ -64,6 +64,8 @@ Public Class LiveTests
                 main.btnTradingViewIn.PerformClick()
                 Dim tv = Form1.frmTDView
                 Assert.True(tv.Visible)
+                ' The window keeps the size it was designed at.
+                Assert.Equal(New Drawing.Size(1053, 574), tv.ClientSize)
                 For Each pane In {tv.pnlCandles, tv.pnlAnalysis, tv.pnlcompanyprofile, tv.pnlfundamentalinfo, tv.pnlsymbolinfo}
                     Dim page = Uri.UnescapeDataString(CType(pane.Controls(0), ChromiumWebBrowser).Address)
                     Assert.Contains("""NYSE:IBM""", page)
@@ -129,6 +131,16 @@ Public Class LiveTests
                 main.btnFundamental.PerformClick()
                 Assert.True(main.SplitContainer1.Panel2Collapsed)
                 Assert.False(boolNews)
+
+                ' Turned on again, the panels are built anew for the stock selected meanwhile.
+                SelectStock(main, 3)
+                main.btnFundamental.PerformClick()
+                panels = main.SplitContainer1.Panel2.Controls.Cast(Of Control)().ToList()
+                Assert.Equal("Live News - MSFT", panels(1).Text)
+                coNews = panels(1).Controls.OfType(Of ctrlNews)().Single()
+                Assert.All(NewsTitles(coNews.pnlNews), Sub(t) Assert.StartsWith("MSFT closes", t))
+                Click(coNews.btnRenew)
+                main.btnFundamental.PerformClick()
             End Sub)
     End Sub
 

@@ -84,6 +84,9 @@ Public Class PortfolioTests
                           dlg.txtDaysNr.Text = "90"
                           dlg.txtHiWarn.Text = "10"
                           dlg.wbBell.ActiveWorkbook.Worksheets("US").Cells(21, 0).Value = "7/5/2027"
+                          ' A time typed into the grid moves the active cell of the shared workbook.
+                          dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Select()
+                          dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Value = "9:35"
                           Click(dlg.btnCashout)
                           Click(dlg.btnOK)
                       End Sub)
@@ -93,6 +96,7 @@ Public Class PortfolioTests
                           Click(cash.btnOK)
                       End Sub)
                 main.btnAnalysisSettings.PerformClick()
+                Pump(500)
                 Assert.Equal({90.0, 10.0, 10250.0}, {CDbl(Settings.Days), Settings.HiWarn, Settings.CashVal})
                 Assert.Equal("10250", Book(main)(0, 13).Text)
                 Dim saved = SpreadsheetGear.Factory.GetWorkbook(Path.Combine(AppPath, "data", "mtime.xlsx"))
