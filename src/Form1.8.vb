@@ -293,6 +293,17 @@ Partial Public Class Form1
         Return start.AddDays(daysToAdd)
     End Function
     ''' <summary>
+    ''' The next time hh:mm comes round after the given time: today while it is still ahead,
+    ''' otherwise the next day that is neither a Saturday, a Sunday nor in the holiday list.
+    ''' </summary>
+    Public Shared Function NextBell(hh As Integer, mm As Integer, after As DateTime, holidays As List(Of DateTime)) As DateTime
+        Dim bell As DateTime = after.Date.AddHours(hh).AddMinutes(mm)
+        While bell <= after OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse holidays.Contains(bell.Date)
+            bell = bell.AddDays(1)
+        End While
+        Return bell
+    End Function
+    ''' <summary>
     ''' countdown to next market state (PRE, OPEN, POST, CLOSED)
     ''' </summary>
     Public Sub DoTime() 'handle to bell booksheet
@@ -358,26 +369,16 @@ Partial Public Class Form1
         Next
         wbBell.ReleaseLock()
 
-        ' The next time a session time comes round: today while it is still ahead, otherwise the
-        ' next day that is neither a Saturday, a Sunday nor in the holiday list.
-        Dim NextBell = Function(hh As Integer, mm As Integer) As DateTime
-                           Dim bell As DateTime = dEST.Date.AddHours(hh).AddMinutes(mm)
-                           While bell <= dEST OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse lstHolidays.Contains(bell.Date)
-                               bell = bell.AddDays(1)
-                           End While
-                           Return bell
-                       End Function
-
         ' The weekend test uses the day of the local clock, not of dEST.
         Dim day As String = currentDateTime.DayOfWeek.ToString()
 
         Dim boolIsWeekday As Boolean = False
-        Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM)
-        Dim CurrPreETA As DateTime = NextBell(OPEN_HH, OPEN_MM)
-        Dim currOpen As DateTime = NextBell(OPEN_HH2, OPEN_MM2)
-        Dim CurrOpenETA As DateTime = NextBell(CLOSE_HH, CLOSE_MM)
-        Dim currPost As DateTime = NextBell(POST_HH, POST_MM)
-        Dim CurrPostETA As DateTime = NextBell(POST_HH2, POST_MM2)
+        Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM, dEST, lstHolidays)
+        Dim CurrPreETA As DateTime = NextBell(OPEN_HH, OPEN_MM, dEST, lstHolidays)
+        Dim currOpen As DateTime = NextBell(OPEN_HH2, OPEN_MM2, dEST, lstHolidays)
+        Dim CurrOpenETA As DateTime = NextBell(CLOSE_HH, CLOSE_MM, dEST, lstHolidays)
+        Dim currPost As DateTime = NextBell(POST_HH, POST_MM, dEST, lstHolidays)
+        Dim CurrPostETA As DateTime = NextBell(POST_HH2, POST_MM2, dEST, lstHolidays)
         If day = "Saturday" Or day = "Sunday" Then
             strState = "CLOSED"
             ' Set True on weekends so the weekday branch below is skipped.

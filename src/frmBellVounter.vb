@@ -87,27 +87,17 @@ Public Class frmBellVounter
         Next
         wbBell.ReleaseLock()
 
-        ' The next time a session time comes round: today while it is still ahead, otherwise the
-        ' next day that is neither a Saturday, a Sunday nor in the holiday list.
-        Dim NextBell = Function(hh As Integer, mm As Integer) As DateTime
-                           Dim bell As DateTime = [cdate].Date.AddHours(hh).AddMinutes(mm)
-                           While bell <= [cdate] OrElse bell.DayOfWeek = DayOfWeek.Saturday OrElse bell.DayOfWeek = DayOfWeek.Sunday OrElse xList.Contains(bell.Date)
-                               bell = bell.AddDays(1)
-                           End While
-                           Return bell
-                       End Function
-
 
         ' Weekend is decided from the local clock's day of week.
         Dim dateString2 As String = DateTimeLocal.DayOfWeek.ToString()
         Dim weekend As Boolean = False
         Dim EOT As DateTime
-        Dim PreStartTime As DateTime = NextBell(preStart, preStartMin)
-        Dim PreCloseTime As DateTime = NextBell(preStartEnd, preStartEndMin)
-        Dim MarketOpenTime As DateTime = NextBell(marketStart, marketStartMin)
-        Dim PostOpenTime As DateTime = NextBell(marketEnd, marketEndMin)
-        Dim PostCloseTime As DateTime = NextBell(closeStart, closeStartMin)
-        EOT = NextBell(closeEnd, closeEndMin)
+        Dim PreStartTime As DateTime = Form1.NextBell(preStart, preStartMin, [cdate], xList)
+        Dim PreCloseTime As DateTime = Form1.NextBell(preStartEnd, preStartEndMin, [cdate], xList)
+        Dim MarketOpenTime As DateTime = Form1.NextBell(marketStart, marketStartMin, [cdate], xList)
+        Dim PostOpenTime As DateTime = Form1.NextBell(marketEnd, marketEndMin, [cdate], xList)
+        Dim PostCloseTime As DateTime = Form1.NextBell(closeStart, closeStartMin, [cdate], xList)
+        EOT = Form1.NextBell(closeEnd, closeEndMin, [cdate], xList)
         If dateString2 = "Saturday" Or dateString2 = "Sunday" Then
             EMCA = "CLOSED"
             weekend = True
