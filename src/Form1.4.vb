@@ -636,6 +636,7 @@ Partial Public Class Form1
             WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 WorkbookView1.ActiveWorkbook.SaveAs(SaveFileDialog1.FileName, FileFormat.OpenXMLWorkbook)
+                WorkbookView1.ActiveWorkbook.SaveAs(Application.StartupPath & "\data\MarketInvestorPro.xlsx", FileFormat.OpenXMLWorkbook)
                 MetroSetMessageBox.Show(Me, "Watchlist saved as " & SaveFileDialog1.FileName, "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
@@ -649,6 +650,7 @@ Partial Public Class Form1
 
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 wbPortfolio.ActiveWorkbook.SaveAs(SaveFileDialog1.FileName, FileFormat.OpenXMLWorkbook)
+                wbPortfolio.ActiveWorkbook.SaveAs(Application.StartupPath & "\data\Portfolio.xlsx", FileFormat.OpenXMLWorkbook)
                 MetroSetMessageBox.Show(Me, "Portfolio saved as " & SaveFileDialog1.FileName, "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             wbPortfolio.ReleaseLock()

@@ -42,7 +42,7 @@ Public Class ctrlCandles
             xxLstTmp.xClose = lstCandles(lstCandles.Count - xx).xClose
             xxLstTmp.xVol = lstCandles(lstCandles.Count - xx).xVol
             lstSmallStocks.Add(xxLstTmp)
-            xxP1 = xxP1 + Math.Round(xvLow, 2)
+            xxP1 = xxP1 + Math.Round(lstCandles(lstCandles.Count - xx).xLow, 2)
 
             If xxP2 < lstCandles(lstCandles.Count - xx).xHigh Then
                 xxP2 = lstCandles(lstCandles.Count - xx).xHigh
@@ -55,7 +55,7 @@ Public Class ctrlCandles
         ' Reversed to oldest-first for plotting, so item i matches point i of series 0 in
         ' Chart1_MouseMove.
         lstSmallStocks.Reverse()
-        txtAvg.Text = Math.Round(xxP1 / xx, 2)
+        txtAvg.Text = Math.Round(xxP1 / My.Settings.Days, 2)
         xvAv = txtAvg.Text
 
         Dim xxPLA

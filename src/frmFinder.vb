@@ -562,6 +562,7 @@ Public Class frmFinder
             Dim foundLst As New List(Of String)
 
             lstSearchStocks = New List(Of SearchStock)
+            Me.Invoke(Sub() dgStocks.Rows.Clear())
 
             For Each stk In lstStocks
                 ' On abort, the partial cache is discarded and xstop is reset, so the next Find

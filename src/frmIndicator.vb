@@ -13,7 +13,7 @@ Public Class frmIndicator
 
     Private Sub btnSMAColor_Click(sender As Object, e As EventArgs) Handles btnSMAColor.Click
         If ColorDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
-            btnSMA.BackColor = ColorDialog1.Color
+            btnSMAColor.BackColor = ColorDialog1.Color
         End If
     End Sub
 
@@ -25,7 +25,7 @@ Public Class frmIndicator
     End Sub
 
     Private Sub MetroSetButton2_Click(sender As Object, e As EventArgs) Handles btnSMA.Click
-        IndicatorToAdd = "SMA|" + txtSMAPeriod.Text + "|" & btnSMA.BackColor.ToArgb
+        IndicatorToAdd = "SMA|" + txtSMAPeriod.Text + "|" & btnSMAColor.BackColor.ToArgb
         Me.Close()
     End Sub
 

@@ -79,7 +79,7 @@ Public Class frmTPAL
         Catch ex As Exception
 
         End Try
-
+        PotentialPL()
         bGetLim = True
     End Sub
     Public Sub GetTPSLDatLimited()

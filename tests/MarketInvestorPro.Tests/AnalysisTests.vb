@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 
 ''' <summary>One test per analysis job (finder, current and historical indicators, window strip), driven from its entry.</summary>
 Public Class AnalysisTests
@@ -38,6 +38,9 @@ Public Class AnalysisTests
                 Assert.Equal("Keep in Watchlist?", Seen.Last())
                 Assert.Equal("NVDA", Watch(main)(7, 0).Text)
                 Assert.Equal("NVDA", currSym)
+                ' A fetching Find after Recall lists each found stock once.
+                Find(finder, "0", "100000", "0", ignoreStoch:=True, ignoreAverages:=True, atr:="0")
+                Assert.Equal(lstStocks.Select(Function(s) s.xSymbol), Found(finder))
             End Sub)
     End Sub
 
@@ -61,6 +64,8 @@ Public Class AnalysisTests
                 Dim patterns = scan("pattern")("points")
                 Assert.Equal(patterns.Select(Function(p) "Pattern Name: " & p("patternname").ToString()), LabelTexts(win.fpanelPat).Where(Function(t) t.StartsWith("Pattern Name: ")))
                 Dim candles = Form1.xCandles
+                Dim lows = lstCandles.Skip(lstCandles.Count - Settings.Days).Select(Function(c) Math.Round(c.xLow, 2))
+                Assert.Equal(CStr(Math.Round(lows.Average(), 2)), candles.txtAvg.Text)
                 Dim levels = scan("support-resistance")("levels").Count()
                 Assert.Equal(String.Join(",", Enumerable.Range(0, levels).Select(Function(i) "Support - Resistance - " & i)), String.Join(",", SeriesNames(candles).Where(Function(n) n.StartsWith("Support - Resistance - "))))
                 ' An EMA overlay added, saved as the default, then removed.
@@ -79,6 +84,18 @@ Public Class AnalysisTests
                 overlay.PerformClick()
                 Assert.Empty(candles.pnlIndicators.Controls.OfType(Of Button)().Where(Function(b) b.Text.StartsWith("EMA-50(")))
                 Assert.Equal(others, SeriesNames(candles))
+                ' An SMA overlay in a picked colour: the swatch shows it and the line is drawn in it.
+                Dim swatch As Drawing.Color
+                Reply(Sub(f)
+                          Dim dlg = CType(f, frmIndicator)
+                          dlg.ColorDialog1.Color = Drawing.Color.Red
+                          Click(dlg.btnSMAColor)
+                          swatch = dlg.btnSMAColor.BackColor
+                          Click(dlg.btnSMA)
+                      End Sub)
+                Reply("OK")
+                Click(candles.btnIndicators)
+                Assert.Equal({Drawing.Color.Red.ToArgb(), Drawing.Color.Red.ToArgb()}, {swatch.ToArgb(), candles.Chart1.Series(SeriesNames(candles).IndexOf("SMA-18")).Color.ToArgb()})
                 ' The saved default comes back on the next build.
                 main.btnCurrentIndicators.PerformClick()
                 Assert.Contains("EMA-50(1)", Form1.xCandles.pnlIndicators.Controls.OfType(Of Button)().Select(Function(b) b.Text))

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Text.RegularExpressions
 
 ''' <summary>One test per job of the program, driven from its entry as a user drives it.</summary>
@@ -163,13 +163,18 @@ Public Class JobTests
                 main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells(2, 1).Select()
                 main.btnPL.PerformClick()
                 Assert.Equal("Manual Trade - TP: 150 | SL: 75", Book(main)(2, 13).Text)
+                Dim boxes As String() = Nothing
                 Reply(Sub(f)
                           Dim dlg = CType(f, frmTPAL)
-                          dlg.txtTP.Text = "160"
+                          dlg.txtCP.Text = "110"
+                          Click(dlg.btnTPSL)
+                          boxes = {dlg.txtTP.Text, dlg.txtSL.Text, dlg.txtProfit.Text, dlg.txtLoss.Text}
+                          dlg.txtTP.Text = "170"
                           Click(dlg.btnOK)
                       End Sub)
                 main.btnPL.PerformClick()
-                Assert.Equal("Manual Trade - TP: 160.00 | SL: 75.00", Book(main)(2, 13).Text)
+                Assert.Equal({"160", "85", "500", "250"}, boxes)
+                Assert.Equal("Manual Trade - TP: 170.00 | SL: 85.00", Book(main)(2, 13).Text)
             End Sub)
     End Sub
 End Class

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 
 ''' <summary>The portfolio jobs (refresh, alarm, totals and colours, settings, export), one test each.</summary>
 Public Class PortfolioTests
@@ -119,6 +119,10 @@ Public Class PortfolioTests
                 main.btnReport.PerformClick()
                 Assert.Equal("Watchlist saved as " & watchFile, Seen.Last())
                 Assert.Equal("AAPL", SpreadsheetGear.Factory.GetWorkbook(watchFile).Worksheets(0).Cells(2, 0).Text)
+                ' Later saves still go to the program's own data file.
+                SelectStock(main, 2)
+                main.btnMoveDown.PerformClick()
+                Assert.Equal("AAPL", SpreadsheetGear.Factory.GetWorkbook(Path.Combine(AppPath, "data", "MarketInvestorPro.xlsx")).Worksheets(0).Cells(3, 0).Text)
                 ShowPortfolio(main)
                 ' Mono keeps one form per file dialog, and the harness answers a form once.
                 main.SaveFileDialog1 = New SaveFileDialog()
