@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 
 ''' <summary>One test per analysis job (finder, current and historical indicators, window strip), driven from its entry.</summary>
 Public Class AnalysisTests

@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 Imports System.Text.RegularExpressions
 
 ''' <summary>One test per job of the program, driven from its entry as a user drives it.</summary>

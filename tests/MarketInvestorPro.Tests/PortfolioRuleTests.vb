@@ -1,4 +1,4 @@
-﻿''' <summary>The rules the portfolio and trade jobs rest on: totals, trade recording, TP/SL, colours, guards.</summary>
+''' <summary>The rules the portfolio and trade jobs rest on: totals, trade recording, TP/SL, colours, guards.</summary>
 Public Class PortfolioRuleTests
     ReadOnly today As String = Date.Today.ToString("yyyy-MM-dd")
 
@@ -155,7 +155,7 @@ Public Class PortfolioRuleTests
                 main.btnAnalysisSettings.PerformClick()
                 Assert.StartsWith("This action will close the current month, transfer open trades to the next month and add profits to Cash Value.", Seen.Last())
                 Assert.Equal({month, "10020"}, {Settings.PortfolioName, CStr(Settings.CashVal)})
-                Assert.Equal({Date.Today.ToString("yyyy-MM-dd"), "AAPL", "10", "100", "Manual Trade", ""}, {Book(main)(2, 0).Text, Book(main)(2, 1).Text, Book(main)(2, 5).Text, Book(main)(2, 6).Text, Book(main)(2, 13).Text, Book(main)(3, 1).Text})
+                Assert.Equal({today, "AAPL", "10", "100", "Manual Trade", ""}, {Book(main)(2, 0).Text, Book(main)(2, 1).Text, Book(main)(2, 5).Text, Book(main)(2, 6).Text, Book(main)(2, 13).Text, Book(main)(3, 1).Text})
                 RefreshPrices(main, "Yes")
                 Dim old = main.wbPortfolio.ActiveWorkbook.Worksheets(last).Cells
                 Assert.Equal({"Carried Forward", "Manual Trade"}, {old(2, 13).Text, old(3, 13).Text})

@@ -1,4 +1,4 @@
-﻿Imports System.IO
+Imports System.IO
 
 ''' <summary>The portfolio jobs (refresh, alarm, totals and colours, settings, export), one test each.</summary>
 Public Class PortfolioTests
