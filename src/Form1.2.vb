@@ -131,81 +131,88 @@ Partial Public Class Form1
         ' The workbook view stays locked until ReleaseLock below, and every sheet edit happens
         ' inside that lock.
         wbPortfolio.GetLock()
-        Dim tcost As Double = 0
-        Dim tvals As Double = 0
-        Dim lastrow As Integer = 0
-        ' Data rows start at index 2 (sheet row 3). lastrow is the row just before the first blank
-        ' symbol, and it stays 0 if there is none.
-        For index As Integer = 2 To wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.RowCount - 1
-            If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).Text = "" Then Exit For
-            lastrow = index
-        Next
+        Try
+            Dim tcost As Double = 0
+            Dim tvals As Double = 0
+            Dim lastrow As Integer = 0
+            ' Data rows start at index 2 (sheet row 3). lastrow is the row just before the first blank
+            ' symbol, and it stays 0 if there is none.
+            For index As Integer = 2 To wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.RowCount - 1
+                If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).Text = "" Then Exit For
+                lastrow = index
+            Next
 
-        For index As Integer = 2 To lastrow
-            Dim txFill = lstStocks.Find(Function(x) x.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 1).Text)
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 7).Value = Math.Round(txFill.xLastSale, 2)
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 2).Value = txFill.xName
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 3).Value = txFill.xIndustry
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 4).Value = txFill.xExchange
-            If Not wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text.Contains("--") Then
-                ' Cells are zero-based, so the sheet row is index + 1. The formula gives (H - G) *
-                ' F, the current price minus the cost times the shares. For example, G=10, H=12,
-                ' F=5 gives 10.
-                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Value = "=-1*((G" & (index + 1) & "-H" & (index + 1) & ")*F" & (index + 1) & ")"
-                tvals += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Value
-                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 11).Value = "'--"
-                tcost += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 5).Value * wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 6).Value
+            For index As Integer = 2 To lastrow
+                Dim txFill = lstStocks.Find(Function(x) x.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 1).Text)
+                ' A symbol missing from the listings finds an empty item (no name); its row keeps
+                ' the price and names it has.
+                If txFill.xName IsNot Nothing Then
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 7).Value = Math.Round(txFill.xLastSale, 2)
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 2).Value = txFill.xName
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 3).Value = txFill.xIndustry
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 4).Value = txFill.xExchange
+                End If
+                If Not wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text.Contains("--") Then
+                    ' Cells are zero-based, so the sheet row is index + 1. The formula gives (H - G) *
+                    ' F, the current price minus the cost times the shares. For example, G=10, H=12,
+                    ' F=5 gives 10.
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Value = "=-1*((G" & (index + 1) & "-H" & (index + 1) & ")*F" & (index + 1) & ")"
+                    tvals += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Value
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 11).Value = "'--"
+                    tcost += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 5).Value * wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 6).Value
 
 
-                Dim fff As Double = CType(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text, Double)
-                ' The warning bounds are percentages of CashVal. For example, CashVal 10000 with
-                ' HiWarn 5 gives 500. A gain above highbnd, or a loss larger than lowbnd, turns
-                ' the row red.
-                Dim lowbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.LowWarn / 100), Double))
-                Dim highbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.HiWarn / 100), Double))
-                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Black
-                If fff > 0 Then
-                    If fff > highbnd Then
-                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
+                    Dim fff As Double = CType(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text, Double)
+                    ' The warning bounds are percentages of CashVal. For example, CashVal 10000 with
+                    ' HiWarn 5 gives 500. A gain above highbnd, or a loss larger than lowbnd, turns
+                    ' the row red.
+                    Dim lowbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.LowWarn / 100), Double))
+                    Dim highbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.HiWarn / 100), Double))
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Black
+                    If fff > 0 Then
+                        If fff > highbnd Then
+                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
+                        End If
+                    Else
+                        If Math.Abs(fff) > lowbnd Then
+                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
+                        End If
                     End If
+
                 Else
-                    If Math.Abs(fff) > lowbnd Then
-                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
+                    ' For a closed position, column L holds its realised result.
+                    tvals += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 11).Value
+                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.DarkGray
+                    If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 10).Text <> "" Then
+                        ' This shows the gap between column K and column A, e.g. "in 5 Day(s)", and
+                        ' shows "in  Day(s)" when K is blank.
+                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 12).Value = "=""in ""&IF(K" & (index + 1) & "="""","""",K" & (index + 1) & "-A" & (index + 1) & ")&"" Day(s)"""
+                    Else
+                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 12).Value = ""
                     End If
                 End If
 
-            Else
-                ' For a closed position, column L holds its realised result.
-                tvals += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 11).Value
-                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.DarkGray
-                If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 10).Text <> "" Then
-                    ' This shows the gap between column K and column A, e.g. "in 5 Day(s)", and
-                    ' shows "in  Day(s)" when K is blank.
-                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 12).Value = "=""in ""&IF(K" & (index + 1) & "="""","""",K" & (index + 1) & "-A" & (index + 1) & ")&"" Day(s)"""
-                Else
-                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 12).Value = ""
-                End If
-            End If
 
 
+            Next
 
-        Next
+            For i = 2 To wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.ColumnCount - 2
+                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(2, i).EntireColumn.AutoFit()
 
-        For i = 2 To wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).UsedRange.ColumnCount - 2
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(2, i).EntireColumn.AutoFit()
+            Next
+            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).Value = "=SUM(I3:I" & (Math.Max(lastrow, 2) + 1) & ")"
+            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Value = "=SUM(L3:L" & (Math.Max(lastrow, 2) + 1) & ")"
+            ' Available cash is the cash plus the realised total minus the cost of open positions. For
+            ' example, 10000 + 200 - 3000 = 7200.
+            My.Settings.TotalAvailable = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text) - tcost, Double)
+            My.Settings.TotalAssetVals = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text), Double)
+            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 13).Value = My.Settings.TotalAvailable
 
-        Next
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).Value = "=SUM(I3:I" & (lastrow + 1) & ")"
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Value = "=SUM(L3:L" & (lastrow + 1) & ")"
-        ' Available cash is the cash plus the realised total minus the cost of open positions. For
-        ' example, 10000 + 200 - 3000 = 7200.
-        My.Settings.TotalAvailable = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text) - tcost, Double)
-        My.Settings.TotalAssetVals = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text), Double)
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 13).Value = My.Settings.TotalAvailable
-
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).EntireColumn.AutoFit()
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Select()
-        wbPortfolio.ReleaseLock()
+            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).EntireColumn.AutoFit()
+            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Select()
+        Finally
+            wbPortfolio.ReleaseLock()
+        End Try
 
 
         isStartup = False

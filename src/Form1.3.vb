@@ -41,8 +41,8 @@ Partial Public Class Form1
                     Exit For
                 End If
             Next
-            ' currSym must be in sharedparams.lstStocks. Otherwise Find returns Nothing, and the
-            ' first use of xStock throws.
+            ' A currSym missing from sharedparams.lstStocks finds an empty item (no symbol, name or
+            ' price), so the rows are matched on currSym itself.
             xStock = sharedparams.lstStocks.Find(Function(x) x.xSymbol = currSym)
             If trrecBuy Then
 
@@ -54,8 +54,9 @@ Partial Public Class Form1
                         If isFound = True Then
                             Exit For
                         End If
-                        If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text = xStock.xSymbol Then
-                            If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 9).Text = "" Then
+                        If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text = currSym Then
+                            ' An open long row (no J) takes the buy as an add; a short goes on below.
+                            If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 9).Text = "" AndAlso Not wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Text.Contains("-") Then
                                 Dim mbr As DialogResult = MetroSetMessageBox.Show(Me, "Add to position(s) on " & wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text & _
                                                                                         " From " & wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Text & "?", "Confirm", _
                                                                                         MessageBoxButtons.YesNo, _
@@ -70,10 +71,9 @@ Partial Public Class Form1
                                     isFound = True
 
                                     wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value += trrecQTY
-                                    ' G becomes the plain midpoint of the old and new cost,
-                                    ' whatever the quantities. 10 shares at 20 plus 30 at 40 gives
-                                    ' 30.
-                                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value + trrecCost) / 2
+                                    ' G becomes the average cost, weighted by the quantities. 10
+                                    ' shares at 20 plus 30 at 40 gives 35.
+                                    wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value * (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value - trrecQTY) + trrecCost * trrecQTY) / wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value
                                     ' The row date moves to this trade, so a later close counts
                                     ' days from here.
                                     wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Value = trrecDate
@@ -83,8 +83,8 @@ Partial Public Class Form1
                                     Exit For
                                 End If
                             Else
-                                ' A J value is set, so this row is handled as a possible close or
-                                ' a second buy instead of a plain add.
+                                ' A J value is set or the row is a short, so this row is handled as
+                                ' a possible close or a second buy instead of a plain add.
                                 isFound = True
                                 ' A "-" in the quantity text marks a short position. In this
                                 ' branch a buy with no close date in K closes that short.
@@ -139,7 +139,7 @@ Partial Public Class Form1
                                             isFound = True
 
                                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value += trrecQTY
-                                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value + trrecCost) / 2
+                                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value * (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value - trrecQTY) + trrecCost * trrecQTY) / wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value
                                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Value = trrecDate
                                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 13).Value = trrNotes
 
@@ -193,7 +193,7 @@ Partial Public Class Form1
                         If isFound = True Then
                             Exit For
                         End If
-                        If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text = xStock.xSymbol Then
+                        If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text = currSym Then
                             isFound = True
                             ' A sell against a long row with no close date in K closes it. A sell
                             ' against a short row combines with it.
@@ -238,9 +238,9 @@ Partial Public Class Form1
                                         ' the sold amount makes the short larger: -5 selling 3
                                         ' gives -8.
                                         wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value -= trrecQTY
-                                        ' Same midpoint rule as for buys: old cost 10 and new 14
-                                        ' give 12, regardless of quantity.
-                                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value + trrecCost) / 2
+                                        ' The same weighted average as for buys: 5 short at 10 and 3
+                                        ' more at 14 give 11.5.
+                                        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value = (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 6).Value * (wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value + trrecQTY) - trrecCost * trrecQTY) / wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 5).Value
                                         wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 0).Value = trrecDate
                                         wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 13).Value = trrNotes
 
@@ -266,7 +266,8 @@ Partial Public Class Form1
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 0).Value = trrecDate
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 1).Value = currSym
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 6).Value = Math.Round(trrecCost, 2)
-                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 5).Value = trrecQTY
+                            ' A sell opens a short, held as a negative quantity.
+                            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 5).Value = -trrecQTY
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 7).Value = Math.Round(xStock.xLastSale, 2)
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 2).Value = xStock.xName
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(trCount, 3).Value = xStock.xIndustry

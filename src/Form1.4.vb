@@ -321,6 +321,8 @@ Partial Public Class Form1
         End If
 
         If activeTab = "Portfolio" Then
+            ' Rows 0 and 1 are headers and -1 marks a row with a blank date: no trade to remove.
+            If activeRowportfolio < 2 Then Exit Sub
             'Do you want to delete this here
             Dim al As DialogResult
             al = MetroSetMessageBox.Show(Me, "Are you sure you want to remove this stock record item (" & currSym & ")?", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
@@ -640,6 +642,7 @@ Partial Public Class Form1
                 MetroSetMessageBox.Show(Me, "Watchlist saved as " & SaveFileDialog1.FileName, "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
+            WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
             WorkbookView1.ReleaseLock()
         End If
 

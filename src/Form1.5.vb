@@ -135,6 +135,12 @@ Partial Public Class Form1
         ' activeRow is zero-based and the symbol lives in column A, hence activeRow + 1 in the A1
         ' reference.
         currStock = lstStocks.Find(Function(p) p.xSymbol = cells("A" & activeRow + 1).Text)
+        ' A header, blank or unlisted row finds an empty item: there is no stock to show.
+        If currStock.xName Is Nothing Then
+            WorkbookView1.ActiveWorkbook.Worksheets(0).Protect("SHEET_PASSWORD")
+            WorkbookView1.ReleaseLock()
+            Exit Sub
+        End If
 
         Dim strInput As String = currStock.xSymbol.ToUpper
 
@@ -245,10 +251,13 @@ Partial Public Class Form1
             'test for pos or neg next
             Dim currStock As sharedparams.StockItem = lstStocks.Find(Function(p) p.xSymbol = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 1).Text)
 
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 7).Value = currStock.xLastSale
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 2).Value = currStock.xName
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 3).Value = currStock.xIndustry
-            wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 4).Value = currStock.xExchange
+            ' A symbol missing from the listings finds an empty item; its row keeps its price and names.
+            If currStock.xName IsNot Nothing Then
+                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 7).Value = currStock.xLastSale
+                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 2).Value = currStock.xName
+                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 3).Value = currStock.xIndustry
+                wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 4).Value = currStock.xExchange
+            End If
 
             If wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(i, 8).Text.Contains("--") = False Then
                 ' Writes the P/L formula =-1*((G-H)*F), i.e. (H-G)*F with H the last sale written
@@ -314,10 +323,11 @@ Partial Public Class Form1
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(2, s).EntireColumn.AutoFit()
         Next
 
-        ' Totals use A1 rows, so the last index istopUsedRan becomes row istopUsedRan+1.
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).Value = "=SUM(I3:I" & istopUsedRan + 1 & ")"
+        ' Totals use A1 rows, so the last index istopUsedRan becomes row istopUsedRan+1; with no
+        ' rows the sums cover row 3 alone and never reach the total's own cell.
+        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).Value = "=SUM(I3:I" & Math.Max(istopUsedRan, 2) + 1 & ")"
 
-        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Value = "=SUM(L3:L" & istopUsedRan + 1 & ")"
+        wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Value = "=SUM(L3:L" & Math.Max(istopUsedRan, 2) + 1 & ")"
         ' Available cash = cash + realised L total - open capital; e.g. 10000 + 200 - 100*50 =
         ' 5200. Total assets leave out the open capital.
         My.Settings.TotalAvailable = My.Settings.CashVal + wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text - SumRecord

@@ -25,6 +25,7 @@ Partial Public Class Form1
             ' Mono lays Panel2 out after each removal, which resizes the remaining panels while the
             ' height list is empty; the layout waits until all are gone.
             SplitContainer1.Panel2.SuspendLayout()
+            DisposeControls(SplitContainer1.Panel2)
             SplitContainer1.Panel2.Controls.Clear()
             SplitContainer1.Panel2.ResumeLayout()
             panelTicker = New ExpandCollapsePanel
@@ -143,8 +144,8 @@ Partial Public Class Form1
             If ctrlxSentiment Is Nothing Then
                 ctrlxSentiment = New ctrlSentiment
                 panelSentiment.Controls.Add(ctrlxSentiment)
-                ctrlxSentiment.Width = panelRecommend.Width - 5
-                ctrlxSentiment.Height = panelRecommend.Height - dblOffset - 5
+                ctrlxSentiment.Width = panelSentiment.Width - 5
+                ctrlxSentiment.Height = panelSentiment.Height - dblOffset - 5
                 ctrlxSentiment.Top += dblOffset
                 ctrlxSentiment.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxSentiment.DoNews()
@@ -184,7 +185,10 @@ Partial Public Class Form1
             dlg.Show()
         Else
             ' Dropping the references makes the next check create new controls and call DoNews
-            ' again.
+            ' again; the dropped controls are disposed, which stops their timers.
+            For Each panel As Control In SplitContainer1.Panel2.Controls
+                DisposeControls(panel)
+            Next
             panelTicker.Controls.Remove(ctrlxBell)
             panelCoNews.Controls.Remove(ctrlxCompanyNews)
             panelGenNews.Controls.Remove(ctrlxGenNews)
@@ -316,41 +320,44 @@ Partial Public Class Form1
                 ' The workbook is locked while its cells are read and written from code, and
                 ' released at the end of this branch.
                 wbPortfolio.GetLock()
-                ' Column 6 holds the price, column 5 the number of units, and column 13 the note
-                ' that carries the target and stop loss.
-                Dim cell = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
-                price = cell(activeRowportfolio, 6).Text
-                qty = cell(activeRowportfolio, 5).Text
-                expOutlay = price * expOutlay
-                Dim maxLoss As Double = Math.Abs(My.Settings.CashVal * (My.Settings.LowWarn / 100))
-                sl = price - (maxLoss / qty)
-                Dim maxGain As Double = Math.Abs(My.Settings.CashVal * (My.Settings.HiWarn / 100))
-                tp = (maxGain / qty) + price
+                Try
+                    ' Column 6 holds the price, column 5 the number of units, and column 13 the note
+                    ' that carries the target and stop loss.
+                    Dim cell = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
+                    price = cell(activeRowportfolio, 6).Text
+                    qty = cell(activeRowportfolio, 5).Text
+                    expOutlay = price * expOutlay
+                    Dim maxLoss As Double = Math.Abs(My.Settings.CashVal * (My.Settings.LowWarn / 100))
+                    sl = price - (maxLoss / qty)
+                    Dim maxGain As Double = Math.Abs(My.Settings.CashVal * (My.Settings.HiWarn / 100))
+                    tp = (maxGain / qty) + price
 
-                ' The note looks like "text - TP: x | SL: y". The split on "-" takes the part
-                ' after the first dash, so the text in front must hold no dash.
-                If cell(activeRowportfolio, 13).Text.Contains("|") Then
-                    'exists! update
-                    Dim vals() As String = cell(activeRowportfolio, 13).Text.Split("-"c)
-                    Dim tpsl() As String = vals(1).Split("|"c)
-                    Dim tpVal As String = tpsl(0).Replace(" ", "").Replace("TP:", "")
-                    Dim slVal As String = tpsl(1).Replace(" ", "").Replace("SL:", "")
-                    Dim pTP As Double = Math.Round(CDbl(tpVal), 2)
-                    Dim pSL As Double = Math.Round(CDbl(slVal), 2)
-                    Dim pCPrice As Double = cell(activeRowportfolio, 6).Text
-                    Dim pNoUnits As Double = cell(activeRowportfolio, 5).Text
-                    Dim dlg As New frmTPAL(pTP, pSL, pCPrice, pNoUnits)
-                    dlg.ShowDialog()
-                    ' The cell is only rewritten when TPSLUpdate is set once the modal dialog
-                    ' returns. It then keeps the text before the dash and writes the new values.
-                    If TPSLUpdate Then
-                        cell(activeRowportfolio, 13).Value = vals(0) & "- TP: " & newTP & " | SL: " & newSL
+                    ' The note looks like "text - TP: x | SL: y". The split on "- TP:" keeps a dash
+                    ' in the text or a negative level out of the pieces.
+                    If cell(activeRowportfolio, 13).Text.Contains("|") Then
+                        'exists! update
+                        Dim vals() As String = cell(activeRowportfolio, 13).Text.Split({"- TP:"}, StringSplitOptions.None)
+                        Dim tpsl() As String = vals(1).Split("|"c)
+                        Dim tpVal As String = tpsl(0).Replace(" ", "").Replace("TP:", "")
+                        Dim slVal As String = tpsl(1).Replace(" ", "").Replace("SL:", "")
+                        Dim pTP As Double = Math.Round(CDbl(tpVal), 2)
+                        Dim pSL As Double = Math.Round(CDbl(slVal), 2)
+                        Dim pCPrice As Double = cell(activeRowportfolio, 6).Text
+                        Dim pNoUnits As Double = cell(activeRowportfolio, 5).Text
+                        Dim dlg As New frmTPAL(pTP, pSL, pCPrice, pNoUnits)
+                        dlg.ShowDialog()
+                        ' The cell is only rewritten when TPSLUpdate is set once the modal dialog
+                        ' returns. It then keeps the text before the dash and writes the new values.
+                        If TPSLUpdate Then
+                            cell(activeRowportfolio, 13).Value = vals(0) & "- TP: " & newTP & " | SL: " & newSL
+                        End If
+                    Else
+                        'add initial value
+                        cell(activeRowportfolio, 13).Value = cell(activeRowportfolio, 13).Text & " - TP: " & Math.Round(tp, 2) & " | SL: " & Math.Round(sl, 2)
                     End If
-                Else
-                    'add initial value
-                    cell(activeRowportfolio, 13).Value = cell(activeRowportfolio, 13).Text & " - TP: " & Math.Round(tp, 2) & " | SL: " & Math.Round(sl, 2)
-                End If
-                wbPortfolio.ReleaseLock()
+                Finally
+                    wbPortfolio.ReleaseLock()
+                End Try
             Else
                 Exit Sub
             End If
@@ -379,6 +386,7 @@ Partial Public Class Form1
             lvFrmTechIndicators.ToolTipText = "Technical Indicators"
             lvWindows.Items.Add(lvFrmTechIndicators)
         Else
+            DisposeControls(frmTechIndicators.pnlLayout)
             frmTechIndicators.pnlLayout.Controls.Clear()
             frmTechIndicators.BringToFront()
         End If

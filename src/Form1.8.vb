@@ -312,10 +312,9 @@ Partial Public Class Form1
         ' Rebuilt from Now to drop the milliseconds, and marked Local for the Eastern conversion.
         Dim currentDateTime As Object = New DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day, DateTime.Now.Hour, DateTime.Now.Minute, DateTime.Now.Second, DateTimeKind.Local)
         Dim targetDateTime As Object = system_timezone.ConvertTime(currentDateTime)
-        ' The conversion result is parsed from its text, so the current culture must render it as
-        ' "M/d/yyyy h:mm:ss AM". A 24-hour or day-first format makes the splits below fail or read
-        ' the wrong parts.
-        Dim strin As String = targetDateTime.ToString
+        ' The conversion result is parsed from its text, written as "M/d/yyyy h:mm:ss AM" whatever
+        ' the machine's culture.
+        Dim strin As String = CDate(targetDateTime).ToString("M/d/yyyy h:mm:ss tt", Globalization.CultureInfo.InvariantCulture)
         Dim stringParts As String() = strin.Split(New Char() {" "c})
         Dim stringDate As String() = stringParts(0).Split(New Char() {"/"c})
         Dim stringTime As String() = stringParts(1).Split(New Char() {":"c})
@@ -369,8 +368,8 @@ Partial Public Class Form1
         Next
         wbBell.ReleaseLock()
 
-        ' The weekend test uses the day of the local clock, not of dEST.
-        Dim day As String = currentDateTime.DayOfWeek.ToString()
+        ' The weekend test uses the day in New York (dEST), not the day of the local clock.
+        Dim day As String = dEST.DayOfWeek.ToString()
 
         Dim boolIsWeekday As Boolean = False
         Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM, dEST, lstHolidays)
@@ -399,17 +398,20 @@ Partial Public Class Form1
             Dim nHour As Integer = dEST.Hour
             Dim nMinute As Integer = dEST.Minute
             Dim nTime As Integer = nHour * 60 + nMinute
-            'pre
-            If nTime >= PRE_HH * 60 + PRE_MM And nTime <= OPEN_HH * 60 + OPEN_MM Then
-                strState = "PRE"
-            End If
-            'open
-            If nTime >= OPEN_HH2 * 60 + OPEN_MM2 And nTime <= CLOSE_HH * 60 + CLOSE_MM Then
-                strState = "OPEN"
-            End If
-            'post
-            If nTime >= POST_HH * 60 + POST_MM And nTime <= POST_HH2 * 60 + POST_MM2 Then
-                strState = "POST"
+            ' A holiday stays CLOSED all day, whatever the session times say.
+            If Not lstHolidays.Contains(dEST.Date) Then
+                'pre
+                If nTime >= PRE_HH * 60 + PRE_MM And nTime <= OPEN_HH * 60 + OPEN_MM Then
+                    strState = "PRE"
+                End If
+                'open
+                If nTime >= OPEN_HH2 * 60 + OPEN_MM2 And nTime <= CLOSE_HH * 60 + CLOSE_MM Then
+                    strState = "OPEN"
+                End If
+                'post
+                If nTime >= POST_HH * 60 + POST_MM And nTime <= POST_HH2 * 60 + POST_MM2 Then
+                    strState = "POST"
+                End If
             End If
 
             Dim currOpenSpan As TimeSpan = currPre.Subtract(dEST)

@@ -71,10 +71,11 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             My.Settings.PortfolioName = CStr(DateTime.Now.Year) & CStr(DateTime.Now.Month)
+            ' The copy may already be there when only its renaming failed; it is renamed in any case.
             If wbPortfolio.ActiveWorkbook.Worksheets.Count = 1 Then
                 wbPortfolio.ActiveWorkbook.Worksheets(0).CopyAfter(wbPortfolio.ActiveWorkbook.Worksheets(0))
-                wbPortfolio.ActiveWorkbook.Worksheets(1).Name = My.Settings.PortfolioName
             End If
+            wbPortfolio.ActiveWorkbook.Worksheets(1).Name = My.Settings.PortfolioName
         End Try
         ' Data rows start at index 2, below the headers. The loop stops at the first row with an
         ' empty column 0, so rows after a gap are not checked.
@@ -104,10 +105,13 @@ Partial Public Class Form1
                 For i As Integer = 2 To WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
                     If .Item(i, 0).Text.Length > 0 Then
                         Dim xx As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = .Item(i, 0).Text)
-                        .Item(i, 1).Value = xx.xName
-                        .Item(i, 2).Value = xx.xLastSale
-                        .Item(i, 3).Value = xx.xIndustry
-                        .Item(i, 4).Value = xx.xExchange
+                        ' A symbol missing from the listings finds an empty item; its row stays as it is.
+                        If xx.xName IsNot Nothing Then
+                            .Item(i, 1).Value = xx.xName
+                            .Item(i, 2).Value = xx.xLastSale
+                            .Item(i, 3).Value = xx.xIndustry
+                            .Item(i, 4).Value = xx.xExchange
+                        End If
                     Else
                         Exit For
                     End If
@@ -222,6 +226,8 @@ Partial Public Class Form1
                 MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "This application will now restart automatically to complete updates.", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 exitwithoutsaving = True
                 Application.Restart()
+                ' The workbooks are closed: the rest of the start belongs to the restarted program.
+                Exit Sub
             End If
 
         End If

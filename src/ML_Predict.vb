@@ -115,8 +115,9 @@ Public Class ML_Predict
         Dim sSheet As SpreadsheetGear.IRange = WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
         Dim iLoop As Integer = WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
 
-        ' Row 0 is kept. Rows whose first cell is empty are removed before the table is rewritten.
-        For x = 1 To iLoop
+        ' Row 0 is kept. Rows whose first cell is empty are removed before the table is rewritten,
+        ' from the bottom up so that a row moved up by a removal is still looked at.
+        For x = iLoop To 1 Step -1
             If sSheet(x, 0).Text.Length = 0 Then
                 sSheet(x, 0).EntireRow.Delete(SpreadsheetGear.DeleteShiftDirection.Up)
             End If

@@ -85,6 +85,12 @@ Public Class ctrlCandles
         End With
 
         Chart1.Series.Clear()
+        ' The overlays go with their series: their buttons are dropped and the numbering starts
+        ' again, so a second build numbers its overlays by their new series index.
+        For Each xOldButton In pnlIndicators.Controls.OfType(Of System.Windows.Forms.Button)().Where(Function(b) b.Text.Contains("(")).ToList()
+            xOldButton.Dispose()
+        Next
+        TimeSeriesI = 0
 
         Chart1.Series.Add("Series 1")
         Chart1.Series(0)("PriceUpColor") = "Green"

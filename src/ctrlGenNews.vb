@@ -19,6 +19,7 @@ Public Class ctrlGenNews
         Dim curStock As sharedparams.StockItem = lstStocks.Find(Function(x) x.xSymbol = currSym)
 
         Me.Text = "Fundamental Live News Updates - " & curStock.xName & " (" & curStock.xSymbol & ")"
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
 
         Dim lstNews As List(Of News) = [Get].News(settings, "general")

@@ -48,8 +48,9 @@ Public Class ctrlMACD
             xMACD.Add(Math.Round(CType(o(o.Count - j).Macd, Double), 2))
             xSignal.Add(Math.Round(CType(o(o.Count - j).Signal, Double), 2))
             xDate.Add(o(o.Count - j).Date)
-            ' The axis floor follows the MACD values only, not the signal values.
+            ' The axis floor follows the MACD values and the signal values.
             If o(o.Count - j).Macd < MinY Then MinY = Math.Floor(CType(o(o.Count - j).Macd, Double))
+            If o(o.Count - j).Signal < MinY Then MinY = Math.Floor(CType(o(o.Count - j).Signal, Double))
         Next
         ' One below the floored low keeps the lowest point off the axis edge. For example, a low
         ' of -2.37 floors to -3, so the axis starts at -4.

@@ -102,9 +102,10 @@ Public Class ctrlMessage1
 
     Sub DoNews()
 
-        Dim eyear As String = DateTimePicker1.Value.Year
-        Dim emonth As String = DateTimePicker1.Value.Month
-        Dim eday As String = DateTimePicker1.Value.Day - 1
+        ' The start is the day before the picked date, which may fall in the month before.
+        Dim eyear As String = DateTimePicker1.Value.AddDays(-1).Year
+        Dim emonth As String = DateTimePicker1.Value.AddDays(-1).Month
+        Dim eday As String = DateTimePicker1.Value.AddDays(-1).Day
 
         Dim dtx As Date = Date.Today.AddDays(-1)
         Dim yyyy As String = dtx.Year
@@ -132,6 +133,7 @@ Public Class ctrlMessage1
         eDate = yyyy.ToString & "-" & xmm & "-" & xdd
 
         ' Every date change refetches, so the previous results are removed first.
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
         'https://finnhub.io/api/v1/company-news?symbol=AAPL&from=2020-03-01&to=2020-04-30
         'https://stackoverflow.com/questions/1016343/how-do-i-convert-a-windows-ticks-to-datetime-javascript

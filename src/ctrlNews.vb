@@ -56,6 +56,7 @@ Public Class ctrlNews
         sDate = sY & "-" & sM & "-" & sD
         eDate = eY & "-" & eM & "-" & eD
 
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
 
         Dim newsData As List(Of FinnHubNet.News) = FinnHubNet.Get.CompanyNews(settings, currSym, sDate, eDate)
@@ -94,16 +95,16 @@ Public Class ctrlNews
 
             ' Datetime is read as Unix seconds, and only the date part is shown.
             Dim Diff As DateTime = New DateTime(1970, 1, 1).AddSeconds(nItem.Datetime - 1)
-            ' The three-character sequence is replaced before its two-character prefix on the next
-            ' line, or only a dash would be left.
+            ' The three-character sequences are replaced before their two-character prefix, or only
+            ' a dash would be left.
             lblTitle.Text = nItem.Headline.Replace("â€™", "'") & " (" & Diff.Date.ToShortDateString & ")"
-            lblTitle.Text = lblTitle.Text.Replace("â€", "-")
             lblTitle.Text = lblTitle.Text.Replace("â€˜", "'")
+            lblTitle.Text = lblTitle.Text.Replace("â€", "-")
             lblURL.Text = nItem.Url
             lblText.Text = nItem.Summary
             lblText.Text = lblText.Text.Replace("â€™", "'")
-            lblText.Text = lblText.Text.Replace("â€", "-")
             lblText.Text = lblText.Text.Replace("â€˜", "'")
+            lblText.Text = lblText.Text.Replace("â€", "-")
 
             AddHandler lblURL.LinkClicked, AddressOf GoUri
 

@@ -7,9 +7,10 @@ Public Class ctrlRecommend
 
         Dim thisStock As StockItem = lstStocks.Find(Function(x) x.xSymbol = currSym)
 
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
 
-        ' The list must hold at least one entry; an empty list makes newsData(0) throw.
+        ' An empty list (no analysts for the symbol) leaves the labels blank.
         Dim newsData As List(Of FinnHubNet.Recommendation) = FinnHubNet.Get.Recommendations(settings, currSym)
 
         Dim counter As Integer = 0
@@ -53,12 +54,14 @@ Public Class ctrlRecommend
         lblStrongSell.Width = pnlNews.Width - 20
 
         ' Only the first entry is shown; any later entries are ignored.
-        lblPeriod.Text = newsData(0).period
-        lblStrongBuy.Text = "Strong Buy: " & newsData(0).strongBuy
-        lblBuy.Text = "Buy: " & newsData(0).buy
-        lblHold.Text = "Hold: " & newsData(0).hold
-        lblSell.Text = "Sell: " & newsData(0).sell
-        lblStrongSell.Text = "Strong Sell: " & newsData(0).strongSell
+        If newsData.Count > 0 Then
+            lblPeriod.Text = newsData(0).period
+            lblStrongBuy.Text = "Strong Buy: " & newsData(0).strongBuy
+            lblBuy.Text = "Buy: " & newsData(0).buy
+            lblHold.Text = "Hold: " & newsData(0).hold
+            lblSell.Text = "Sell: " & newsData(0).sell
+            lblStrongSell.Text = "Strong Sell: " & newsData(0).strongSell
+        End If
 
         pnlNews.Controls.Add(lblPeriod)
         pnlNews.Controls.Add(lblStrongBuy)

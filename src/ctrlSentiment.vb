@@ -7,6 +7,7 @@ Public Class ctrlSentiment
     ''' </summary>
     Public Sub DoNews()
         Dim getstock As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = sharedparams.currSym)
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
         Dim fhnb = FinnHubNet.Get.Sentiment(sharedparams.settings, sharedparams.currSym)
         Dim sent = fhnb.Sentiment

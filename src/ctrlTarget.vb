@@ -5,6 +5,7 @@ Public Class ctrlTarget
     ''' </summary>
     Sub DoNews()
         Dim lstTargets = sharedparams.lstStocks.Find(Function(x) x.xSymbol = sharedparams.currSym)
+        DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
         Dim targets = FinnHubNet.Get.Target(sharedparams.settings, sharedparams.currSym)
         Dim pbsep As New PictureBox

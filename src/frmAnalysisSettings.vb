@@ -82,13 +82,13 @@ Public Class frmAnalysisSettings
 
     Private Sub txtLoWarn_TextChanged(sender As Object, e As EventArgs) Handles txtLoWarn.TextChanged
         ' This uses the saved cash value, not the box. For example, 10000 at 2.5 gives 250. The
-        ' combo is editable, so typed non-numeric text throws.
-        Dim wnval As Double = Math.Abs(My.Settings.CashVal * (txtLoWarn.Text / 100))
+        ' combo is editable; a cleared box or non-numeric text counts as 0.
+        Dim wnval As Double = Math.Abs(My.Settings.CashVal * (Val(txtLoWarn.Text) / 100))
         ToolTip1.SetToolTip(txtLoWarn, "Acceptable loss percentage of Total Cash Value (-" & wnval & ")")
     End Sub
 
     Private Sub txtHiWarn_TextChanged(sender As Object, e As EventArgs) Handles txtHiWarn.TextChanged
-        Dim wnval As Double = Math.Abs(My.Settings.CashVal * (txtHiWarn.Text / 100))
+        Dim wnval As Double = Math.Abs(My.Settings.CashVal * (Val(txtHiWarn.Text) / 100))
         ToolTip1.SetToolTip(txtHiWarn, "Acceptable win percentage of Total Cash Value (" & wnval & ")")
     End Sub
 
@@ -116,8 +116,8 @@ Public Class frmAnalysisSettings
         frmCash.ShowDialog()
         Dim currentbal As Double
         ' The text is converted to a number before adding. For example, "1000" plus 250 gives
-        ' 1250. Non-numeric text in the box throws.
-        currentbal = txtCash.Text + cashoutval
+        ' 1250. An empty box or non-numeric text counts as 0.
+        currentbal = Val(txtCash.Text) + cashoutval
         txtCash.Text = currentbal
     End Sub
 
@@ -128,56 +128,59 @@ Public Class frmAnalysisSettings
             MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "Operation Cancelled", "MiPro", MessageBoxButtons.OK)
         ElseIf reader = DialogResult.Yes Then
             Form1.wbPortfolio.GetLock()
-            ' The month is not zero-padded, so months 1-9 give a name one character shorter than
-            ' months 10-12. A second run in the same month produces a name that an existing sheet
-            ' already has.
-            My.Settings.PortfolioName = Date.Now.Year & Date.Now.Month
-            My.Settings.Save()
-            ' Worksheets(0) is the template for each month, and the copy goes after the last
-            ' sheet. From here on, Count - 1 is the new month and Count - 2 is the month being
-            ' closed, so no sheet may be added or removed until this routine ends.
-            Form1.wbPortfolio.ActiveWorkbook.Worksheets(0).CopyAfter(Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 1))
-            Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 1).Name = My.Settings.PortfolioName
-            Dim ln = 2
-            ' Data rows start at row index 2. The loop stops at the first row whose column 0 is
-            ' empty, so a blank row hides every row below it.
-            For k = 2 To Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).UsedRange.RowCount - 1
-                If Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 0).Text = "" Then
-                    Exit For
-                Else
-                    ' Rows whose column 8 contains "--" stay behind. All other rows copy columns
-                    ' 0-6 and 13 and are then marked in the old sheet.
-                    If Not Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 8).Text.Contains("--") Then
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 0).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 0).Value 'rank
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 1).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 1).Value 'ticker
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 2).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 2).Value 'entry price
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 3).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 3).Value 'set stop
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 4).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 4).Value 'no of shares
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 5).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 5).Value 'Net Profit/Loss
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 6).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 6).Value 'open / closed
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 13).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 13).Value
-                        Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 13).Value = "Carried Forward" 'closed date
-                        ln = ln + 1
+            Try
+                ' The month is not zero-padded, so months 1-9 give a name one character shorter than
+                ' months 10-12. A second run in the same month produces a name that an existing sheet
+                ' already has.
+                My.Settings.PortfolioName = Date.Now.Year & Date.Now.Month
+                My.Settings.Save()
+                ' Worksheets(0) is the template for each month, and the copy goes after the last
+                ' sheet. From here on, Count - 1 is the new month and Count - 2 is the month being
+                ' closed, so no sheet may be added or removed until this routine ends.
+                Form1.wbPortfolio.ActiveWorkbook.Worksheets(0).CopyAfter(Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 1))
+                Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 1).Name = My.Settings.PortfolioName
+                Dim ln = 2
+                ' Data rows start at row index 2. The loop stops at the first row whose column 0 is
+                ' empty, so a blank row hides every row below it.
+                For k = 2 To Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).UsedRange.RowCount - 1
+                    If Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 0).Text = "" Then
+                        Exit For
+                    Else
+                        ' Rows whose column 8 contains "--" stay behind. All other rows copy columns
+                        ' 0-6 and 13 and are then marked in the old sheet.
+                        If Not Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 8).Text.Contains("--") Then
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 0).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 0).Value 'rank
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 1).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 1).Value 'ticker
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 2).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 2).Value 'entry price
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 3).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 3).Value 'set stop
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 4).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 4).Value 'no of shares
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 5).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 5).Value 'Net Profit/Loss
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 6).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 6).Value 'open / closed
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(ln, 13).Value = Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 13).Value
+                            Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(k, 13).Value = "Carried Forward" 'closed date
+                            ln = ln + 1
+                        End If
                     End If
-                End If
-            Next
-            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells("A3").Select()
-            Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Select()
-            ' Cells(0, 11) is zero-based, meaning cell L1 of the closed month. Its display text is
-            ' added to the cash value, so it must read as a plain number.
-            My.Settings.CashVal = My.Settings.CashVal + Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(0, 11).Text
-            My.Settings.Save()
-            txtCash.Text = My.Settings.CashVal
-            txtPName.Items.Clear()
-            Dim nrTicks As Integer = 0
-            For Each sheet As IWorksheet In Form1.wbPortfolio.ActiveWorkbook.Worksheets
-                If nrTicks > 0 Then
-                    txtPName.Items.Add(sheet.Name)
-                End If
-                nrTicks = nrTicks + 1
-            Next
-            txtPName.Text = My.Settings.PortfolioName
-            Form1.wbPortfolio.ReleaseLock()
+                Next
+                Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells("A3").Select()
+                Form1.wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Select()
+                ' Cells(0, 11) is zero-based, meaning cell L1 of the closed month. Its display text is
+                ' added to the cash value, so it must read as a plain number.
+                My.Settings.CashVal = My.Settings.CashVal + Form1.wbPortfolio.ActiveWorkbook.Worksheets(Form1.wbPortfolio.ActiveWorkbook.Worksheets.Count - 2).Cells(0, 11).Text
+                My.Settings.Save()
+                txtCash.Text = My.Settings.CashVal
+                txtPName.Items.Clear()
+                Dim nrTicks As Integer = 0
+                For Each sheet As IWorksheet In Form1.wbPortfolio.ActiveWorkbook.Worksheets
+                    If nrTicks > 0 Then
+                        txtPName.Items.Add(sheet.Name)
+                    End If
+                    nrTicks = nrTicks + 1
+                Next
+                txtPName.Text = My.Settings.PortfolioName
+            Finally
+                Form1.wbPortfolio.ReleaseLock()
+            End Try
         End If
     End Sub
 

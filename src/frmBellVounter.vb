@@ -29,9 +29,9 @@ Public Class frmBellVounter
         ' conversion treats it as local time.
         Dim DateTimeLocal As Object = New DateTime(Date.Now.Year, Date.Now.Month, Date.Now.Day, Date.Now.Hour, Date.Now.Minute, Date.Now.Second, DateTimeKind.Local)
         Dim DateTimeConverted As Object = estZone.ConvertTime(DateTimeLocal)
-        ' This parsing expects the converted time to print as month/day/year, then h:mm:ss, then
-        ' AM or PM, separated by single spaces.
-        Dim DateClean As String() = DateTimeConverted.ToString.Split(New Char() {" "c})
+        ' The converted time is printed as month/day/year, then h:mm:ss, then AM or PM, separated by
+        ' single spaces, whatever the machine's culture.
+        Dim DateClean As String() = CDate(DateTimeConverted).ToString("M/d/yyyy h:mm:ss tt", Globalization.CultureInfo.InvariantCulture).Split(New Char() {" "c})
         Dim dateitems As String() = DateClean(0).Split(New Char() {"/"c})
         Dim timeA As String() = DateClean(1).Split(New Char() {":"c})
         Dim timeP As String = DateClean(2)
@@ -88,8 +88,8 @@ Public Class frmBellVounter
         wbBell.ReleaseLock()
 
 
-        ' Weekend is decided from the local clock's day of week.
-        Dim dateString2 As String = DateTimeLocal.DayOfWeek.ToString()
+        ' Weekend is decided from the day of week in New York.
+        Dim dateString2 As String = [cdate].DayOfWeek.ToString()
         Dim weekend As Boolean = False
         Dim EOT As DateTime
         Dim PreStartTime As DateTime = Form1.NextBell(preStart, preStartMin, [cdate], xList)
@@ -127,14 +127,17 @@ Public Class frmBellVounter
             ' Both bounds are inclusive and compared in whole minutes. The checks run in order, so
             ' a minute that falls in several windows shows the last match: POST over OPEN over
             ' PRE.
-            If DayMinX >= preStart * 60 + preStartMin And DayMinX <= preStartEnd * 60 + preStartEndMin Then
-                EMCA = "PRE"
-            End If
-            If DayMinX >= marketStart * 60 + marketStartMin And DayMinX <= marketEnd * 60 + marketEndMin Then
-                EMCA = "OPEN"
-            End If
-            If DayMinX >= closeStart * 60 + closeStartMin And DayMinX <= closeEnd * 60 + closeEndMin Then
-                EMCA = "POST"
+            ' A holiday stays CLOSED all day.
+            If Not xList.Contains([cdate].Date) Then
+                If DayMinX >= preStart * 60 + preStartMin And DayMinX <= preStartEnd * 60 + preStartEndMin Then
+                    EMCA = "PRE"
+                End If
+                If DayMinX >= marketStart * 60 + marketStartMin And DayMinX <= marketEnd * 60 + marketEndMin Then
+                    EMCA = "OPEN"
+                End If
+                If DayMinX >= closeStart * 60 + closeStartMin And DayMinX <= closeEnd * 60 + closeEndMin Then
+                    EMCA = "POST"
+                End If
             End If
 
             Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])

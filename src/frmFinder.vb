@@ -172,7 +172,7 @@ Public Class frmFinder
                 ' so the sheet is protected again before the lock is released.
                 Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
                 cells = Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
-                Dim rwnum As Integer
+                Dim rwnum As Integer = 2
                 lastrw = Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
 
                 'Find next avail row or existing
@@ -245,8 +245,9 @@ Public Class frmFinder
 
     Private Sub MetroSetButton3_Click(sender As Object, e As EventArgs) Handles btnIgnore.Click
         ' Ignore only removes the row from the grid. It does not add the symbol to the saved
-        ' ignore list.
-        dgStocks.Rows.Remove(dgrow)
+        ' ignore list. With no row clicked, or the clicked row already gone, there is nothing to
+        ' remove.
+        If dgrow IsNot Nothing AndAlso dgrow.DataGridView Is dgStocks Then dgStocks.Rows.Remove(dgrow)
     End Sub
 
     Private Sub MetroSetButton4_Click(sender As Object, e As EventArgs) Handles btnRecall.Click
@@ -305,7 +306,7 @@ Public Class frmFinder
                 Form1.WorkbookView1.GetLock()
                 Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
                 cells = Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
-                Dim rwnum As Integer
+                Dim rwnum As Integer = 2
                 lastrw = Form1.WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
 
                 'Find next avail row or existing
@@ -386,6 +387,8 @@ Public Class frmFinder
 
         btnAbort.Enabled = True
         btnFind.Enabled = False
+        ' An abort of an earlier scan is over: this scan runs until it is aborted itself.
+        xstop = False
         ' The criteria panel is disabled so the worker reads values that cannot change mid-scan.
         pnlCrit.Enabled = False
         btnRecall.Enabled = False
@@ -475,11 +478,10 @@ Public Class frmFinder
 
                                     If cbSIgnore.Checked = False Then
                                         Dim days As Integer = txtSDays.Text
-                                        ' xStochLast holds only the latest oscillator, so every
-                                        ' pass of this loop tests the same value and xstochDown
-                                        ' ends as either 0 or days.
+                                        ' The last `days` cached oscillator values are tested as in
+                                        ' the first scan, i = 1 being the latest bar.
                                         For i = 1 To days
-                                            If stk.xStochLast < txtSBelow.Text And stk.xStochLast > txtSAbove.Text Then
+                                            If Math.Round(CDbl(stk.xStochs(stk.xStochs.Count - i).Oscillator), 2) < txtSBelow.Text And Math.Round(CDbl(stk.xStochs(stk.xStochs.Count - i).Oscillator), 2) > txtSAbove.Text Then
                                                 passed = True
                                                 stochCtr = stochCtr + 1
                                                 xstochDown = xstochDown + 1
@@ -600,7 +602,7 @@ Public Class frmFinder
                         Dim startTime As DateTime = System.DateTime.Now
                         ' The window covers one year up to now. For example, a run on 15 March
                         ' starts on 15 March of the previous year.
-                        Dim startDate As DateTime = New DateTime(startTime.Year - 1, startTime.Month, startTime.Day)
+                        Dim startDate As DateTime = startTime.AddYears(-1)
 
                         dtStart = startDate
                         dtEnd = startTime
@@ -636,6 +638,7 @@ Public Class frmFinder
                         ' The last element of each indicator series is the latest bar.
                         foundstck.xDate = stparams(stparams.Count - 1).Date
                         foundstck.xStochLast = stparams(stparams.Count - 1).Oscillator
+                        foundstck.xStochs = stparams.ToList()
                         foundstck.xATR = atr(atr.Count - 1).Atr
                         foundstck.xEMA18 = emas_18(emas_18.Count - 1).Ema
                         foundstck.xEMA50 = emas_50(emas_50.Count - 1).Ema

@@ -85,8 +85,7 @@ Public Class frmHistory
         txtPeriod.SelectedIndex = 0
     End Sub
     Private Sub frmHistory_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Image.FromFile keeps the file open until the image is disposed, so disposing here
-        ' releases the chart files.
+        ' Disposing here releases the images of the charts shown.
         If picCandles.Image IsNot Nothing Then picCandles.Image.Dispose()
         If picStoch.Image IsNot Nothing Then picStoch.Image.Dispose()
         If picMACD.Image IsNot Nothing Then picMACD.Image.Dispose()
@@ -245,6 +244,8 @@ Public Class frmHistory
                 lblRSI.text = "RSI"
             End Try
 
+            DisposeControls(fpanelPat)
+            DisposeControls(fPanelSug)
             fpanelPat.Controls.Clear()
             fPanelSug.Controls.Clear()
             Try
@@ -346,10 +347,13 @@ Public Class frmHistory
 
     ''' <summary>
     ''' Image.FromFile hands the path to GDI+ as it is, and Mono's GDI+ does not take "\" as a
-    ''' separator: the path is given with the platform's separator.
+    ''' separator: the path is given with the platform's separator. A copy of the image is shown,
+    ''' so the chart file is not held open while it is on screen.
     ''' </summary>
     Private Function LoadChart(file As String) As Image
-        Return Image.FromFile(file.Replace("\", IO.Path.DirectorySeparatorChar))
+        Using chart As Image = Image.FromFile(file.Replace("\", IO.Path.DirectorySeparatorChar))
+            Return New Bitmap(chart)
+        End Using
     End Function
 
     Private Sub txtPeriod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtPeriod.SelectedIndexChanged

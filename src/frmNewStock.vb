@@ -112,12 +112,13 @@ Public Class frmNewStock
                                             If txtSymbol.Text = "" Then
                                             Else
                                                 ' Rows(0) throws when nothing matched, and the catch
-                                                ' leaves dgrow unchanged.
+                                                ' clears dgrow, so Add takes no row that is no longer
+                                                ' listed.
                                                 Try
                                                     dgrow = dgStocks.Rows(0)
                                                     dgStocks.Rows(0).Selected = True
                                                 Catch ex As Exception
-
+                                                    dgrow = Nothing
                                                 End Try
                                             End If
                                             If dgStocks.Rows.Count = 1 Then
@@ -161,7 +162,7 @@ Public Class frmNewStock
             End If
             i = i + 1
         Next
-        If txtSymbol.Text = "" Then
+        If txtSymbol.Text = "" OrElse dgStocks.Rows.Count = 0 Then
         Else
             dgStocks.Rows(0).Selected = True
             dgrow = dgStocks.Rows(0)
@@ -256,8 +257,9 @@ Public Class frmNewStock
         If str.Contains("^") Then
             str = str.Replace("^", "/P")
         End If
-        ' A double-click adds the stock at once, without pressing Add.
-        StockToAdd = lstStocks.Find(Function(x) x.xSymbol.ToUpper = str)
+        ' A double-click adds the stock at once, without pressing Add. The stock is looked up by
+        ' its listed symbol, not the rewritten one.
+        StockToAdd = lstStocks.Find(Function(x) x.xSymbol.ToUpper = dgrow.Cells(0).Value.ToString.ToUpper)
         temphtml = temphtml.Replace("NASDAQ:AAPL", dgrow.Cells(2).Value.ToString & ":" & str)
 
         temphtml = temphtml.Replace("980", 700)
@@ -271,11 +273,12 @@ Public Class frmNewStock
     End Sub
 
     Private Sub btnOK_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
-        ' If nothing has been selected, the first listed row is used.
-        If dgrow Is Nothing Then
+        ' If nothing has been selected, the first listed row is used; with no row listed there is
+        ' nothing to add.
+        If dgrow Is Nothing AndAlso dgStocks.Rows.Count > 0 Then
             dgrow = dgStocks.Rows(0)
         End If
-        If dgrow.Cells(0).Value.ToString = "" Then
+        If dgrow Is Nothing OrElse dgrow.Cells(0).Value.ToString = "" Then
             MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "Select an item first", "MiPro", MessageBoxButtons.OK)
             Exit Sub
         End If

@@ -49,6 +49,8 @@ Public Class frmTest
         Dim ss As String() = tst.Split("{")
         Dim countmydata As Integer = ss.Count - 2
         ' Both panels are cleared before filling so that repeated checks do not stack results.
+        DisposeControls(fpanelPat)
+        DisposeControls(fPanelSug)
         fpanelPat.Controls.Clear()
         fPanelSug.Controls.Clear()
         ' Any missing key or failed request ends the whole fill silently. Whatever was already

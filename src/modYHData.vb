@@ -14,7 +14,7 @@ Module modYHData
         Dim xHigh As Double
         Dim xLow As Double
         Dim xOpen As Double
-        Dim xVolume As Integer
+        Dim xVolume As Long
 
     End Structure
 
@@ -60,105 +60,120 @@ Module modYHData
         If (isReadyforInput = True) Then
             Form1.lblStat.Text = "Fetching Data..."
             isStockDataReady = False
-            lstXQ = New List(Of Skender.Stock.Indicators.Quote)
-            lstCandles = New List(Of CandleStick)
-            Dim datEnd As Date = DateTime.Now
-            Dim datStart As Date = New Date(datEnd.Year - My.Settings.YearsBack, datEnd.Month, datEnd.Day)
-            dtStart = datStart
-            dtEnd = datEnd
-            Dim sym As String = currSym
-            If sym.Contains("^") Then 'ProcessPrice
-                sym = sym.Replace("^", "-P")
-            End If
-            lstQuotePriceData = GetYahooPrices(sym)
-            If ysMarketState = "Regular" Then
-                Dim mktPr As String = lstQuotePriceData(0)
-                Dim mktPrice As String = ""
-                If mktPr.Contains(".") Then
-                    Dim lt1 As String() = mktPr.Split(".")
-                    mktPrice = lt1(0) & "."
-                    If lt1(1).Length = 1 Then
-                        mktPrice = mktPrice & lt1(1) & "0"
+            Try
+                lstXQ = New List(Of Skender.Stock.Indicators.Quote)
+                lstCandles = New List(Of CandleStick)
+                Dim datEnd As Date = DateTime.Now
+                Dim datStart As Date = datEnd.AddYears(-My.Settings.YearsBack)
+                dtStart = datStart
+                dtEnd = datEnd
+                Dim sym As String = currSym
+                If sym.Contains("^") Then 'ProcessPrice
+                    sym = sym.Replace("^", "-P")
+                End If
+                lstQuotePriceData = GetYahooPrices(sym)
+                If ysMarketState = "Regular" Then
+                    Dim mktPr As String = lstQuotePriceData(0)
+                    Dim mktPrice As String = ""
+                    If mktPr.Contains(".") Then
+                        Dim lt1 As String() = mktPr.Split(".")
+                        mktPrice = lt1(0) & "."
+                        If lt1(1).Length = 1 Then
+                            mktPrice = mktPrice & lt1(1) & "0"
+                        Else
+                            mktPrice = mktPrice & lt1(1)
+                        End If
                     Else
-                        mktPrice = mktPrice & lt1(1)
+                        mktPrice = mktPr & ".00"
                     End If
+                    Form1.lblStockPrice.Text = "Current Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                    Form1.strStockDat = "Current Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                    If Not Form1.frmml Is Nothing Then Form1.frmml.txtOpen.Text = mktPrice
                 Else
-                    mktPrice = mktPr & ".00"
-                End If
-                Form1.lblStockPrice.Text = "Current Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
-                Form1.strStockDat = "Current Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
-                If Not Form1.frmml Is Nothing Then Form1.frmml.txtOpen.Text = mktPrice
-            Else
-                Dim mktPr As String = lstQuotePriceData(0)
-                Dim mktPrice As String = ""
-                If mktPr.Contains(".") Then
-                    Dim lt1 As String() = mktPr.Split(".")
-                    mktPrice = lt1(0) & "."
-                    If lt1(1).Length = 1 Then
-                        mktPrice = mktPrice & lt1(1) & "0"
+                    Dim mktPr As String = lstQuotePriceData(0)
+                    Dim mktPrice As String = ""
+                    If mktPr.Contains(".") Then
+                        Dim lt1 As String() = mktPr.Split(".")
+                        mktPrice = lt1(0) & "."
+                        If lt1(1).Length = 1 Then
+                            mktPrice = mktPrice & lt1(1) & "0"
+                        Else
+                            mktPrice = mktPrice & lt1(1)
+                        End If
                     Else
-                        mktPrice = mktPrice & lt1(1)
+                        mktPrice = mktPr & ".00"
                     End If
+                    If ysMarketState = "Pre" Then
+                        Form1.lblStockPrice.Text = "Pre-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                        Form1.strStockDat = "Pre-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                    End If
+
+                    If ysMarketState = "Post" Or ysMarketState = "Closed" Then
+                        Form1.lblStockPrice.Text = "Post-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                        Form1.strStockDat = "Post-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                    End If
+
+                    If Not Form1.frmml Is Nothing Then Form1.frmml.txtOpen.Text = mktPrice
+                End If
+                Form1.picUpDown.Visible = True
+                If lstQuotePriceData(1).Contains("-") Then
+                    Form1.lblStockPrice.ForeColor = Color.Red
+                    Form1.picUpDown.Image = My.Resources.bigsub2
                 Else
-                    mktPrice = mktPr & ".00"
-                End If
-                If ysMarketState = "Pre" Then
-                    Form1.lblStockPrice.Text = "Pre-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
-                    Form1.strStockDat = "Pre-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                    Form1.lblStockPrice.ForeColor = Color.Green
+                    Form1.picUpDown.Image = My.Resources.bigadd2
                 End If
 
-                If ysMarketState = "Post" Or ysMarketState = "Closed" Then
-                    Form1.lblStockPrice.Text = "Post-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
-                    Form1.strStockDat = "Post-Market Price: $" & mktPrice & " (" & lstQuotePriceData(1) & ")" & vbCrLf & lstQuotePriceData(2)
+                If lstQuotePriceData(1) = "0.00%" Then
+                    Form1.lblStockPrice.ForeColor = Color.Black
+                    Form1.picUpDown.Image = My.Resources.bigeq
+
                 End If
-
-                If Not Form1.frmml Is Nothing Then Form1.frmml.txtOpen.Text = mktPrice
-            End If
-            Form1.picUpDown.Visible = True
-            If lstQuotePriceData(1).Contains("-") Then
-                Form1.lblStockPrice.ForeColor = Color.Red
-                Form1.picUpDown.Image = My.Resources.bigsub2
-            Else
-                Form1.lblStockPrice.ForeColor = Color.Green
-                Form1.picUpDown.Image = My.Resources.bigadd2
-            End If
-
-            If lstQuotePriceData(1) = "0.00%" Then
-                Form1.lblStockPrice.ForeColor = Color.Black
-                Form1.picUpDown.Image = My.Resources.bigeq
-
-            End If
-            Dim regFigs As List(Of candlehistory) = GetTiingoCandles(sym)
-            Dim avg As Double = 0
-            Dim hhi As Double = 0
-            Dim lli As Double = 50000
-            Dim indx As Integer = 0
-            For Each xitm In regFigs
-                If xitm.xClose > 0 Then
-                    Dim qqu As New Skender.Stock.Indicators.Quote
-                    qqu.Close = xitm.xClose
-                    qqu.Date = xitm.xDate
-                    qqu.High = xitm.xHigh
-                    qqu.Low = xitm.xLow
-                    qqu.Open = xitm.xOpen
-                    qqu.Volume = xitm.xVolume
-                    lstXQ.Add(qqu)
-                End If
-                avg = avg + Math.Round(xitm.xClose, 2)
-                Dim js As New CandleStick
-                js.xid = indx - 1
-                js.xDate = xitm.xDate
-                js.xHigh = xitm.xHigh
-                js.xLow = xitm.xLow
-                js.xOpen = xitm.xOpen
-                js.xClose = xitm.xClose
-                js.xVol = xitm.xVolume
-                lstCandles.Add(js)
-                If hhi < xitm.xHigh Then hhi = xitm.xHigh
-                If lli > xitm.xLow Then lli = xitm.xLow
-                indx = indx + 1
-            Next
-            StockAveragePrice = Math.Round(avg / indx, 2)
+                Dim regFigs As List(Of candlehistory) = GetTiingoCandles(sym)
+                Dim avg As Double = 0
+                Dim hhi As Double = 0
+                Dim lli As Double = 50000
+                Dim indx As Integer = 0
+                For Each xitm In regFigs
+                    If xitm.xClose > 0 Then
+                        Dim qqu As New Skender.Stock.Indicators.Quote
+                        qqu.Close = xitm.xClose
+                        qqu.Date = xitm.xDate
+                        qqu.High = xitm.xHigh
+                        qqu.Low = xitm.xLow
+                        qqu.Open = xitm.xOpen
+                        qqu.Volume = xitm.xVolume
+                        lstXQ.Add(qqu)
+                    End If
+                    avg = avg + Math.Round(xitm.xClose, 2)
+                    Dim js As New CandleStick
+                    js.xid = indx - 1
+                    js.xDate = xitm.xDate
+                    js.xHigh = xitm.xHigh
+                    js.xLow = xitm.xLow
+                    js.xOpen = xitm.xOpen
+                    js.xClose = xitm.xClose
+                    js.xVol = xitm.xVolume
+                    lstCandles.Add(js)
+                    If hhi < xitm.xHigh Then hhi = xitm.xHigh
+                    If lli > xitm.xLow Then lli = xitm.xLow
+                    indx = indx + 1
+                Next
+                StockAveragePrice = Math.Round(avg / indx, 2)
+            Catch ex As Exception
+                ' A download that fails (a symbol the quote service does not know, or the network)
+                ' ends the fetch, as told in the status line, with the watchlist usable again; the
+                ' next fetch tries anew.
+                Form1.lblStat.Text = "Could not connect to online data..."
+                Form1.btnAnalysisTech.Enabled = True
+                Form1.btnSelectedStock.Enabled = True
+                Form1.MetroSetSetTabPage1.Enabled = True
+                Form1.rbpWatch.Enabled = Form1.activeTab <> "Analysis"
+                Form1.btnPredict.Enabled = True
+                Form1.btnFundamental.Enabled = True
+                Form1.tmrStatus.Start()
+                Exit Function
+            End Try
 
             isStockDataReady = True
             Form1.lblStat.Text = ""
@@ -222,58 +237,62 @@ Module modYHData
 
     Function GetYahooData(strSym As String, txtb As TextBox)
         Form1.tmrStatus.Stop()
-        Dim datEnd As Date = DateTime.Now
-        Dim datStart As Date = New Date(datEnd.Year - My.Settings.YearsBack, datEnd.Month, datEnd.Day)
-        dtStart = datStart
-        dtEnd = datEnd
-        Dim sym As String = strSym
-        If sym.Contains("^") Then 'ProcessPrice
-            sym = sym.Replace("^", "-P")
-        End If
+        Try
+            Dim datEnd As Date = DateTime.Now
+            Dim datStart As Date = datEnd.AddYears(-My.Settings.YearsBack)
+            dtStart = datStart
+            dtEnd = datEnd
+            Dim sym As String = strSym
+            If sym.Contains("^") Then 'ProcessPrice
+                sym = sym.Replace("^", "-P")
+            End If
 
-        lstQuotePriceData = GetYahooPrices(sym)
-        If ysMarketState = "Regular" Then 'Market is open
-            Dim mktPr As String = lstQuotePriceData(0)
-            Dim mktPrice As String = ""
-            If mktPr.Contains(".") Then
-                Dim lt1 As String() = mktPr.Split(".")
-                mktPrice = lt1(0) & "."
-                If lt1(1).Length = 1 Then
-                    mktPrice = mktPrice & lt1(1) & "0"
+            lstQuotePriceData = GetYahooPrices(sym)
+            If ysMarketState = "Regular" Then 'Market is open
+                Dim mktPr As String = lstQuotePriceData(0)
+                Dim mktPrice As String = ""
+                If mktPr.Contains(".") Then
+                    Dim lt1 As String() = mktPr.Split(".")
+                    mktPrice = lt1(0) & "."
+                    If lt1(1).Length = 1 Then
+                        mktPrice = mktPrice & lt1(1) & "0"
+                    Else
+                        mktPrice = mktPrice & lt1(1)
+                    End If
                 Else
-                    mktPrice = mktPrice & lt1(1)
+                    mktPrice = mktPr & ".00"
                 End If
-            Else
-                mktPrice = mktPr & ".00"
-            End If
-            txtb.Text = mktPrice
-        Else 'Market is closed
-            Dim mktPr As String = lstQuotePriceData(0)
-            Dim mktPrice As String = ""
-            If mktPr.Contains(".") Then
-                Dim lt1 As String() = mktPr.Split(".")
-                mktPrice = lt1(0) & "."
-                If lt1(1).Length = 1 Then
-                    mktPrice = mktPrice & lt1(1) & "0"
+                txtb.Text = mktPrice
+            Else 'Market is closed
+                Dim mktPr As String = lstQuotePriceData(0)
+                Dim mktPrice As String = ""
+                If mktPr.Contains(".") Then
+                    Dim lt1 As String() = mktPr.Split(".")
+                    mktPrice = lt1(0) & "."
+                    If lt1(1).Length = 1 Then
+                        mktPrice = mktPrice & lt1(1) & "0"
+                    Else
+                        mktPrice = mktPrice & lt1(1)
+                    End If
                 Else
-                    mktPrice = mktPrice & lt1(1)
+                    mktPrice = mktPr & ".00"
                 End If
-            Else
-                mktPrice = mktPr & ".00"
-            End If
-            If ysMarketState = "Pre" Then 'Premarket Price
-                txtb.Text = mktPrice
+                If ysMarketState = "Pre" Then 'Premarket Price
+                    txtb.Text = mktPrice
+
+                End If
+                If ysMarketState = "Post" Or ysMarketState = "Closed" Then 'Postmarket Price
+                    txtb.Text = mktPrice
+
+                End If
 
             End If
-            If ysMarketState = "Post" Or ysMarketState = "Closed" Then 'Postmarket Price
-                txtb.Text = mktPrice
-
-            End If
-
-        End If
 
 
-        Form1.tmrStatus.Start()
+        Finally
+            ' The status timer runs again when the price download fails too.
+            Form1.tmrStatus.Start()
+        End Try
 
         Return True
     End Function
@@ -309,109 +328,122 @@ Module modYHData
         End If
 
 
-        cc(k, 7).Value = GetYahooPrices(sym)(0)  'Put Prices on column H
-
         Try
-            Dim sf As StockItem
-            sf = lstStocks.Find(Function(x) x.xSymbol = sym)
-            lstStocks.Remove(sf)
-            sf.xLastSale = cc(k, 7).Text
-            lstStocks.Add(sf)
+            cc(k, 7).Value = GetYahooPrices(sym)(0)  'Put Prices on column H
 
-        Catch ex As Exception
-
-        End Try
-
-        cc(0, 7).EntireColumn.AutoFit()
-
-
-        If TPSLCheck = True Then
-            Dim datEnd As Date = DateTime.Now
-            Dim datStart As Date = New Date(datEnd.Year - My.Settings.YearsBack, datEnd.Month, datEnd.Day)
-            Dim ltradedat As Date = DateTime.ParseExact(cc(k, 0).Text, "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
-            Dim tdy As Date = DateTime.ParseExact(datEnd.ToString("yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo), "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
-
-            Dim rgi As List(Of candlehistory) = GetTiingoCandles(sym)
-            lstXQ = New List(Of Skender.Stock.Indicators.Quote)
-            Dim indx As Integer = 0
-            Dim avg As Double = 0
-            Dim hhi As Double = 0
-            Dim lli As Double = 50000
-            For Each xitm In rgi
-                If xitm.xClose > 0 Then
-                    Dim qqu As New Skender.Stock.Indicators.Quote
-                    qqu.Close = xitm.xClose
-                    qqu.Date = xitm.xDate
-                    qqu.High = xitm.xHigh
-                    qqu.Low = xitm.xLow
-                    qqu.Open = xitm.xOpen
-                    qqu.Volume = xitm.xVolume
-                    lstXQ.Add(qqu)
-                End If
-                indx = indx + 1
-            Next
-            If cc(k, 13).Text.Contains("-") Then
-                Dim sItem1 As String() = cc(k, 13).Text.Split("-")
-                Dim sItem2 As String() = sItem1(1).Split("|")
-
-                Dim ltg As String = sItem2(0).Replace(" ", "").Replace("TP:", "")
-                Dim slt As String = sItem2(1).Replace(" ", "").Replace("SL:", "")
-                Dim tprof As Double = Math.Round(CDbl(ltg), 2)
-                Dim slos As Double = Math.Round(CDbl(slt), 2)
-                Dim crtPr As Double = cc(k, 7).Text 'current price
-                Dim stkItem As StockItem
-                stkItem = lstStocks.Find(Function(x) x.xSymbol = sym)
-
-
-                Dim isClosed As Boolean = False
-                If tprof <= crtPr Then
-                    isClosed = True
-                    Form1.AutoCloseTrade(k, tprof, slos, crtPr, True, "Current Price (" & crtPr & ") >= Target Price (" & tprof & ")")
+            Try
+                Dim sf As StockItem
+                ' The listing knows the symbol as written in the sheet, caret and all; a symbol
+                ' it does not list finds an empty item, which is not added.
+                sf = lstStocks.Find(Function(x) x.xSymbol = cc(k, 1).Text)
+                If sf.xName IsNot Nothing Then
+                    lstStocks.Remove(sf)
+                    sf.xLastSale = cc(k, 7).Text
+                    lstStocks.Add(sf)
                 End If
 
-                If slos >= crtPr Then
-                    If isClosed = False Then
+            Catch ex As Exception
+
+            End Try
+
+            cc(0, 7).EntireColumn.AutoFit()
+
+
+            If TPSLCheck = True Then
+                Dim datEnd As Date = DateTime.Now
+                Dim datStart As Date = datEnd.AddYears(-My.Settings.YearsBack)
+                Dim ltradedat As Date = DateTime.ParseExact(cc(k, 0).Text, "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
+                Dim tdy As Date = DateTime.ParseExact(datEnd.ToString("yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo), "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
+
+                Dim rgi As List(Of candlehistory) = GetTiingoCandles(sym)
+                lstXQ = New List(Of Skender.Stock.Indicators.Quote)
+                Dim indx As Integer = 0
+                Dim avg As Double = 0
+                Dim hhi As Double = 0
+                Dim lli As Double = 50000
+                For Each xitm In rgi
+                    If xitm.xClose > 0 Then
+                        Dim qqu As New Skender.Stock.Indicators.Quote
+                        qqu.Close = xitm.xClose
+                        qqu.Date = xitm.xDate
+                        qqu.High = xitm.xHigh
+                        qqu.Low = xitm.xLow
+                        qqu.Open = xitm.xOpen
+                        qqu.Volume = xitm.xVolume
+                        lstXQ.Add(qqu)
+                    End If
+                    indx = indx + 1
+                Next
+                ' The note carries " - TP: x | SL: y" after its own text, which may hold a dash too.
+                If cc(k, 13).Text.Contains("- TP:") Then
+                    Dim sItem1 As String() = cc(k, 13).Text.Split({"- TP:"}, StringSplitOptions.None)
+                    Dim sItem2 As String() = sItem1(1).Split("|")
+
+                    Dim ltg As String = sItem2(0).Replace(" ", "").Replace("TP:", "")
+                    Dim slt As String = sItem2(1).Replace(" ", "").Replace("SL:", "")
+                    Dim tprof As Double = Math.Round(CDbl(ltg), 2)
+                    Dim slos As Double = Math.Round(CDbl(slt), 2)
+                    Dim crtPr As Double = cc(k, 7).Text 'current price
+                    Dim stkItem As StockItem
+                    stkItem = lstStocks.Find(Function(x) x.xSymbol = sym)
+
+
+                    Dim isClosed As Boolean = False
+                    If tprof <= crtPr Then
                         isClosed = True
-                        Form1.AutoCloseTrade(k, tprof, slos, crtPr, False, "Current Price (" & crtPr & ") <= Stop Loss (" & slos & ")")
+                        Form1.AutoCloseTrade(k, tprof, slos, crtPr, True, "Current Price (" & crtPr & ") >= Target Price (" & tprof & ")")
                     End If
 
-                End If
-
-                If ltradedat <> tdy Then 'If the trade was initiated today, you cannot reason on it because it has not been established.
-                    If tprof <= CDbl(lstXQ(lstXQ.Count - 1).High) Then
+                    If slos >= crtPr Then
                         If isClosed = False Then
                             isClosed = True
-                            Form1.AutoCloseTrade(k, tprof, slos, crtPr, True, "Stock High (" & Math.Round(lstXQ(lstXQ.Count - 1).High, 2) & ") >= Target Price: $" & tprof)
+                            Form1.AutoCloseTrade(k, tprof, slos, crtPr, False, "Current Price (" & crtPr & ") <= Stop Loss (" & slos & ")")
+                        End If
 
+                    End If
+
+                    If ltradedat <> tdy Then 'If the trade was initiated today, you cannot reason on it because it has not been established.
+                        If tprof <= CDbl(lstXQ(lstXQ.Count - 1).High) Then
+                            If isClosed = False Then
+                                isClosed = True
+                                Form1.AutoCloseTrade(k, tprof, slos, crtPr, True, "Stock High (" & Math.Round(lstXQ(lstXQ.Count - 1).High, 2) & ") >= Target Price: $" & tprof)
+
+                            End If
+                        End If
+                        If slos >= CDbl(lstXQ(lstXQ.Count - 1).Low) Then
+                            If isClosed = False Then
+                                Form1.AutoCloseTrade(k, tprof, slos, crtPr, False, "Stock Low (" & Math.Round(lstXQ(lstXQ.Count - 1).Low, 2) & ") <= Stop Loss: $" & slos)
+
+                            End If
                         End If
                     End If
-                    If slos >= CDbl(lstXQ(lstXQ.Count - 1).Low) Then
-                        If isClosed = False Then
-                            Form1.AutoCloseTrade(k, tprof, slos, crtPr, False, "Stock Low (" & Math.Round(lstXQ(lstXQ.Count - 1).Low, 2) & ") <= Stop Loss: $" & slos)
 
-                        End If
-                    End If
+
                 End If
-
 
             End If
 
-        End If
+        Catch ex As Exception
+            ' A failed download is told, and the refresh goes on: an error out of the timer's tick
+            ' would stop the timer for good.
+            MetroSet_UI.Forms.MetroSetMessageBox.Show(Form1, "Could not retrieve the price of " & sym & ": " & ex.Message, "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' A failed download still releases the sheet and moves on to the next row.
+            Form1.wbPortfolio.ReleaseLock()
+            Form1.tmrGetAllI = Form1.tmrGetAllI + 1
+            If Form1.tmrGetAllI < rowttl Then
+                Form1.tmrGetAllCurr.Start()
 
-        Form1.wbPortfolio.ReleaseLock()
-        Form1.tmrGetAllI = Form1.tmrGetAllI + 1
-        If Form1.tmrGetAllI < rowttl Then
-            Form1.tmrGetAllCurr.Start()
+            Else
+                Form1.lblStat.Text = "Done!"
+                Form1.wbPortfolio.Enabled = True
+                Form1.UpdateAssets()
+                TPSLCheck = False
+                If Form1.btnAlarm.Checked = True Then Form1.tmrAlarm.Start()
 
-        Else
-            Form1.lblStat.Text = "Done!"
-            Form1.wbPortfolio.Enabled = True
-            Form1.UpdateAssets()
-            TPSLCheck = False
-            If Form1.btnAlarm.Checked = True Then Form1.tmrAlarm.Start()
-
-        End If
-        Form1.tmrStatus.Start()
+            End If
+            Form1.tmrStatus.Start()
+        End Try
     End Function
 
     Function GetYahooPrices(xsym As String) As List(Of String)
@@ -614,61 +646,66 @@ Module modYHData
             My.Settings.Save()
 
         End If
-        Dim ltrend As New List(Of candlehistory)
-        Dim yr1 As String = Date.Now.Year
-        Dim mt1 As String = Date.Now.Month
-        Dim dy1 As String = Date.Now.Day
-        Dim yrto As String = yr1 & "-"
-        Dim yrfrm As String = yr1 - My.Settings.YearsBack & "-"
-        If mt1 < 10 Then
-            yrto = yrto & "0" & mt1 & "-"
-            yrfrm = yrfrm & "0" & mt1 & "-"
+        Try
+            Dim ltrend As New List(Of candlehistory)
+            Dim yr1 As String = Date.Now.Year
+            Dim mt1 As String = Date.Now.Month
+            Dim dy1 As String = Date.Now.Day
+            Dim yrto As String = yr1 & "-"
+            Dim yrfrm As String = yr1 - My.Settings.YearsBack & "-"
+            If mt1 < 10 Then
+                yrto = yrto & "0" & mt1 & "-"
+                yrfrm = yrfrm & "0" & mt1 & "-"
 
-        Else
-            yrto = yrto & mt1 & "-"
-            yrfrm = yrfrm & mt1 & "-"
+            Else
+                yrto = yrto & mt1 & "-"
+                yrfrm = yrfrm & mt1 & "-"
 
-        End If
-        If dy1 < 10 Then
-            yrto = yrto & "0" & dy1
-            yrfrm = yrfrm & "0" & dy1
+            End If
+            If dy1 < 10 Then
+                yrto = yrto & "0" & dy1
+                yrfrm = yrfrm & "0" & dy1
 
-        Else
-            yrto = yrto & dy1
-            yrfrm = yrfrm & dy1
+            Else
+                yrto = yrto & dy1
+                yrfrm = yrfrm & dy1
 
-        End If
+            End If
 
-        Dim tingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
-        Dim fln As String = Application.StartupPath & "\stocks\quotes\" & strSym & ".csv"
-        If My.Computer.FileSystem.FileExists(fln) Then
-            My.Computer.FileSystem.DeleteFile(fln, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            Dim tingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
+            Dim fln As String = Application.StartupPath & "\stocks\quotes\" & strSym & ".csv"
+            If My.Computer.FileSystem.FileExists(fln) Then
+                My.Computer.FileSystem.DeleteFile(fln, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
-        End If
-        Using downloader As New WebClient()
-            downloader.DownloadFile(tingoURL, fln)                'download the file
+            End If
+            Using downloader As New WebClient()
+                downloader.DownloadFile(tingoURL, fln)                'download the file
 
-        End Using
-        Dim newwb As IWorkbook = SpreadsheetGear.Factory.GetWorkbook(fln, Globalization.CultureInfo.CurrentCulture)
-        Dim wws As IRange = newwb.Worksheets(0).Cells
-        Dim wwu As IRange = newwb.Worksheets(0).UsedRange
-        Dim wwr As Integer = wwu.RowCount - 1
-        Dim prces As candlehistory
-        For i = 2 To wwr
-            prces = New candlehistory
-            prces.xDate = wws(i, 0).Text
+            End Using
+            Dim newwb As IWorkbook = SpreadsheetGear.Factory.GetWorkbook(fln, Globalization.CultureInfo.CurrentCulture)
+            Dim wws As IRange = newwb.Worksheets(0).Cells
+            Dim wwu As IRange = newwb.Worksheets(0).UsedRange
+            Dim wwr As Integer = wwu.RowCount - 1
+            Dim prces As candlehistory
+            ' Row 0 is the header, so the prices start at row 1.
+            For i = 1 To wwr
+                prces = New candlehistory
+                prces.xDate = wws(i, 0).Text
 
-            prces.xOpen = wws(i, 9).Text
-            prces.xClose = wws(i, 6).Text
-            prces.xHigh = wws(i, 7).Text
-            prces.xLow = wws(i, 8).Text
-            prces.xVolume = wws(i, 10).Text
-            ltrend.Add(prces)
-        Next
+                prces.xOpen = wws(i, 9).Text
+                prces.xClose = wws(i, 6).Text
+                prces.xHigh = wws(i, 7).Text
+                prces.xLow = wws(i, 8).Text
+                prces.xVolume = wws(i, 10).Text
+                ltrend.Add(prces)
+            Next
 
-        My.Settings.YearsBack = yrsback1
-        My.Settings.Save()
-        Return ltrend
+            Return ltrend
+        Finally
+            ' The years-back setting is put back even when the download or the read fails.
+            My.Settings.YearsBack = yrsback1
+            My.Settings.Save()
+        End Try
     End Function
 
     Sub PlayLoopingBackgroundSoundResource()
@@ -747,6 +784,18 @@ Module modYHData
 
         Return lti
     End Function
+
+    ''' <summary>
+    ''' Disposes the controls a panel holds, with the fonts they were given, before the panel is
+    ''' filled anew, so that no window handles or fonts of the items shown before are left.
+    ''' </summary>
+    Sub DisposeControls(panel As Control)
+        For Each item As Control In panel.Controls.Cast(Of Control)().ToList()
+            Dim itemFont As Font = item.Font
+            item.Dispose()
+            If itemFont IsNot panel.Font Then itemFont.Dispose()
+        Next
+    End Sub
 
     Sub BringWindowBack()
         For Each itm As ListViewItem In Form1.lvWindows.SelectedItems

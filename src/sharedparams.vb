@@ -28,6 +28,7 @@ Module sharedparams
         Dim xVolume As Long
         Dim xDate As String
         Dim xStochLast As Double
+        Dim xStochs As List(Of Skender.Stock.Indicators.StochResult)
         Dim xATR As Double
         Dim xEMA18 As Double
         Dim xEMA50 As Double

@@ -66,8 +66,15 @@ Public Class AnalysisRuleTests
                 Dim stochs = cache.Select(Function(s) s.xStochLast).OrderBy(Function(v) v).ToList()
                 Dim q = stochs.Count \ 4
                 Dim above = (stochs(q - 1) + stochs(q)) / 2, below = (stochs(3 * q - 1) + stochs(3 * q)) / 2
+                ' Over three days the cache gives what a first scan gives, stocks in the band on an
+                ' earlier day only among them.
                 Find(finder, "0", "100000", "0", above:=above.ToString("R"), below:=below.ToString("R"), lookback:="3", ignoreAverages:=True)
-                check(Function(s) s.xStochLast > above AndAlso s.xStochLast < below)
+                Dim rescanned = Found(finder)
+                Assert.Contains(cache, Function(s) rescanned.Contains(s.xsym) AndAlso Not (Math.Round(s.xStochLast, 2) > above AndAlso Math.Round(s.xStochLast, 2) < below))
+                finder.Close()
+                finder = OpenFinder(main)
+                Find(finder, "0", "100000", "0", above:=above.ToString("R"), below:=below.ToString("R"), lookback:="3", ignoreAverages:=True)
+                Assert.Equal(Found(finder), rescanned)
                 ' Stacked averages alone, bullish then bearish.
                 Find(finder, "0", "100000", "0", ignoreStoch:=True, bull:=True)
                 check(Function(s) Stacked(s, True))
@@ -80,6 +87,15 @@ Public Class AnalysisRuleTests
                 Dim atr = cache.Select(Function(s) s.xATR).OrderBy(Function(v) v).ElementAt(cache.Count \ 2)
                 Find(finder, "0", "100000", "0", ignoreStoch:=True, ignoreAverages:=True, atr:=atr.ToString("R"))
                 check(Function(s) s.xATR > atr)
+                ' Abort during a scan of the cache (held at its first step, which waits for this
+                ' thread): the next Find scans every stock again.
+                Reply("OK")
+                Click(finder.btnFind)
+                Threading.Thread.Sleep(500)
+                Click(finder.btnAbort)
+                WaitFor(Function() finder.btnFind.Enabled)
+                Find(finder, "0", "100000", "0", ignoreStoch:=True, ignoreAverages:=True, atr:="0")
+                Assert.Equal(lstStocks.Select(Function(s) s.xSymbol), Found(finder))
             End Sub)
     End Sub
 

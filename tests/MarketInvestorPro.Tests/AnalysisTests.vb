@@ -12,8 +12,13 @@ Public Class AnalysisTests
                 Assert.Equal(lstStocks(0).xLastSale.ToString(), finder.dgStocks.Rows(0).Cells(1).Value.ToString())
                 Assert.Equal("~" & String.Join("~", Found(finder)), Settings.strArrFoundSyms)
                 Assert.Equal("Stock Finder list saved", Seen.Last())
+                ' Ignore before any row is clicked, and again on a row already ignored, removes nothing.
+                Click(finder.btnIgnore)
+                Assert.Equal(lstStocks.Count, finder.dgStocks.Rows.Count)
                 ClickRow(finder, 0)
                 Click(finder.btnIgnore)
+                Click(finder.btnIgnore)
+                Assert.Equal(lstStocks.Skip(1).Select(Function(s) s.xSymbol), Found(finder))
                 Reply("OK")
                 Click(finder.btnSave)
                 Dim saved = lstStocks.Skip(1).Select(Function(s) s.xSymbol).ToList()
@@ -41,6 +46,27 @@ Public Class AnalysisTests
                 ' A fetching Find after Recall lists each found stock once.
                 Find(finder, "0", "100000", "0", ignoreStoch:=True, ignoreAverages:=True, atr:="0")
                 Assert.Equal(lstStocks.Select(Function(s) s.xSymbol), Found(finder))
+                ' With an empty watchlist, View and a double-click put the stock on its first row.
+                For i = 2 To 7
+                    Watch(main)(2, 0).EntireRow.Delete(SpreadsheetGear.DeleteShiftDirection.Up)
+                Next
+                For Each viewed In {"MSFT", "KO"}
+                    Dim first = ""
+                    Reply(Sub(f)
+                              first = Watch(main)(2, 0).Text
+                              f.Close()
+                          End Sub)
+                    Reply("No")
+                    ClickRow(finder, Found(finder).IndexOf(viewed))
+                    If viewed = "MSFT" Then
+                        Click(finder.btnView)
+                    Else
+                        Dim args As New DataGridViewCellMouseEventArgs(0, Found(finder).IndexOf(viewed), 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
+                        GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(finder.dgStocks, {args})
+                    End If
+                    WaitFor(Function() finder.Visible)
+                    Assert.Equal(viewed, first)
+                Next
             End Sub)
     End Sub
 

@@ -112,6 +112,14 @@ Friend Module Harness
         Loop
     End Sub
 
+    ''' <summary>Whether another thread can take the view's lock, as the program's workers take it.</summary>
+    Function Unlocked(view As SpreadsheetGear.Windows.Forms.WorkbookView) As Boolean
+        Return Threading.Tasks.Task.Run(Sub()
+                                            view.GetLock()
+                                            view.ReleaseLock()
+                                        End Sub).Wait(3000)
+    End Function
+
     Sub Pump(milliseconds As Integer)
         Dim until = Date.Now.AddMilliseconds(milliseconds)
         WaitFor(Function() Date.Now > until)

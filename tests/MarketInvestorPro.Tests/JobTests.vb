@@ -25,6 +25,14 @@ Public Class JobTests
                 Assert.Matches("^(Current Market|Pre-Market|Post-Market) Price: \$\d+\.\d\d \(-?\d+\.\d\d%\)" & vbCrLf & "Bid: .* \| Ask: .* \| Day Range: ", main.lblStockPrice.Text)
                 Assert.True(lstCandles.Count > 400)
                 Assert.Equal("MSFT", main.btnSelectedStock.Text)
+                ' A symbol the quote service does not know: the fetch ends as told, and the next stock is fetched.
+                Watch(main)(7, 0).Value = "ZZZZ"
+                main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(7, 0).Select()
+                WaitFor(Function() Not main.tmrFetchData.Enabled AndAlso Not main.bwFetchData.IsBusy)
+                Assert.Equal("Could not connect to online data...", main.lblStat.Text)
+                Assert.True(main.MetroSetSetTabPage1.Enabled)
+                SelectStock(main, 2)
+                Assert.Equal("AAPL", main.btnSelectedStock.Text)
             End Sub)
     End Sub
 
@@ -58,6 +66,40 @@ Public Class JobTests
                 Assert.Equal("NVIDIA Corporation", Watch(main)(7, 1).Text)
                 Assert.Equal("NASDAQ", Watch(main)(7, 4).Text)
                 Assert.Contains(main.btnSelectedStock.DropDownItems.Cast(Of RibbonButton)(), Function(b) b.Text = "NVDA")
+                ' A double-click on a listed symbol with a caret adds that stock.
+                lstStocks.Add(New StockItem With {.xSymbol = "GSAT^B", .xName = "Globalstar Pref B", .xLastSale = 25, .xIndustry = "Telecom", .xExchange = "AMEX"})
+                Reply(Sub(f)
+                          Dim dlg = CType(f, frmNewStock)
+                          Try
+                              dlg.txtSymbol.Text = "GSAT^B"
+                              WaitFor(Function() dlg.dgStocks.Rows.Count = 1)
+                              Dim args As New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
+                              GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg.dgStocks, {args})
+                          Finally
+                              dlg.Close()
+                          End Try
+                      End Sub)
+                main.btnNewStock.PerformClick()
+                Assert.Equal({"GSAT^B", "Globalstar Pref B"}, {Watch(main)(8, 0).Text, Watch(main)(8, 1).Text})
+                ' A symbol that no listed stock matches lists nothing, and Add has nothing to add.
+                Dim listed = -1
+                Reply(Sub(f)
+                          Dim dlg = CType(f, frmNewStock)
+                          Try
+                              Pump(800)
+                              listed = dlg.dgStocks.Rows.Count
+                              Reply("OK")
+                              Click(dlg.btnOK)
+                          Finally
+                              dlg.Close()
+                          End Try
+                      End Sub)
+                Using unknown As New frmNewStock("ZZZZ")
+                    unknown.ShowDialog()
+                End Using
+                Assert.Equal(0, listed)
+                Assert.Equal("Select an item first", Seen.Last())
+                Assert.Equal("", Watch(main)(9, 0).Text)
             End Sub)
     End Sub
 
@@ -144,6 +186,11 @@ Public Class JobTests
                 Trade(main, True, 100, 10, "Yes")
                 Dim folder = Path.Combine(AppPath, "images", "charts", "AAPL", Date.Today.ToString("yyyy-MM-dd"))
                 Directory.CreateDirectory(folder)
+                ' A row with a blank date holds no trade to remove.
+                main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells(3, 1).Select()
+                main.btnRemStock.PerformClick()
+                Assert.Equal("AAPL", Book(main)(2, 1).Text)
+                Assert.True(Unlocked(main.wbPortfolio))
                 main.wbPortfolio.ActiveWorkbook.Worksheets(Settings.PortfolioName).Cells(2, 1).Select()
                 Reply("Yes")
                 main.btnRemStock.PerformClick()
@@ -175,6 +222,18 @@ Public Class JobTests
                 main.btnPL.PerformClick()
                 Assert.Equal({"160", "85", "500", "250"}, boxes)
                 Assert.Equal("Manual Trade - TP: 170.00 | SL: 85.00", Book(main)(2, 13).Text)
+                ' A dash in the note's own text and a stop below zero are read as they are.
+                Book(main)(2, 13).Value = "Re-entry - TP: 150 | SL: -5"
+                Reply(Sub(f)
+                          boxes = {CType(f, frmTPAL).txtTP.Text, CType(f, frmTPAL).txtSL.Text}
+                          f.Close()
+                      End Sub)
+                main.btnPL.PerformClick()
+                Assert.Equal({"150", "-5"}, boxes)
+                ' A row without a cost fails, and leaves the sheet unlocked.
+                Book(main)(2, 6).Value = ""
+                Assert.ThrowsAny(Of InvalidCastException)(Sub() main.btnPL.PerformClick())
+                Assert.True(Unlocked(main.wbPortfolio))
             End Sub)
     End Sub
 End Class

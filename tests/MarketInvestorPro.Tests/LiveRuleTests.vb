@@ -25,12 +25,13 @@ Public Class LiveRuleTests
                 ' Sessions (pre, market, post), the holiday, then the title, the session start
                 ' counted down to and the bell window's state: market open 59 minutes before the
                 ' post-market, pre-market 44 minutes before the open, closed 39 minutes before the
-                ' pre-market, and post-market with tomorrow or today a holiday.
+                ' pre-market, post-market with tomorrow a holiday, and closed all of a holiday.
                 Dim cases = {(later(500), atNow, later(59), Date.MinValue, "Post-Market ETA:", at(m + 59), "OPEN"),
                              (atNow, later(44), later(300), Date.MinValue, "Market ETA:", at(m + 44), "PRE"),
                              (later(39), later(300), later(500), Date.MinValue, "Pre-Market ETA:", at(m + 39), "CLOSED"),
                              (later(-100), later(300), atNow, today.AddDays(1), "Pre-Market ETA:", at(m - 100), "POST"),
-                             (later(-100), later(300), atNow, today, "Pre-Market ETA:", at(m - 100), "POST")}
+                             (later(-100), later(300), atNow, today, "Pre-Market ETA:", at(m - 100), "CLOSED"),
+                             (later(-100), atNow, later(300), today, "Pre-Market ETA:", at(m - 100), "CLOSED")}
                 Dim countDown = Sub(day As DayOfWeek)
                                     main.lblCountDownTitle.Text = ""
                                     main.lblCountDown.Text = ""
@@ -58,15 +59,29 @@ Public Class LiveRuleTests
                 Dim post = Until(Date.Parse(bell.lblCurrESTTime.Text), at(m + 59), Date.MinValue)
                 Assert.Equal(post.Days & " Days - " & post.Hours & " Hours : " & post.Minutes & " Minutes : " & post.Seconds & " Seconds", bell.lblPostCountDown.Text)
 
-                ' On a weekend the market is closed whatever the time.
+                ' The weekend is the one in New York: on a weekend there the market is closed
+                ' whatever the time, and a Saturday on the local clock alone changes nothing.
                 For Each view In {main.wbBell, bell.wbBell}
                     SetSessions(view, later(-100), atNow, later(300), "1/1/2001")
                 Next
                 countDown(DayOfWeek.Saturday)
-                Dim pre = Until(Date.Parse(main.lblCurrESTTime.Text), at(m - 100), Date.MinValue)
-                Assert.Equal("Pre-Market ETA:", main.lblCountDownTitle.Text)
+                Dim weekend = EasternNow().DayOfWeek = DayOfWeek.Saturday OrElse EasternNow().DayOfWeek = DayOfWeek.Sunday
+                Dim pre = Until(Date.Parse(main.lblCurrESTTime.Text), If(weekend, at(m - 100), at(m + 300)), Date.MinValue)
+                Assert.Equal(If(weekend, "Pre-Market ETA:", "Post-Market ETA:"), main.lblCountDownTitle.Text)
                 Assert.Equal(pre.Days & " D - " & pre.Hours & " H : " & pre.Minutes & " M : " & pre.Seconds & " S", main.lblCountDown.Text)
-                Assert.Equal("CLOSED", bell.lblMarketStatus.Text)
+                Assert.Equal(If(weekend, "CLOSED", "OPEN"), bell.lblMarketStatus.Text)
+                ' A culture that writes the day first on a 24-hour clock gives the same times.
+                Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                Try
+                    countDown(DayOfWeek.Wednesday)
+                Finally
+                    Threading.Thread.CurrentThread.CurrentCulture = culture
+                End Try
+                Dim est = Date.Parse(main.lblCurrESTTime.Text, New Globalization.CultureInfo("en-GB"))
+                Assert.InRange(est, EasternNow().AddSeconds(-10), EasternNow())
+                Assert.InRange(Date.Parse(bell.lblCurrESTTime.Text, New Globalization.CultureInfo("en-GB")), est, est.AddSeconds(1))
+                Assert.Equal(If(weekend, "CLOSED", "OPEN"), bell.lblMarketStatus.Text)
                 Dim saturday = New Date(2026, 1, 3, 10, 0, 0)
                 Assert.Equal(saturday.AddDays(2), Form1.GetNextWeekday(saturday, DayOfWeek.Monday))
                 Assert.Equal(saturday.AddDays(2), frmBellVounter.GetNextWeekday(saturday.AddDays(1), DayOfWeek.Monday))
@@ -102,9 +117,25 @@ Public Class LiveRuleTests
                         Assert.Equal(c.Item2, main.btnMStatusv2.Text)
                         Assert.Equal(c.Item2, ysMarketState)
                     Next
+                    ' An answer without the stock fails the check, and the timers run on.
+                    AnswerWith("query1.finance.yahoo.com/v7/finance/quote", "{""quoteResponse"":{""result"":[],""error"":null}}")
+                    main.btnMStatusv2.PerformClick()
+                    WaitFor(Function() main.tmrStatus.Enabled)
                 Finally
                     ForgetAnswers()
                 End Try
+                ' Without the market times file the reload fails, and leaves the times unlocked and the timers running.
+                Dim times = Path.Combine(AppPath, "data", "mtime.xlsx")
+                File.Move(times, times & ".away")
+                Try
+                    main.tmrBellC.Stop()
+                    main.btnMStatusv2.PerformClick()
+                    WaitFor(Function() main.tmrStatus.Enabled)
+                Finally
+                    File.Move(times & ".away", times)
+                End Try
+                Assert.True(main.tmrBellC.Enabled)
+                Assert.True(Unlocked(main.wbBell))
             End Sub)
     End Sub
 
@@ -274,10 +305,10 @@ Public Class LiveRuleTests
 End Class
 
 ''' <summary>
-''' Chosen answers to the Yahoo services for the rule tests: a GET of an address given here is
+''' Chosen answers to the online services for the tests: a GET of an address given here is
 ''' answered with its body; every other request goes on to the stand-in as before.
 ''' </summary>
-Friend Module CannedYahoo
+Friend Module CannedAnswers
     Private ReadOnly answers As New Dictionary(Of String, String)
     Private standIn As String
 
@@ -288,6 +319,7 @@ Friend Module CannedYahoo
             Net.WebRequest.RegisterPrefix("https://finance.yahoo.com/", New Canned())
             Net.WebRequest.RegisterPrefix("https://query1.finance.yahoo.com/", New Canned())
         End If
+        Net.WebRequest.RegisterPrefix("https://" & address, New Canned())
         SyncLock answers
             answers(address) = body
         End SyncLock

@@ -60,6 +60,10 @@ Public Class LiveTests
     Public Sub TradingViewIndicators_LoadsSixPanesForExchangeAndSymbol()
         Run(Sub()
                 Dim main = StartApp()
+                ' Before a row is chosen there is no stock to show, and the watchlist stays unlocked.
+                main.btnTradingViewIn.PerformClick()
+                Assert.Null(Form1.frmTDView)
+                Assert.True(Unlocked(main.WorkbookView1))
                 SelectStock(main, 4)
                 main.btnTradingViewIn.PerformClick()
                 Dim tv = Form1.frmTDView
@@ -117,6 +121,12 @@ Public Class LiveTests
                 main.SwitchPauseNews.Switched = True
                 Assert.Equal("Paused (Click to renew)", coNews.btnRenew.Text)
                 Assert.False(coNews.tmrNews.Enabled)
+                ' Each renewal disposes the items it replaces, in both news panels.
+                Dim genNews = panels(2).Controls.OfType(Of ctrlGenNews)().Single()
+                Dim replaced = coNews.pnlNews.Controls.Cast(Of Control)().Concat(genNews.pnlNews.Controls.Cast(Of Control)()).ToList()
+                main.SwitchPauseNews.Switched = False
+                main.SwitchPauseNews.Switched = True
+                Assert.All(replaced, Sub(c) Assert.True(c.IsDisposed))
                 Click(coNews.btnRenew)
                 Assert.Equal("Renewed (Click to Pause)", coNews.btnRenew.Text)
                 Dim from = Date.Today.AddDays(-5)
@@ -125,7 +135,6 @@ Public Class LiveTests
                 titles = NewsTitles(coNews.pnlNews)
                 Assert.InRange(titles.Count, 1, 5)
                 Assert.All(titles, Sub(t) Assert.InRange(Date.Parse(Regex.Match(t, "\(([^)]+)\)$").Groups(1).Value), from.AddDays(-1), Date.Today.AddDays(-1)))
-                ' Closing the panels drops the news controls without stopping them, so they are paused first.
                 Click(coNews.btnRenew)
 
                 main.btnFundamental.PerformClick()
@@ -140,6 +149,21 @@ Public Class LiveTests
                 coNews = panels(1).Controls.OfType(Of ctrlNews)().Single()
                 Assert.All(NewsTitles(coNews.pnlNews), Sub(t) Assert.StartsWith("MSFT closes", t))
                 Click(coNews.btnRenew)
+                ' Another stock rebuilds the panels and disposes the ones it replaces; a stock no
+                ' analyst covers leaves the recommendation blank.
+                Dim target = panels(5).Controls.OfType(Of ctrlTarget)().Single()
+                AnswerWith("finnhub.io//api/v1/stock/recommendation", "[]")
+                Try
+                    SelectStock(main, 4)
+                Finally
+                    ForgetAnswers()
+                End Try
+                Assert.True(target.IsDisposed)
+                panels = main.SplitContainer1.Panel2.Controls.Cast(Of Control)().ToList()
+                Assert.Equal("Live News - IBM", panels(1).Text)
+                Assert.Equal("", PanelText(panels(3)).Trim())
+                Assert.Matches("^Updated: .+ High: [\d.]+ ", PanelText(panels(5)))
+                Click(panels(1).Controls.OfType(Of ctrlNews)().Single().btnRenew)
                 main.btnFundamental.PerformClick()
             End Sub)
     End Sub

@@ -21,6 +21,17 @@ Public Class PortfolioRuleTests
                 ' Cash and realised profit, less the capital of the open short (|F| * G).
                 Assert.Equal(Math.Round(10100 - 4 * (msft + 10), 2), Math.Round(CDbl(Book(main)(0, 13).Value), 2))
                 Assert.Equal(10100, Settings.TotalAssetVals)
+                ' A symbol missing from the listings keeps the price it has, when valued and at the next start.
+                Hold(main, 4, "ZZZZ", 10, 50)
+                Book(main)(4, 7).Value = 55
+                Recalculate(main)
+                Assert.Equal({55.0, 50}, {CDbl(Book(main)(4, 7).Value), CDbl(Book(main)(4, 8).Value)})
+                main.Close()
+                Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
+                main = Global.MarketInvestorPro.My.MyProject.Forms.Form1
+                main.Show()
+                WaitFor(Function() main.tmrFetchData.Enabled)
+                Assert.Equal({55.0, 50}, {CDbl(Book(main)(4, 7).Value), CDbl(Book(main)(4, 8).Value)})
             End Sub)
     End Sub
 
@@ -54,14 +65,20 @@ Public Class PortfolioRuleTests
                 Dim later = Date.Today.AddDays(1)
                 TradeOn(main, later, True, 120, 30, "Yes")
                 Assert.Equal("Add to position(s) on AAPL From " & today & "?", Seen.Last())
-                ' The cost is the midpoint of the old and the new cost; the row takes the new date.
-                Assert.Equal({later.ToString("yyyy-MM-dd"), "40", "110"}, {Book(main)(2, 0).Text, Book(main)(2, 5).Text, Book(main)(2, 6).Text})
+                ' The cost is the average of both buys, weighted by their quantities; the row takes the new date.
+                Assert.Equal({later.ToString("yyyy-MM-dd"), "40", "115"}, {Book(main)(2, 0).Text, Book(main)(2, 5).Text, Book(main)(2, 6).Text})
                 Trade(main, True, 90, 5, "No", "Yes")
                 Assert.Equal("Add New Trade Recording?", Seen.Last())
                 Assert.Equal({"AAPL", "5", "90"}, {Book(main)(3, 1).Text, Book(main)(3, 5).Text, Book(main)(3, 6).Text})
                 Trade(main, True, 1, 1, "No", "No", "No")
                 Assert.Equal("", Book(main)(4, 1).Text)
                 Assert.Equal({"40", "5"}, {Book(main)(2, 5).Text, Book(main)(3, 5).Text})
+                ' A symbol missing from the listings is bought onto its own row.
+                Hold(main, 4, "ZZZZ", 10, 50)
+                PickTrade(main, 4)
+                Trade(main, True, 80, 5, "Yes")
+                Assert.Equal("Add to position(s) on ZZZZ From " & today & "?", Seen.Last())
+                Assert.Equal({"15", "60", ""}, {Book(main)(4, 5).Text, Book(main)(4, 6).Text, Book(main)(5, 5).Text})
                 Assert.DoesNotContain(Seen, Function(s) s.StartsWith("UNEXPECTED"))
             End Sub)
     End Sub
@@ -75,14 +92,19 @@ Public Class PortfolioRuleTests
                 Hold(main, 2, "AAPL", -5, 100)
                 Trade(main, False, 110, 3, "Yes")
                 Assert.Equal("Combine with position(s) on AAPL From " & today & "?", Seen.Last())
-                Assert.Equal({"-8", "105", "Manual Trade"}, {Book(main)(2, 5).Text, Book(main)(2, 6).Text, Book(main)(2, 13).Text})
-                Trade(main, False, 120, 2, "No", "Yes")
+                ' The cost is the average of both sells, weighted by their quantities.
+                Assert.Equal({"-8", "103.75", "Manual Trade"}, {Book(main)(2, 5).Text, Book(main)(2, 6).Text, Book(main)(2, 13).Text})
+                ' A buy closes the open short at its price.
+                Trade(main, True, 90, 8, "Yes")
+                Assert.Equal("Close out position(s) on AAPL From " & today & "?", Seen.Last())
+                Assert.Equal({"--", "90", "110"}, {Book(main)(2, 8).Text, Book(main)(2, 9).Text, Book(main)(2, 11).Text})
+                Trade(main, False, 120, 2, "Yes")
                 Assert.Equal("Add New Recording?", Seen.Last())
-                Assert.Equal({"AAPL", "2", "120"}, {Book(main)(3, 1).Text, Book(main)(3, 5).Text, Book(main)(3, 6).Text})
-                ' The new row is a long one now, so this sell offers to close it.
-                Trade(main, False, 1, 1, "No", "No", "No")
-                Assert.Equal("Close out position(s) on AAPL From " & today & "?", Seen(Seen.Count - 2))
-                Assert.Equal({"", "-8", ""}, {Book(main)(4, 1).Text, Book(main)(2, 5).Text, Book(main)(3, 9).Text})
+                ' A new sell is a short: its quantity is negative, so the next sell offers to combine.
+                Assert.Equal({"AAPL", "-2", "120"}, {Book(main)(3, 1).Text, Book(main)(3, 5).Text, Book(main)(3, 6).Text})
+                Trade(main, False, 1, 1, "No", "No")
+                Assert.Equal("Combine with position(s) on AAPL From " & today & "?", Seen(Seen.Count - 2))
+                Assert.Equal({"", "-2", ""}, {Book(main)(4, 1).Text, Book(main)(3, 5).Text, Book(main)(3, 9).Text})
                 Assert.DoesNotContain(Seen, Function(s) s.StartsWith("UNEXPECTED"))
             End Sub)
     End Sub
@@ -98,18 +120,22 @@ Public Class PortfolioRuleTests
                 Dim state = If(bar.xClose > bar.xLow AndAlso bar.xClose < bar.xHigh, "Regular", "Pre")
                 Dim price = Quote(main, state)
                 Dim earlier = Date.Today.AddDays(-5).ToString("yyyy-MM-dd")
-                Hold(main, 2, "AAPL", 1, price, earlier, "Plan - TP: " & bar.xHigh & " | SL: " & (bar.xLow - 10))
+                Hold(main, 2, "AAPL", 1, price, earlier, "Re-entry plan - TP: " & bar.xHigh & " | SL: " & (bar.xLow - 10))
                 Hold(main, 3, "AAPL", 1, price, today, "Plan - TP: " & bar.xHigh & " | SL: " & bar.xLow)
                 Hold(main, 4, "AAPL", 1, price, today, "Plan - TP: " & (bar.xHigh + 100) & " | SL: " & price)
                 Hold(main, 5, "AAPL", 1, price, earlier, "Plan - TP: " & (bar.xHigh + 100) & " | SL: " & bar.xLow)
-                RefreshPrices(main, "No")
-                Assert.Equal("Check TP & SL levels and close out if met during this process?", Seen.Last())
-                RefreshPrices(main, "Yes", "No", "Yes", "No")
+                ' A symbol the quote service does not know: its download fails, which is told, and
+                ' the refresh ends with the sheet unlocked.
+                Hold(main, 6, "ZZZZ", 1, 50)
+                RefreshPrices(main, "No", "OK")
+                Assert.Equal({"Check TP & SL levels and close out if met during this process?", "Could not retrieve the price of ZZZZ: The remote server returned an error: (404) Not Found."}, Seen.Skip(Seen.Count - 2))
+                Assert.True(Unlocked(main.wbPortfolio))
+                RefreshPrices(main, "Yes", "No", "Yes", "No", "OK")
                 Assert.Equal({
                     "Close out position(s) on AAPL From " & earlier & " at TP: $" & bar.xHigh & "?" & vbCrLf & "Stock High (" & bar.xHigh & ") >= Target Price: $" & bar.xHigh,
                     "Close out position(s) on AAPL From " & today & " at SL: $" & price & "?" & vbCrLf & "Current Price (" & price & ") <= Stop Loss (" & price & ")",
                     "Close out position(s) on AAPL From " & earlier & " at SL: $" & bar.xLow & "?" & vbCrLf & "Stock Low (" & bar.xLow & ") <= Stop Loss: $" & bar.xLow,
-                    "Done!"}, Seen.Skip(Seen.Count - 3).Concat({main.lblStat.Text}))
+                    "Done!"}, Seen.Skip(Seen.Count - 4).Take(3).Concat({main.lblStat.Text}))
                 Assert.Equal({"1", "1", "--", "1"}, Enumerable.Range(2, 4).Select(Function(r) If(Book(main)(r, 8).Text = "--", "--", Book(main)(r, 5).Text)))
                 Assert.Equal(CStr(price), Book(main)(4, 9).Text)
             End Sub)
@@ -171,6 +197,20 @@ Public Class PortfolioRuleTests
                 Assert.Equal({last, month}, months)
                 Assert.Equal(last, Settings.PortfolioName)
                 Assert.Equal(last, main.wbPortfolio.ActiveWorkbook.ActiveWorksheet.Name)
+                ' Closing the current month a second time fails on the sheet name, and leaves the sheets unlocked.
+                Dim failure As Exception = Nothing
+                Reply(Sub(f)
+                          Reply("Yes")
+                          Try
+                              Click(CType(f, frmAnalysisSettings).btnNewPortfolio)
+                          Catch ex As Exception
+                              failure = ex
+                          End Try
+                          f.Close()
+                      End Sub)
+                main.btnAnalysisSettings.PerformClick()
+                Assert.NotNull(failure)
+                Assert.True(Unlocked(main.wbPortfolio))
             End Sub)
     End Sub
 

@@ -79,16 +79,27 @@ Public Class PortfolioTests
     Public Sub AnalysisSettings_SavesParametersMarketTimesAndCash()
         Run(Sub()
                 Dim main = Begin()
+                Dim failure As Exception = Nothing
                 Reply(Sub(f)
                           Dim dlg = CType(f, frmAnalysisSettings)
-                          dlg.txtDaysNr.Text = "90"
-                          dlg.txtHiWarn.Text = "10"
-                          dlg.wbBell.ActiveWorkbook.Worksheets("US").Cells(21, 0).Value = "7/5/2027"
-                          ' A time typed into the grid moves the active cell of the shared workbook.
-                          dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Select()
-                          dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Value = "9:35"
-                          Click(dlg.btnCashout)
-                          Click(dlg.btnOK)
+                          Try
+                              dlg.txtDaysNr.Text = "90"
+                              ' Boxes cleared to type new values: cash out adds to nothing, the limits follow.
+                              dlg.txtCash.Text = ""
+                              Click(dlg.btnCashout)
+                              dlg.txtHiWarn.Text = ""
+                              dlg.txtHiWarn.Text = "10"
+                              dlg.txtLoWarn.Text = ""
+                              dlg.txtLoWarn.Text = "3"
+                              dlg.wbBell.ActiveWorkbook.Worksheets("US").Cells(21, 0).Value = "7/5/2027"
+                              ' A time typed into the grid moves the active cell of the shared workbook.
+                              dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Select()
+                              dlg.wbBell.ActiveWorkbook.Worksheets(0).Cells(2, 1).Value = "9:35"
+                              Click(dlg.btnOK)
+                          Catch ex As Exception
+                              failure = ex
+                              dlg.Close()
+                          End Try
                       End Sub)
                 Reply(Sub(f)
                           Dim cash = CType(f, frmCash)
@@ -97,8 +108,9 @@ Public Class PortfolioTests
                       End Sub)
                 main.btnAnalysisSettings.PerformClick()
                 Pump(500)
-                Assert.Equal({90.0, 10.0, 10250.0}, {CDbl(Settings.Days), Settings.HiWarn, Settings.CashVal})
-                Assert.Equal("10250", Book(main)(0, 13).Text)
+                Assert.Null(failure)
+                Assert.Equal({90.0, 10.0, 3.0, 250.0}, {CDbl(Settings.Days), Settings.HiWarn, Settings.LowWarn, Settings.CashVal})
+                Assert.Equal("250", Book(main)(0, 13).Text)
                 Dim saved = SpreadsheetGear.Factory.GetWorkbook(Path.Combine(AppPath, "data", "mtime.xlsx"))
                 Assert.Equal("7/5/2027", saved.Worksheets("US").Cells(21, 0).Text)
                 Assert.DoesNotContain(Seen, Function(s) s.StartsWith("UNEXPECTED"))
