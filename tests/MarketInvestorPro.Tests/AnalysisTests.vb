@@ -61,8 +61,7 @@ Public Class AnalysisTests
                     If viewed = "MSFT" Then
                         Click(finder.btnView)
                     Else
-                        Dim args As New DataGridViewCellMouseEventArgs(0, Found(finder).IndexOf(viewed), 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
-                        GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(finder.dgStocks, {args})
+                        DoubleClickRow(finder.dgStocks, Found(finder).IndexOf(viewed))
                     End If
                     WaitFor(Function() finder.Visible)
                     Assert.Equal(viewed, first)
@@ -220,6 +219,12 @@ Friend Module AnalysisSteps
     Sub ClickRow(finder As frmFinder, row As Integer)
         Dim args As New DataGridViewCellMouseEventArgs(0, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(finder.dgStocks, {args})
+    End Sub
+
+    ''' <summary>A double-click on a row of a grid.</summary>
+    Sub DoubleClickRow(grid As DataGridView, row As Integer)
+        Dim args As New DataGridViewCellMouseEventArgs(0, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
+        GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {args})
     End Sub
 
     ''' <summary>Waits until the price fetch that selecting a row starts has finished, as a user waits for the price.</summary>

@@ -51,11 +51,7 @@ Public Class AppTests
                 Dim main = StartApp(prepare:=Sub() Settings.infoupshown = "")
                 Assert.StartsWith("Notice: This application requires internet access", Seen(0))
                 Assert.Equal(Settings.AppVer, Settings.infoupshown)
-                main.Close()
-                Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
-                main = Global.MarketInvestorPro.My.MyProject.Forms.Form1
-                main.Show()
-                WaitFor(Function() main.tmrFetchData.Enabled)
+                main = Reopen(main)
                 Assert.Single(Seen)
             End Sub)
     End Sub

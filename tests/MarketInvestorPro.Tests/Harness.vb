@@ -169,6 +169,16 @@ Friend Module Harness
         Return main
     End Function
 
+    ''' <summary>Closes the main window (which saves the workbooks) and starts a new one on the saved files.</summary>
+    Function Reopen(main As Form1) As Form1
+        main.Close()
+        Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
+        main = Global.MarketInvestorPro.My.MyProject.Forms.Form1
+        main.Show()
+        WaitFor(Function() main.tmrFetchData.Enabled)
+        Return main
+    End Function
+
     ''' <summary>Selects a watchlist row as a click would and waits until the fetch it starts has run.</summary>
     Sub SelectStock(main As Form1, row As Integer)
         main.WorkbookView1.ActiveWorkbook.Worksheets(0).Cells(row, 0).Select()

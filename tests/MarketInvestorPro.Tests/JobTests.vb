@@ -73,8 +73,7 @@ Public Class JobTests
                           Try
                               dlg.txtSymbol.Text = "GSAT^B"
                               WaitFor(Function() dlg.dgStocks.Rows.Count = 1)
-                              Dim args As New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))
-                              GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg.dgStocks, {args})
+                              DoubleClickRow(dlg.dgStocks, 0)
                           Finally
                               dlg.Close()
                           End Try

@@ -316,8 +316,6 @@ Friend Module CannedAnswers
     Sub AnswerWith(address As String, body As String)
         If standIn Is Nothing Then
             standIn = Net.WebRequest.Create("https://finance.yahoo.com/").RequestUri.GetLeftPart(UriPartial.Authority)
-            Net.WebRequest.RegisterPrefix("https://finance.yahoo.com/", New Canned())
-            Net.WebRequest.RegisterPrefix("https://query1.finance.yahoo.com/", New Canned())
         End If
         Net.WebRequest.RegisterPrefix("https://" & address, New Canned())
         SyncLock answers

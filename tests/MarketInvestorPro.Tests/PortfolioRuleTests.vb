@@ -26,11 +26,7 @@ Public Class PortfolioRuleTests
                 Book(main)(4, 7).Value = 55
                 Recalculate(main)
                 Assert.Equal({55.0, 50}, {CDbl(Book(main)(4, 7).Value), CDbl(Book(main)(4, 8).Value)})
-                main.Close()
-                Global.MarketInvestorPro.My.MyProject.Forms.Form1 = Nothing
-                main = Global.MarketInvestorPro.My.MyProject.Forms.Form1
-                main.Show()
-                WaitFor(Function() main.tmrFetchData.Enabled)
+                main = Reopen(main)
                 Assert.Equal({55.0, 50}, {CDbl(Book(main)(4, 7).Value), CDbl(Book(main)(4, 8).Value)})
             End Sub)
     End Sub
