@@ -12,7 +12,6 @@ Imports System.Drawing
 Imports MetroSet_UI.Forms
 
 Partial Public Class Form1
-	Inherits MetroSet_UI.Forms.MetroSetForm
 
 #Region "AI Tr Decision"
 	''' <summary>

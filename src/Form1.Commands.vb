@@ -13,7 +13,6 @@ Imports SpreadsheetGear.Windows.Forms
 Imports CefSharp
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
 
     Private Sub WorkbookView1_RangeSelectionChanged(sender As Object, e As RangeSelectionChangedEventArgs) Handles WorkbookView1.RangeSelectionChanged

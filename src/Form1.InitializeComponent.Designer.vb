@@ -1,5 +1,4 @@
 Partial Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

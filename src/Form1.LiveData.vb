@@ -3,7 +3,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports MakarovDev.ExpandCollapsePanel
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     Private Sub btnFundamental_Click(sender As Object, e As EventArgs) Handles btnFundamental.Click
         SplitContainer1.Panel2Collapsed = Not btnFundamental.Checked

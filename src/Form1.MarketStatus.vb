@@ -1,7 +1,6 @@
 Imports YahooFinanceApi
 
 Partial Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     Public Async Sub GetMarketStatus()
         ' Stopping the timer keeps a new tick from starting a second query while this one is still

@@ -9,7 +9,6 @@ Imports SpreadsheetGear
 Imports Skender.Stock.Indicators
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
 
     ''' <summary>

@@ -11,7 +11,6 @@ Imports YahooFinanceApi
 Imports System.ComponentModel
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     'Required by the Windows Form Designer
 

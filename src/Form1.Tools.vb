@@ -2,7 +2,6 @@ Imports MetroSet_UI.Forms
 Imports SpreadsheetGear
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     '~~> To hold Active Tab (Porfolio/Watchlist)
 

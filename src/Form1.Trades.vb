@@ -20,7 +20,6 @@ Imports FinnHubNet.Models
 Imports CefSharp.DevTools
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
 
     Public Sub AddTradeData()

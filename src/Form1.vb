@@ -3,7 +3,6 @@ Imports CefSharp
 Imports CefSharp.WinForms
 
 Partial Public Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
 
     Public Shared xCandles As New ctrlCandles
     Public Shared xStoch As New ctrlStoch

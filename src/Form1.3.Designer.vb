@@ -1,4 +1,0 @@
-Partial Class Form1
-    Inherits MetroSet_UI.Forms.MetroSetForm
-
-End Class
