@@ -91,14 +91,14 @@ Partial Public Class Form1
 
             ' Each child control sits 40 pixels below its panel's top and is made that much
             ' shorter plus 5. For live news this gives 450 - 40 - 5 = 405.
-            Dim dblOffset As Integer = 40
+            Dim intOffset As Integer = 40
 
             If ctrlxBell Is Nothing Then
                 ctrlxBell = New ctrlBell
                 panelTicker.Controls.Add(ctrlxBell)
                 ctrlxBell.Width = panelTicker.Width - 5
-                ctrlxBell.Height = panelTicker.Height - dblOffset - 5
-                ctrlxBell.Top += dblOffset
+                ctrlxBell.Height = panelTicker.Height - intOffset - 5
+                ctrlxBell.Top += intOffset
                 ctrlxBell.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             Else
                 SplitContainer1.Panel2Collapsed = False
@@ -108,8 +108,8 @@ Partial Public Class Form1
                 ctrlxCompanyNews = New ctrlNews
                 panelCoNews.Controls.Add(ctrlxCompanyNews)
                 ctrlxCompanyNews.Width = panelCoNews.Width - 5
-                ctrlxCompanyNews.Height = panelCoNews.Height - dblOffset - 5
-                ctrlxCompanyNews.Top += dblOffset
+                ctrlxCompanyNews.Height = panelCoNews.Height - intOffset - 5
+                ctrlxCompanyNews.Top += intOffset
                 ctrlxCompanyNews.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxCompanyNews.DoNews()
                 panelCoNews.Text = "Live News - " & currSym
@@ -120,8 +120,8 @@ Partial Public Class Form1
                 ctrlxGenNews = New ctrlGenNews
                 panelGenNews.Controls.Add(ctrlxGenNews)
                 ctrlxGenNews.Width = panelGenNews.Width - 5
-                ctrlxGenNews.Height = panelGenNews.Height - dblOffset - 5
-                ctrlxGenNews.Top += dblOffset
+                ctrlxGenNews.Height = panelGenNews.Height - intOffset - 5
+                ctrlxGenNews.Top += intOffset
                 ctrlxGenNews.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxGenNews.DoNews()
                 panelGenNews.Text = "Current Market News"
@@ -132,8 +132,8 @@ Partial Public Class Form1
                 ctrlxRecommend = New ctrlRecommend
                 panelRecommend.Controls.Add(ctrlxRecommend)
                 ctrlxRecommend.Width = panelRecommend.Width - 5
-                ctrlxRecommend.Height = panelRecommend.Height - dblOffset - 5
-                ctrlxRecommend.Top += dblOffset
+                ctrlxRecommend.Height = panelRecommend.Height - intOffset - 5
+                ctrlxRecommend.Top += intOffset
                 ctrlxRecommend.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxRecommend.DoNews()
                 panelRecommend.Text = "Recommendation"
@@ -144,8 +144,8 @@ Partial Public Class Form1
                 ctrlxSentiment = New ctrlSentiment
                 panelSentiment.Controls.Add(ctrlxSentiment)
                 ctrlxSentiment.Width = panelSentiment.Width - 5
-                ctrlxSentiment.Height = panelSentiment.Height - dblOffset - 5
-                ctrlxSentiment.Top += dblOffset
+                ctrlxSentiment.Height = panelSentiment.Height - intOffset - 5
+                ctrlxSentiment.Top += intOffset
                 ctrlxSentiment.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxSentiment.DoNews()
                 ctrlxSentiment.Text = "Recommendation"
@@ -156,8 +156,8 @@ Partial Public Class Form1
                 ctrlxTarget = New ctrlTarget
                 panelTarget.Controls.Add(ctrlxTarget)
                 ctrlxTarget.Width = panelTarget.Width - 5
-                ctrlxTarget.Height = panelTarget.Height - dblOffset - 5
-                ctrlxTarget.Top += dblOffset
+                ctrlxTarget.Height = panelTarget.Height - intOffset - 5
+                ctrlxTarget.Top += intOffset
                 ctrlxTarget.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ctrlxTarget.DoNews()
                 ctrlxTarget.Text = "Target"

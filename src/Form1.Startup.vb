@@ -98,7 +98,7 @@ Partial Public Class Form1
         ' in twice, and Find returns the first one.
         lstStocks = lstStocks.OrderBy(Function(x) x.xSymbol).ToList
 
-        UpdatePortfolioData()
+        UpdateWatchlistData()
 
         Ribbon1.Enabled = True
         rbpApp.Enabled = True
@@ -161,19 +161,19 @@ Partial Public Class Form1
                     tcost += wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 5).Value * wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 6).Value
 
 
-                    Dim fff As Double = CType(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text, Double)
+                    Dim PL As Double = CType(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 8).Text, Double)
                     ' The warning bounds are percentages of CashVal. For example, CashVal 10000 with
                     ' HiWarn 5 gives 500. A gain above highbnd, or a loss larger than lowbnd, turns
                     ' the row red.
                     Dim lowbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.LowWarn / 100), Double))
                     Dim highbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.HiWarn / 100), Double))
                     wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Black
-                    If fff > 0 Then
-                        If fff > highbnd Then
+                    If PL > 0 Then
+                        If PL > highbnd Then
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
                         End If
                     Else
-                        If Math.Abs(fff) > lowbnd Then
+                        If Math.Abs(PL) > lowbnd Then
                             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Red
                         End If
                     End If

@@ -93,7 +93,7 @@ Partial Public Class Form1
     ''' This can help save the pads memory
     ''' </summary>
     ''' <param name="sender"></param>
-    Private Sub MetroSetSwitch1_SwitchedChanged(sender As Object) Handles SwitchPauseNews.SwitchedChanged
+    Private Sub SwitchPauseNews_SwitchedChanged(sender As Object) Handles SwitchPauseNews.SwitchedChanged
         ' Any exception is swallowed, so if the company panel fails, the general panel is left
         ' unchanged.
         Try
@@ -122,7 +122,7 @@ Partial Public Class Form1
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub tabMain_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles tabMain.SelectedIndexChanged
+    Private Sub tabMain_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabMain.SelectedIndexChanged
         ' Branching is on the tab's caption, so renaming "Watchlist" or "Portfolio" makes these
         ' branches never run.
         activeTab = tabMain.SelectedTab.Text
@@ -330,7 +330,7 @@ Partial Public Class Form1
 
         Dim lstHolidays As New List(Of DateTime)
         wbBell.GetLock()
-        Dim cellsHolidyas As IRange = wbBell.ActiveWorkbook.Worksheets.Item(1).Cells
+        Dim cellsHolidays As IRange = wbBell.ActiveWorkbook.Worksheets.Item(1).Cells
         Dim cellsBellTimes As IRange = wbBell.ActiveWorkbook.Worksheets.Item(0).Cells
         '  [A1]<--start time premarket        [B1]<--end time premarket
         '  [A2]<--start time market           [B2]<--end time market
@@ -358,10 +358,10 @@ Partial Public Class Form1
 
         'get list of stock holidays
         For I As Integer = 1 To wbBell.ActiveWorkbook.Worksheets.Item(1).UsedRange.RowCount - 1
-            If cellsHolidyas(I, 0).Text = "" Then
+            If cellsHolidays(I, 0).Text = "" Then
                 Exit For
             End If
-            Dim strtmpArray As String() = cellsHolidyas(I, 0).Text.Split(New Char() {"/"c})
+            Dim strtmpArray As String() = cellsHolidays(I, 0).Text.Split(New Char() {"/"c})
             Dim dtmp As DateTime = New DateTime(CInt(strtmpArray(2)), CInt(strtmpArray(0)), CInt(strtmpArray(1)))
             lstHolidays.Add(dtmp)
         Next
@@ -370,7 +370,7 @@ Partial Public Class Form1
         ' The weekend test uses the day in New York (dEST), not the day of the local clock.
         Dim day As String = dEST.DayOfWeek.ToString()
 
-        Dim boolIsWeekday As Boolean = False
+        Dim boolIsWeekend As Boolean = False
         Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM, dEST, lstHolidays)
         Dim CurrPreETA As DateTime = NextBell(OPEN_HH, OPEN_MM, dEST, lstHolidays)
         Dim currOpen As DateTime = NextBell(OPEN_HH2, OPEN_MM2, dEST, lstHolidays)
@@ -380,19 +380,19 @@ Partial Public Class Form1
         If day = "Saturday" Or day = "Sunday" Then
             strState = "CLOSED"
             ' Set True on weekends so the weekday branch below is skipped.
-            boolIsWeekday = True
-            Dim currOpenSpan As TimeSpan = currPre.Subtract(dEST)
-            Dim currPreSpan As TimeSpan = currOpen.Subtract(dEST)
+            boolIsWeekend = True
+            Dim currPreSpan As TimeSpan = currPre.Subtract(dEST)
+            Dim currOpenSpan As TimeSpan = currOpen.Subtract(dEST)
             Dim currPostSpan As TimeSpan = currPost.Subtract(dEST)
 
             lblCurrESTTime.Text = dEST.ToString
             lblCurrLocalTime.Text = DateTime.Now.ToString
-            lblCountDown.Text = currOpenSpan.Days & " D - " & currOpenSpan.Hours & " H : " & currOpenSpan.Minutes & " M : " & currOpenSpan.Seconds & " S"
+            lblCountDown.Text = currPreSpan.Days & " D - " & currPreSpan.Hours & " H : " & currPreSpan.Minutes & " M : " & currPreSpan.Seconds & " S"
             lblCountDownTitle.Text = "Pre-Market ETA:"
 
         End If
 
-        If boolIsWeekday = False Then
+        If boolIsWeekend = False Then
             'now set the markets active state
             Dim nHour As Integer = dEST.Hour
             Dim nMinute As Integer = dEST.Minute
@@ -413,20 +413,20 @@ Partial Public Class Form1
                 End If
             End If
 
-            Dim currOpenSpan As TimeSpan = currPre.Subtract(dEST)
-            Dim currPreSpan As TimeSpan = currOpen.Subtract(dEST)
+            Dim currPreSpan As TimeSpan = currPre.Subtract(dEST)
+            Dim currOpenSpan As TimeSpan = currOpen.Subtract(dEST)
             Dim currPostSpan As TimeSpan = currPost.Subtract(dEST)
 
             lblCurrESTTime.Text = dEST.ToString
             lblCurrLocalTime.Text = DateTime.Now.ToString
 
             ' Each state counts down to the next event. PRE counts to the open start
-            ' (currPreSpan), OPEN to the post-market start (currPostSpan), and POST and CLOSED to
-            ' the next premarket (currOpenSpan).
+            ' (currOpenSpan), OPEN to the post-market start (currPostSpan), and POST and CLOSED to
+            ' the next premarket (currPreSpan).
             Select Case strState
 
                 Case "PRE"
-                    lblCountDown.Text = currPreSpan.Days & " D - " & currPreSpan.Hours & " H : " & currPreSpan.Minutes & " M : " & currPreSpan.Seconds & " S"
+                    lblCountDown.Text = currOpenSpan.Days & " D - " & currOpenSpan.Hours & " H : " & currOpenSpan.Minutes & " M : " & currOpenSpan.Seconds & " S"
                     lblCountDownTitle.Text = "Market ETA:"
             End Select
 
@@ -439,13 +439,13 @@ Partial Public Class Form1
             Select Case strState
 
                 Case "POST"
-                    lblCountDown.Text = currOpenSpan.Days & " D - " & currOpenSpan.Hours & " H : " & currOpenSpan.Minutes & " M : " & currOpenSpan.Seconds & " S"
+                    lblCountDown.Text = currPreSpan.Days & " D - " & currPreSpan.Hours & " H : " & currPreSpan.Minutes & " M : " & currPreSpan.Seconds & " S"
                     lblCountDownTitle.Text = "Pre-Market ETA:"
             End Select
             Select Case strState
 
                 Case "CLOSED"
-                    lblCountDown.Text = currOpenSpan.Days & " D - " & currOpenSpan.Hours & " H : " & currOpenSpan.Minutes & " M : " & currOpenSpan.Seconds & " S"
+                    lblCountDown.Text = currPreSpan.Days & " D - " & currPreSpan.Hours & " H : " & currPreSpan.Minutes & " M : " & currPreSpan.Seconds & " S"
                     lblCountDownTitle.Text = "Pre-Market ETA:"
             End Select
 
@@ -457,7 +457,7 @@ Partial Public Class Form1
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles tmrBellC.Tick
+    Private Sub tmrBellC_Tick(sender As Object, e As EventArgs) Handles tmrBellC.Tick
         ' Waits until the clock second is a multiple of 5, then switches to a 5000 ms interval so
         ' updates stay near :00, :05, :10. got5 is never cleared, so this alignment happens only
         ' once.

@@ -96,20 +96,20 @@ Partial Public Class Form1
     ''' Fills name, last sale, industry and exchange for each watchlist symbol from lstStocks, then
     ''' saves. It stops at the first empty symbol.
     ''' </summary>
-    Public Sub UpdatePortfolioData()
+    Public Sub UpdateWatchlistData()
         With WorkbookView1
             .GetLock()
             With .ActiveWorkbook.Worksheets(0).Cells
                 WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
                 For i As Integer = 2 To WorkbookView1.ActiveWorkbook.Worksheets(0).UsedRange.RowCount
                     If .Item(i, 0).Text.Length > 0 Then
-                        Dim xx As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = .Item(i, 0).Text)
+                        Dim listedStock As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = .Item(i, 0).Text)
                         ' A symbol missing from the listings finds an empty item; its row stays as it is.
-                        If xx.xName IsNot Nothing Then
-                            .Item(i, 1).Value = xx.xName
-                            .Item(i, 2).Value = xx.xLastSale
-                            .Item(i, 3).Value = xx.xIndustry
-                            .Item(i, 4).Value = xx.xExchange
+                        If listedStock.xName IsNot Nothing Then
+                            .Item(i, 1).Value = listedStock.xName
+                            .Item(i, 2).Value = listedStock.xLastSale
+                            .Item(i, 3).Value = listedStock.xIndustry
+                            .Item(i, 4).Value = listedStock.xExchange
                         End If
                     Else
                         Exit For
