@@ -30,9 +30,6 @@ Partial Public Class Form1
 		Dim strDate As String = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 0).Text
 
 
-		Dim objStock As StockItem = lstStocks.Find(Function(x) x.xSymbol = strTicker)
-
-
 		If Not wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(jk, 5).Text.Contains("-") Then
 			If bProfit Then
 				Dim dsMa As DialogResult = MetroSetMessageBox.Show(Me, "Close out position(s) on " & strTicker & " From " & strDate & " at TP: $" & xTP & "?" & vbCrLf & strMess, "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)

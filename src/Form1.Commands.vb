@@ -27,7 +27,6 @@ Partial Public Class Form1
             If Not ws(e.RangeSelection.Row, 0).Text = "" Then
 
                 chgSymbol = ws(e.RangeSelection.Row, 0).Text
-                Dim currName As String = ws(e.RangeSelection.Row, 1).Text
                 strExchange = ws(e.RangeSelection.Row, 4).Text
 
                 ' symChanged is true only when the selection moves to a different symbol.
@@ -152,7 +151,7 @@ Partial Public Class Form1
                 activeRowportfolio = e.RangeSelection.Row
             Else
                 ' -1 marks a selected row whose first cell is blank.
-                activeRowportfolio = "-1"
+                activeRowportfolio = -1
             End If
 
             Dim ws As SpreadsheetGear.IRange = wbPortfolio.ActiveWorkbook.ActiveWorksheet.Cells
@@ -474,8 +473,6 @@ Partial Public Class Form1
         WorkbookView1.GetLock()
         Dim ws As SpreadsheetGear.IRange = WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
 
-        Dim ctr As Integer = 0
-
         Dim lstSymbols As New List(Of StockItem)
 
         Dim stkObj1 As New StockItem
@@ -497,7 +494,6 @@ Partial Public Class Form1
                 stkObj.xName = ws(r, 1).Text
                 stkObj.xExchange = ws(r, 4).Text
                 lstSymbols.Add(stkObj)
-                ctr = ctr + 1
             Else
                 Exit For
             End If
@@ -505,8 +501,7 @@ Partial Public Class Form1
 
         WorkbookView1.ReleaseLock()
 
-        Dim x As String = Chr(34)
-        Dim strRow As String = "{" & x & "proName" & x & ":" & x & "XXEX1:XXSYM1" & x & "," & x & "title" & x & ":" & x & "XXNAME1" & x & "},"
+        Dim x As String = ControlChars.Quote
 
         Dim symbolist As String = ""
         Dim ctr2 As Integer = 0
@@ -631,8 +626,6 @@ Partial Public Class Form1
 
             WorkbookView1.GetLock()
 
-            Dim wsReportW As SpreadsheetGear.IRange = WorkbookView1.ActiveWorkbook.Worksheets(0).Cells
-
             ' Protection is lifted before SaveAs so the exported file is unprotected.
             WorkbookView1.ActiveWorkbook.Worksheets(0).Unprotect("SHEET_PASSWORD")
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
@@ -648,7 +641,6 @@ Partial Public Class Form1
         If activeTab = "Portfolio" Then
             SaveFileDialog1.FileName = "My Portfolio " & DateTime.Now.Year & DateTime.Now.Month & DateTime.Now.Day & ".xlsx"
             wbPortfolio.GetLock()
-            Dim wsReportP As SpreadsheetGear.IRange = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
 
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 wbPortfolio.ActiveWorkbook.SaveAs(SaveFileDialog1.FileName, FileFormat.OpenXMLWorkbook)

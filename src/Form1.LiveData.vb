@@ -282,7 +282,6 @@ Partial Public Class Form1
         Dim match As sharedparams.StockItem
         Dim price As Double
         Dim qty As Integer
-        Dim expOutlay As Double
         Dim sl As Double  'stop loss
         Dim tp As Double
         If activeTab = "Watchlist" Then
@@ -302,7 +301,6 @@ Partial Public Class Form1
                 Else
                     qty = Math.Floor(My.Settings.TotalAssetVals * (My.Settings.InvestR / 100) / price)
                 End If
-                expOutlay = price * expOutlay
                 ' The loss limit is LowWarn percent of CashVal spread across the units. Abs keeps
                 ' the stop below the price whatever the sign of LowWarn. For example, with 10000
                 ' at 2 percent, 200 over 120 units puts the stop 1.67 below 25, at 23.33.
@@ -325,7 +323,6 @@ Partial Public Class Form1
                     Dim cell = wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells
                     price = cell(activeRowportfolio, 6).Text
                     qty = cell(activeRowportfolio, 5).Text
-                    expOutlay = price * expOutlay
                     Dim maxLoss As Double = Math.Abs(My.Settings.CashVal * (My.Settings.LowWarn / 100))
                     sl = price - (maxLoss / qty)
                     Dim maxGain As Double = Math.Abs(My.Settings.CashVal * (My.Settings.HiWarn / 100))

@@ -165,8 +165,8 @@ Partial Public Class Form1
                     ' The warning bounds are percentages of CashVal. For example, CashVal 10000 with
                     ' HiWarn 5 gives 500. A gain above highbnd, or a loss larger than lowbnd, turns
                     ' the row red.
-                    Dim lowbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.LowWarn / 100), Double))
-                    Dim highbnd As Double = Math.Abs(CType(My.Settings.CashVal * (My.Settings.HiWarn / 100), Double))
+                    Dim lowbnd As Double = Math.Abs(My.Settings.CashVal * (My.Settings.LowWarn / 100))
+                    Dim highbnd As Double = Math.Abs(My.Settings.CashVal * (My.Settings.HiWarn / 100))
                     wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(index, 0).EntireRow.Font.Color = Colors.Black
                     If PL > 0 Then
                         If PL > highbnd Then
@@ -203,8 +203,8 @@ Partial Public Class Form1
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Value = "=SUM(L3:L" & (Math.Max(lastrow, 2) + 1) & ")"
             ' Available cash is the cash plus the realised total minus the cost of open positions. For
             ' example, 10000 + 200 - 3000 = 7200.
-            My.Settings.TotalAvailable = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text) - tcost, Double)
-            My.Settings.TotalAssetVals = CType(My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text), Double)
+            My.Settings.TotalAvailable = My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text) - tcost
+            My.Settings.TotalAssetVals = My.Settings.CashVal + CDbl(wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 11).Text)
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 13).Value = My.Settings.TotalAvailable
 
             wbPortfolio.ActiveWorkbook.Worksheets(My.Settings.PortfolioName).Cells(0, 8).EntireColumn.AutoFit()

@@ -147,7 +147,6 @@ Partial Public Class Form1
             WorkbookView1.GetLock()
             Dim cells As IRange = WorkbookView1.ActiveWorkbook.Worksheets.Item(0).Cells
             Dim strSymbol As String = ""
-            Dim strLast As String = ""
             Dim boolDidChange As Boolean = False
             ' Rows are zero-based and rows 0 and 1 are never read as data, so a stored row of 0 or
             ' 1 means no selection. The watchlist keeps the symbol in column 0, the portfolio in
@@ -155,8 +154,6 @@ Partial Public Class Form1
             If activeRow > 1 Then
                 If cells(activeRow, 0).Text <> "" Then
                     strSymbol = cells(activeRow, 0).Text
-                    Dim strName As String = cells(activeRow, 1).Text
-                    strLast = cells(activeRow, 4).Text
                     ' Only an actual symbol change refreshes the chart and restarts the fetch.
                     ' Returning to a tab on the same row does nothing more.
                     If currSym <> strSymbol.ToUpper Then boolDidChange = True
@@ -236,7 +233,6 @@ Partial Public Class Form1
             If activeRowportfolio > 1 Then
                 If cells(activeRowportfolio, 1).Text <> "" Then
                     strSymbol = cells(activeRowportfolio, 1).Text
-                    Dim strName As String = cells(activeRowportfolio, 2).Text
                     If currSym <> strSymbol.ToUpper Then boolDidChange = True
                     currSym = strSymbol.ToUpper
                     btnSelectedStock.Text = strSymbol.ToUpper
@@ -372,18 +368,13 @@ Partial Public Class Form1
 
         Dim boolIsWeekend As Boolean = False
         Dim currPre As DateTime = NextBell(PRE_HH, PRE_MM, dEST, lstHolidays)
-        Dim CurrPreETA As DateTime = NextBell(OPEN_HH, OPEN_MM, dEST, lstHolidays)
         Dim currOpen As DateTime = NextBell(OPEN_HH2, OPEN_MM2, dEST, lstHolidays)
-        Dim CurrOpenETA As DateTime = NextBell(CLOSE_HH, CLOSE_MM, dEST, lstHolidays)
         Dim currPost As DateTime = NextBell(POST_HH, POST_MM, dEST, lstHolidays)
-        Dim CurrPostETA As DateTime = NextBell(POST_HH2, POST_MM2, dEST, lstHolidays)
         If day = "Saturday" Or day = "Sunday" Then
             strState = "CLOSED"
             ' Set True on weekends so the weekday branch below is skipped.
             boolIsWeekend = True
             Dim currPreSpan As TimeSpan = currPre.Subtract(dEST)
-            Dim currOpenSpan As TimeSpan = currOpen.Subtract(dEST)
-            Dim currPostSpan As TimeSpan = currPost.Subtract(dEST)
 
             lblCurrESTTime.Text = dEST.ToString
             lblCurrLocalTime.Text = DateTime.Now.ToString
