@@ -56,25 +56,25 @@ Public Class frmBellVounter
         ' Sheet 0 holds the session bounds as "H:MM" text. Row 1 is pre-market start and end, row
         ' 2 is market start and end, and row 3 is post-market start and end, in columns 1 and 2.
         Dim PreTimeArray = wsUI(1, 1).Text.Split(New Char() {":"c})
-        Dim MarketTimeArray = wsUI(1, 2).Text.Split(New Char() {":"c})
-        Dim PostTimeArray = wsUI(2, 1).Text.Split(New Char() {":"c})
-        Dim PostTimeArrayEnd = wsUI(2, 2).Text.Split(New Char() {":"c})
-        Dim PreBellTimeArray = wsUI(3, 1).Text.Split(New Char() {":"c})
-        Dim PostBellTimeArray = wsUI(3, 2).Text.Split(New Char() {":"c})
+        Dim PreEndTimeArray = wsUI(1, 2).Text.Split(New Char() {":"c})
+        Dim MarketStartTimeArray = wsUI(2, 1).Text.Split(New Char() {":"c})
+        Dim MarketEndTimeArray = wsUI(2, 2).Text.Split(New Char() {":"c})
+        Dim PostStartTimeArray = wsUI(3, 1).Text.Split(New Char() {":"c})
+        Dim PostEndTimeArray = wsUI(3, 2).Text.Split(New Char() {":"c})
 
         Dim preStart As Integer = CInt(PreTimeArray(0))
-        Dim preStartEnd As Integer = CInt(MarketTimeArray(0))
-        Dim marketStart As Integer = CInt(PostTimeArray(0))
-        Dim marketEnd As Integer = CInt(PostTimeArrayEnd(0))
-        Dim closeStart As Integer = CInt(PreBellTimeArray(0))
-        Dim closeEnd As Integer = CInt(PostBellTimeArray(0))
+        Dim preStartEnd As Integer = CInt(PreEndTimeArray(0))
+        Dim marketStart As Integer = CInt(MarketStartTimeArray(0))
+        Dim marketEnd As Integer = CInt(MarketEndTimeArray(0))
+        Dim closeStart As Integer = CInt(PostStartTimeArray(0))
+        Dim closeEnd As Integer = CInt(PostEndTimeArray(0))
 
         Dim preStartMin As Integer = CInt(PreTimeArray(1))
-        Dim preStartEndMin As Integer = CInt(MarketTimeArray(1))
-        Dim marketStartMin As Integer = CInt(PostTimeArray(1))
-        Dim marketEndMin As Integer = CInt(PostTimeArrayEnd(1))
-        Dim closeStartMin As Integer = CInt(PreBellTimeArray(1))
-        Dim closeEndMin As Integer = CInt(PostBellTimeArray(1))
+        Dim preStartEndMin As Integer = CInt(PreEndTimeArray(1))
+        Dim marketStartMin As Integer = CInt(MarketStartTimeArray(1))
+        Dim marketEndMin As Integer = CInt(MarketEndTimeArray(1))
+        Dim closeStartMin As Integer = CInt(PostStartTimeArray(1))
+        Dim closeEndMin As Integer = CInt(PostEndTimeArray(1))
 
 
         ' Sheet 1 lists holidays from row 1 in column 0 as month/day/year. The first blank cell
@@ -90,22 +90,16 @@ Public Class frmBellVounter
 
         ' Weekend is decided from the day of week in New York.
         Dim dateString2 As String = [cdate].DayOfWeek.ToString()
-        Dim weekend As Boolean = False
-        Dim EOT As DateTime
         Dim PreStartTime As DateTime = Form1.NextBell(preStart, preStartMin, [cdate], xList)
-        Dim PreCloseTime As DateTime = Form1.NextBell(preStartEnd, preStartEndMin, [cdate], xList)
         Dim MarketOpenTime As DateTime = Form1.NextBell(marketStart, marketStartMin, [cdate], xList)
-        Dim PostOpenTime As DateTime = Form1.NextBell(marketEnd, marketEndMin, [cdate], xList)
-        Dim PostCloseTime As DateTime = Form1.NextBell(closeStart, closeStartMin, [cdate], xList)
-        EOT = Form1.NextBell(closeEnd, closeEndMin, [cdate], xList)
+        Dim PostStartTime As DateTime = Form1.NextBell(closeStart, closeStartMin, [cdate], xList)
         If dateString2 = "Saturday" Or dateString2 = "Sunday" Then
             EMCA = "CLOSED"
-            weekend = True
 
             ' Countdowns are the configured times minus the current Eastern time.
             Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])
             Dim subTRes As TimeSpan = MarketOpenTime.Subtract([cdate])
-            Dim subTResB As TimeSpan = PostCloseTime.Subtract([cdate])
+            Dim subTResB As TimeSpan = PostStartTime.Subtract([cdate])
 
             lblMarketStatus.Text = EMCA
 
@@ -142,7 +136,7 @@ Public Class frmBellVounter
 
             Dim subTResA As TimeSpan = PreStartTime.Subtract([cdate])
             Dim subTRes As TimeSpan = MarketOpenTime.Subtract([cdate])
-            Dim subTResB As TimeSpan = PostCloseTime.Subtract([cdate])
+            Dim subTResB As TimeSpan = PostStartTime.Subtract([cdate])
 
             lblMarketStatus.Text = EMCA
 
@@ -157,7 +151,7 @@ Public Class frmBellVounter
 
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles tmrBellC.Tick
+    Private Sub tmrBellC_Tick(sender As Object, e As EventArgs) Handles tmrBellC.Tick
         DoTime()
     End Sub
 
