@@ -24,15 +24,15 @@ Public Class frmAnalysisSettings
         ' Workbook access through a WorkbookView is wrapped in GetLock/ReleaseLock. Each GetLock
         ' here is paired with a ReleaseLock.
         Form1.wbPortfolio.GetLock()
-        Dim nrTicks As Integer = 0
+        Dim nrSheets As Integer = 0
 
         ' Index 0 is skipped because it is the template sheet, not a month, so it can never be
         ' chosen as the current portfolio.
         For Each sheet As IWorksheet In Form1.wbPortfolio.ActiveWorkbook.Worksheets
-            If nrTicks > 0 Then
+            If nrSheets > 0 Then
                 txtPName.Items.Add(sheet.Name)
             End If
-            nrTicks = nrTicks + 1
+            nrSheets = nrSheets + 1
         Next
         ' Setting Text on a DropDownList selects only a matching item. When it matches,
         ' SelectedIndexChanged runs while the lock taken above is still held.
@@ -121,7 +121,7 @@ Public Class frmAnalysisSettings
         txtCash.Text = currentbal
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnNewPortfolio.Click
+    Private Sub btnNewPortfolio_Click_1(sender As Object, e As EventArgs) Handles btnNewPortfolio.Click
         Dim reader As DialogResult = MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "This action will close the current month, transfer open trades to the next month and add profits to Cash Value." & vbCrLf & _
         "Would you like to proceed (this action cannot be reversed)", "Confirm Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If reader = DialogResult.No Then
@@ -170,12 +170,12 @@ Public Class frmAnalysisSettings
                 My.Settings.Save()
                 txtCash.Text = My.Settings.CashVal
                 txtPName.Items.Clear()
-                Dim nrTicks As Integer = 0
+                Dim nrSheets As Integer = 0
                 For Each sheet As IWorksheet In Form1.wbPortfolio.ActiveWorkbook.Worksheets
-                    If nrTicks > 0 Then
+                    If nrSheets > 0 Then
                         txtPName.Items.Add(sheet.Name)
                     End If
-                    nrTicks = nrTicks + 1
+                    nrSheets = nrSheets + 1
                 Next
                 txtPName.Text = My.Settings.PortfolioName
             Finally
@@ -184,7 +184,7 @@ Public Class frmAnalysisSettings
         End If
     End Sub
 
-    Private Sub MetroSetButton1_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
         My.Settings.Days = txtDaysNr.Text
         My.Settings.simsrun = Convert.ToInt32(txtIterations.Value)
         My.Settings.YearsBack = Convert.ToInt32(txtLookbackPeriod.Value)
