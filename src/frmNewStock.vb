@@ -272,7 +272,7 @@ Public Class frmNewStock
         AddStock()
     End Sub
 
-    Private Sub btnOK_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         ' If nothing has been selected, the first listed row is used; with no row listed there is
         ' nothing to add.
         If dgrow Is Nothing AndAlso dgStocks.Rows.Count > 0 Then
