@@ -131,8 +131,6 @@ Module modYHData
                 End If
                 Dim regFigs As List(Of candlehistory) = GetTiingoCandles(sym)
                 Dim avg As Double = 0
-                Dim hhi As Double = 0
-                Dim lli As Double = 50000
                 Dim indx As Integer = 0
                 For Each xitm In regFigs
                     If xitm.xClose > 0 Then
@@ -155,8 +153,6 @@ Module modYHData
                     js.xClose = xitm.xClose
                     js.xVol = xitm.xVolume
                     lstCandles.Add(js)
-                    If hhi < xitm.xHigh Then hhi = xitm.xHigh
-                    If lli > xitm.xLow Then lli = xitm.xLow
                     indx = indx + 1
                 Next
                 StockAveragePrice = Math.Round(avg / indx, 2)
@@ -351,16 +347,11 @@ Module modYHData
 
             If TPSLCheck = True Then
                 Dim datEnd As Date = DateTime.Now
-                Dim datStart As Date = datEnd.AddYears(-My.Settings.YearsBack)
                 Dim ltradedat As Date = DateTime.ParseExact(cc(k, 0).Text, "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
                 Dim tdy As Date = DateTime.ParseExact(datEnd.ToString("yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo), "yyyy-MM-dd", Globalization.DateTimeFormatInfo.InvariantInfo)
 
                 Dim rgi As List(Of candlehistory) = GetTiingoCandles(sym)
                 lstXQ = New List(Of Skender.Stock.Indicators.Quote)
-                Dim indx As Integer = 0
-                Dim avg As Double = 0
-                Dim hhi As Double = 0
-                Dim lli As Double = 50000
                 For Each xitm In rgi
                     If xitm.xClose > 0 Then
                         Dim qqu As New Skender.Stock.Indicators.Quote
@@ -372,7 +363,6 @@ Module modYHData
                         qqu.Volume = xitm.xVolume
                         lstXQ.Add(qqu)
                     End If
-                    indx = indx + 1
                 Next
                 ' The note carries " - TP: x | SL: y" after its own text, which may hold a dash too.
                 If cc(k, 13).Text.Contains("- TP:") Then
@@ -384,8 +374,6 @@ Module modYHData
                     Dim tprof As Double = Math.Round(CDbl(ltg), 2)
                     Dim slos As Double = Math.Round(CDbl(slt), 2)
                     Dim crtPr As Double = cc(k, 7).Text 'current price
-                    Dim stkItem As StockItem
-                    stkItem = lstStocks.Find(Function(x) x.xSymbol = sym)
 
 
                     Dim isClosed As Boolean = False
@@ -403,14 +391,14 @@ Module modYHData
                     End If
 
                     If ltradedat <> tdy Then 'If the trade was initiated today, you cannot reason on it because it has not been established.
-                        If tprof <= CDbl(lstXQ(lstXQ.Count - 1).High) Then
+                        If tprof <= lstXQ(lstXQ.Count - 1).High Then
                             If isClosed = False Then
                                 isClosed = True
                                 Form1.AutoCloseTrade(k, tprof, slos, crtPr, True, "Stock High (" & Math.Round(lstXQ(lstXQ.Count - 1).High, 2) & ") >= Target Price: $" & tprof)
 
                             End If
                         End If
-                        If slos >= CDbl(lstXQ(lstXQ.Count - 1).Low) Then
+                        If slos >= lstXQ(lstXQ.Count - 1).Low Then
                             If isClosed = False Then
                                 Form1.AutoCloseTrade(k, tprof, slos, crtPr, False, "Stock Low (" & Math.Round(lstXQ(lstXQ.Count - 1).Low, 2) & ") <= Stop Loss: $" & slos)
 
@@ -672,14 +660,14 @@ Module modYHData
 
             End If
 
-            Dim tingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
+            Dim tiingoURL As String = "https://api.tiingo.com/tiingo/daily/" & strSym & "/prices?startDate=" & yrfrm & "&endDate=" & yrto & "&format=csv&resampleFreq=daily&token=YOUR_TIINGO_TOKEN"
             Dim fln As String = Application.StartupPath & "\stocks\quotes\" & strSym & ".csv"
             If My.Computer.FileSystem.FileExists(fln) Then
                 My.Computer.FileSystem.DeleteFile(fln, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
             End If
             Using downloader As New WebClient()
-                downloader.DownloadFile(tingoURL, fln)                'download the file
+                downloader.DownloadFile(tiingoURL, fln)                'download the file
 
             End Using
             Dim newwb As IWorkbook = SpreadsheetGear.Factory.GetWorkbook(fln, Globalization.CultureInfo.CurrentCulture)
