@@ -544,7 +544,7 @@ Public Class ML_Predict
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnTradeLow.Click
+    Private Sub btnTradeLow_Click(sender As Object, e As EventArgs) Handles btnTradeLow.Click
         Me.Visible = False
         Form1.tabMain.SelectedIndex = 1
 
@@ -567,7 +567,7 @@ Public Class ML_Predict
         Me.Close()
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles btnTradeHigh.Click
+    Private Sub btnTradeHigh_Click(sender As Object, e As EventArgs) Handles btnTradeHigh.Click
         Me.Visible = False
         Form1.tabMain.SelectedIndex = 1
 
@@ -643,7 +643,7 @@ Public Class ML_Predict
 
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnPredictMain.Click
+    Private Sub btnPredictMain_Click(sender As Object, e As EventArgs) Handles btnPredictMain.Click
         ' While this is set, Renew exits at once, so the results shown here are not cleared.
         skipPredictionUpdate = True
         lblLastCost.Text = "Last Prediction Market Price: " & txtOpen.Text

@@ -233,7 +233,7 @@ Public Class frmFinder
     ''' The worker checks xstop once per stock, so the stock in progress finishes first. Emptying
     ''' the cache makes the next Find fetch again.
     ''' </summary>
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnAbort.Click
+    Private Sub btnAbort_Click(sender As Object, e As EventArgs) Handles btnAbort.Click
         xstop = True
         btnView.Enabled = True
         btnFind.Enabled = False
@@ -243,14 +243,14 @@ Public Class frmFinder
         lstSearchStocks.Clear()
     End Sub
 
-    Private Sub MetroSetButton3_Click(sender As Object, e As EventArgs) Handles btnIgnore.Click
+    Private Sub btnIgnore_Click(sender As Object, e As EventArgs) Handles btnIgnore.Click
         ' Ignore only removes the row from the grid. It does not add the symbol to the saved
         ' ignore list. With no row clicked, or the clicked row already gone, there is nothing to
         ' remove.
         If dgrow IsNot Nothing AndAlso dgrow.DataGridView Is dgStocks Then dgStocks.Rows.Remove(dgrow)
     End Sub
 
-    Private Sub MetroSetButton4_Click(sender As Object, e As EventArgs) Handles btnRecall.Click
+    Private Sub btnRecall_Click(sender As Object, e As EventArgs) Handles btnRecall.Click
         ' Entries are matched against lstStocks by exact, case-sensitive symbol. Replacing
         ' lstSearchStocks empties the cache, so the next Find fetches afresh.
         If My.Settings.strArrFoundSyms.Contains("~") Then
@@ -271,7 +271,7 @@ Public Class frmFinder
         End If
     End Sub
 
-    Private Sub MetroSetButton5_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Dim str As String = ""
 
         For Each row As DataGridViewRow In dgStocks.Rows
@@ -286,7 +286,7 @@ Public Class frmFinder
 
     End Sub
 
-    Private Sub MetroSetButton6_Click(sender As Object, e As EventArgs) Handles btnView.Click
+    Private Sub btnView_Click(sender As Object, e As EventArgs) Handles btnView.Click
         Me.Hide()
 
         If dgrow Is Nothing Then
@@ -372,7 +372,7 @@ Public Class frmFinder
     Dim xstop As Boolean
     Dim scanI As Integer
 
-    Private Sub MetroSetButton2_Click(sender As Object, e As EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
 
         ' Criteria are saved before the scan so they are restored the next time the form loads.
         My.Settings.findCloseMax = txtCloseMax.Text

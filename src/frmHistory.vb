@@ -366,7 +366,7 @@ Public Class frmHistory
         historyopen = True
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnSwitch.Click
+    Private Sub btnSwitch_Click(sender As Object, e As EventArgs) Handles btnSwitch.Click
         If btnSwitch.Text = "View Closing Trade  >>" Then
             btnSwitch.Text = "<<  View Opening Trade"
             GetHistory()
