@@ -4,7 +4,7 @@ Public Class ML_Predict
     Dim predLow As Double
     Dim predHigh As Double
     Dim dblRMS As Double
-    Dim dblSqaured As Double
+    Dim dblSquared As Double
     Public Shared xCandles As New ctrlCandles
     Public Shared xStoch As New ctrlStoch
     Public Shared xMACD As New ctrlMACD
@@ -259,7 +259,7 @@ Public Class ML_Predict
         predLow = 999999999
         predHigh = 0
         dblRMS = 0
-        dblSqaured = 0
+        dblSquared = 0
 
         consoleControl.InternalRichTextBox.Text = ""
 
@@ -363,7 +363,7 @@ Public Class ML_Predict
                         sR = sR.Replace("AverageR-squared:", "")
                         sR = sR.Replace("*", "")
                         txtRSquared.Text = sR
-                        dblSqaured = dblSqaured + sR
+                        dblSquared = dblSquared + sR
                     End If
 
                     If sStr.Contains("Predicted Close:") = True Then
@@ -386,35 +386,35 @@ Public Class ML_Predict
                         ' branch.
                         If iPredRuns = (My.Settings.simsrun - 1) Then
                             dblRMS = dblRMS / My.Settings.simsrun
-                            dblSqaured = dblSqaured / My.Settings.simsrun
+                            dblSquared = dblSquared / My.Settings.simsrun
 
                             ' The bands are centred on 1.0 and tested in order, so the last match
                             ' wins. Exactly 1.2 passes this test and the 1.1 to 1.2 test, and ends
                             ' as Somewhat Confident.
-                            If dblSqaured <= 0.8 Or dblSqaured >= 1.2 Then
+                            If dblSquared <= 0.8 Or dblSquared >= 1.2 Then
                                 lblConfidence.Text = "Confidence Level: Not Very Confident"
                             End If
 
-                            If dblSqaured > 0.8 And dblSqaured < 0.9 Then
+                            If dblSquared > 0.8 And dblSquared < 0.9 Then
                                 lblConfidence.Text = "Confidence Level: Somewhat Confident"
                             End If
 
-                            If dblSqaured >= 0.9 And dblSqaured < 0.95 Then
+                            If dblSquared >= 0.9 And dblSquared < 0.95 Then
                                 lblConfidence.Text = "Confidence Level: Confident"
                             End If
 
-                            If dblSqaured >= 0.95 And dblSqaured <= 1.05 Then
+                            If dblSquared >= 0.95 And dblSquared <= 1.05 Then
                                 lblConfidence.Text = "Confidence Level: Very Confident"
                             End If
 
-                            If dblSqaured > 1.05 And dblSqaured <= 1.1 Then
+                            If dblSquared > 1.05 And dblSquared <= 1.1 Then
                                 lblConfidence.Text = "Confidence Level: Confident"
                             End If
-                            If dblSqaured > 1.1 And dblSqaured <= 1.2 Then
+                            If dblSquared > 1.1 And dblSquared <= 1.2 Then
                                 lblConfidence.Text = "Confidence Level: Somewhat Confident"
                             End If
                             txtRMS.Text = dblRMS
-                            txtRSquared.Text = dblSqaured
+                            txtRSquared.Text = dblSquared
 
                             ' Math.Round rounds half to even by default, so 2.125 shows as 2.12.
                             ' Setting these texts also enables the trade buttons through their
@@ -466,8 +466,8 @@ Public Class ML_Predict
 
         Dim sBid As String = xarr(0).Replace("Bid:", "")
         Dim sAsk As String = xarr(1).Replace("Ask:", "")
-        Dim xBid() As String = sAsk.Split("x")
-        Dim xaskprice As Double = xBid(0)
+        Dim xAsk() As String = sAsk.Split("x")
+        Dim xaskprice As Double = xAsk(0)
 
         txtOpen.Text = xaskprice
 
@@ -591,8 +591,8 @@ Public Class ML_Predict
         Dim iMsgCounter As Integer = 0
         ' The first item with ImageIndex 3 is removed. If there is none, iMsgCounter equals the
         ' item count and RemoveAt throws.
-        For Each Str As ListViewItem In Form1.lvWindows.Items
-            If Str.ImageIndex = 3 Then
+        For Each lvItem As ListViewItem In Form1.lvWindows.Items
+            If lvItem.ImageIndex = 3 Then
                 Exit For
             End If
             iMsgCounter += 1

@@ -590,7 +590,7 @@ Public Class frmFinder
                     ' candles are requested.
                     If stk.xLastSale > txtCloseMin.Text And stk.xLastSale < txtCloseMax.Text Then
                     Else
-                        GoTo whatever2
+                        GoTo nextStock
                     End If
 
                     ' Any failure while fetching or computing indicators drops just this stock,
@@ -763,7 +763,7 @@ Public Class frmFinder
                 End If
 
 ' Jump target for stocks outside the close range.
-whatever2:
+nextStock:
             Next
         End If
     End Sub

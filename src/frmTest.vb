@@ -71,11 +71,11 @@ Public Class frmTest
                 ' sortTime is read as seconds since the Unix epoch. No time zone conversion is
                 ' applied, so the label shows the UTC date.
                 Dim ts As DateTime = New DateTime(1970, 1, 1).AddSeconds(sort_time)
-                Dim lblHdr As String = "Pattern Name: " & results("points")(x)("patternname")
-                Dim lblHdea As String = "Pattern Type: " & results("points")(x)("patterntype")
-                Dim lblp1p2 As String = "Profit 1: " & results("points")(x)("profit1") & " - Profit 2: " & results("points")(x)("profit2")
-                Dim lblSp As String = "Start Price: " & results("points")(x)("start_price")
-                Dim lblSL As String = "Stop Loss: " & results("points")(x)("stoploss")
+                Dim strPatName As String = "Pattern Name: " & results("points")(x)("patternname")
+                Dim strPatType As String = "Pattern Type: " & results("points")(x)("patterntype")
+                Dim strProfits As String = "Profit 1: " & results("points")(x)("profit1") & " - Profit 2: " & results("points")(x)("profit2")
+                Dim strStartPrice As String = "Start Price: " & results("points")(x)("start_price")
+                Dim strStopLoss As String = "Stop Loss: " & results("points")(x)("stoploss")
 
                 Dim lblPatDat As New Label
                 Dim lblPatTxt As New Label
@@ -103,11 +103,11 @@ Public Class frmTest
                 lblsp1.Width = fpanelPat.Width - 20
                 lblsl1.Width = fpanelPat.Width - 20
                 lblPatDat.Text = ts.ToShortDateString
-                lblPatTxt.Text = lblHdr
-                lblPatea.Text = lblHdea
-                lblp1p21.Text = lblp1p2
-                lblsp1.Text = lblSp
-                lblsl1.Text = lblSL
+                lblPatTxt.Text = strPatName
+                lblPatea.Text = strPatType
+                lblp1p21.Text = strProfits
+                lblsp1.Text = strStartPrice
+                lblsl1.Text = strStopLoss
                 fpanelPat.Controls.Add(lblPatDat)
                 fpanelPat.Controls.Add(lblPatTxt)
                 fpanelPat.Controls.Add(lblPatea)
@@ -132,21 +132,21 @@ Public Class frmTest
                 Dim sug_sell As String = "Sell: " & results1("technicalAnalysis")("count")("sell")
                 Dim sug_signal As String = "Signal: " & results1("technicalAnalysis")("signal")
                 Dim sug_trendADX As String = results1("trend")("adx")
-                Dim adxrangee As String
+                Dim adxrange As String
                 ' The string is converted to a number for these comparisons. Neighbouring bands
                 ' overlap (24.5 passes both the first and second tests), and the later assignment
                 ' wins. An ADX of 0 or below leaves the text Nothing, so the label shows blank.
                 If sug_trendADX > 0 And sug_trendADX < 25 Then
-                adxrangee = "ADX: " & sug_trendADX & " - " & "Absent or Weak Trend"
+                adxrange = "ADX: " & sug_trendADX & " - " & "Absent or Weak Trend"
             End If
                 If sug_trendADX > 24 And sug_trendADX < 50 Then
-                    adxrangee = "ADX: " & sug_trendADX & " - " & "Strong Trend"
+                    adxrange = "ADX: " & sug_trendADX & " - " & "Strong Trend"
                 End If
                 If sug_trendADX > 49 And sug_trendADX < 75 Then
-                    adxrangee = "ADX: " & sug_trendADX & " - " & "Very Strong Trend"
+                    adxrange = "ADX: " & sug_trendADX & " - " & "Very Strong Trend"
                 End If
                 If sug_trendADX > 74 Then
-                    adxrangee = "ADX: " & sug_trendADX & " - " & "Extremely Strong Trend"
+                    adxrange = "ADX: " & sug_trendADX & " - " & "Extremely Strong Trend"
                 End If
 
 
@@ -154,33 +154,33 @@ Public Class frmTest
 
                 Dim lblBuy As New Label
                 Dim lblneutral As New Label
-                Dim lbllight As New Label
+                Dim lblsell As New Label
                 Dim lblsignal As New Label
                 Dim lbladx As New Label
                 Dim lbltres As New Label
 
                 lblBuy.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
                 lblneutral.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
-                lbllight.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
+                lblsell.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
                 lblsignal.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
                 lbladx.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
                 lbltres.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Italic)
                 lblBuy.Width = fPanelSug.Width - 20
                 lblneutral.Width = fPanelSug.Width - 20
-                lbllight.Width = fPanelSug.Width - 20
+                lblsell.Width = fPanelSug.Width - 20
                 lblsignal.Width = fPanelSug.Width - 20
                 lbladx.Width = fPanelSug.Width - 20
                 lbltres.Width = fPanelSug.Width - 20
                 lblBuy.Text = sug_buy
                 lblneutral.Text = sug_neutral
-                lbllight.Text = sug_sell
+                lblsell.Text = sug_sell
                 lblsignal.Text = sug_signal
-                lbladx.Text = adxrangee
+                lbladx.Text = adxrange
                 lbltres.Text = sug_TRESIN
 
                 fPanelSug.Controls.Add(lblBuy)
                 fPanelSug.Controls.Add(lblneutral)
-                fPanelSug.Controls.Add(lbllight)
+                fPanelSug.Controls.Add(lblsell)
                 fPanelSug.Controls.Add(lblsignal)
                 fPanelSug.Controls.Add(lbladx)
                 fPanelSug.Controls.Add(lbltres)
@@ -190,8 +190,8 @@ Public Class frmTest
 
             ' Each comma adds one piece, and the loop below runs inclusively from 0. Example:
             ' {"levels":[1.5,2.5,3.0]} splits into 3 pieces, giving 2, so x covers indexes 0 to 2.
-            Dim ss12 As String() = tst12.Split(",")
-            countmydata = ss12.Count - 1
+            Dim levelPieces As String() = tst12.Split(",")
+            countmydata = levelPieces.Count - 1
             Dim stopbx As String = results12("levels")(0)
             For x = 0 To countmydata
                 ' Each support level is handed to the chart by its position in the levels array.
