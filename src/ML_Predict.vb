@@ -464,7 +464,6 @@ Public Class ML_Predict
         ' before "x" is kept, so "Ask: 12.35 x 1000" gives 12.35.
         Dim xarr() As String = modYHData.lstQuotePriceData.Item(2).Replace(" ", "").Split("|")
 
-        Dim sBid As String = xarr(0).Replace("Bid:", "")
         Dim sAsk As String = xarr(1).Replace("Ask:", "")
         Dim xAsk() As String = sAsk.Split("x")
         Dim xaskprice As Double = xAsk(0)

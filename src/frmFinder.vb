@@ -258,7 +258,6 @@ Public Class frmFinder
             dgStocks.Rows.Clear()
             For Each str As String In arr
                 If str.Length > 0 Then
-                    Dim ignorelist As New List(Of String)
                     lstSearchStocks = New List(Of SearchStock)
 
                     Dim st As StockItem = lstStocks.Find(Function(x) x.xSymbol = str)
@@ -430,11 +429,9 @@ Public Class frmFinder
         If lstSearchStocks.Count > 0 Then
             Dim foundCtr As Integer = 0
             Dim recCtr As Integer = 0
-            Dim stochCtr As Integer = 0
 
             Me.Invoke(Sub() dgStocks.Rows.Clear())
 
-            Dim foundLst As New List(Of String)
             Dim ignorelist As New List(Of String)
 
             ' The ignore list is split only when it contains "|". A single entry with no separator
@@ -470,8 +467,6 @@ Public Class frmFinder
                                 If stk.xVolume > CInt(txtVol.Text) Then
                                     Dim passed As Boolean = False
 
-                                    Dim xstochDown As Integer = 0
-
                                     If cbEIgnore.Checked And cbSIgnore.Checked Then
                                         passed = True
                                     End If
@@ -483,8 +478,6 @@ Public Class frmFinder
                                         For i = 1 To days
                                             If Math.Round(CDbl(stk.xStochs(stk.xStochs.Count - i).Oscillator), 2) < txtSBelow.Text And Math.Round(CDbl(stk.xStochs(stk.xStochs.Count - i).Oscillator), 2) > txtSAbove.Text Then
                                                 passed = True
-                                                stochCtr = stochCtr + 1
-                                                xstochDown = xstochDown + 1
                                             End If
                                         Next
                                     End If
@@ -536,13 +529,7 @@ Public Class frmFinder
                                     End If
 
                                     If passed Then
-                                        Dim resStr As String = CStr(stk.xStochLast) + " @ " + stk.xDate
-
-                                        If xstochDown > 1 Then
-                                            resStr = resStr + " - " + xstochDown.ToString + " trade days ago"
-                                        End If
                                         Dim st As StockItem = lstStocks.Find(Function(x) x.xSymbol = stk.xsym)
-                                        resStr = resStr + " - " + st.xIndustry
 
                                         Me.Invoke(Sub() dgStocks.Rows.Add(New String() {stk.xsym, stk.xLastSale, st.xIndustry}))
 
@@ -559,9 +546,7 @@ Public Class frmFinder
         Else
 
             Dim foundCtr As Integer = 0
-            Dim stochCtr As Integer = 0
             Dim recCtr As Integer = 0
-            Dim foundLst As New List(Of String)
 
             lstSearchStocks = New List(Of SearchStock)
             Me.Invoke(Sub() dgStocks.Rows.Clear())
@@ -658,8 +643,6 @@ Public Class frmFinder
                         If lstXQ_modal(lstXQ_modal.Count - 1).Volume > CInt(txtVol.Text) Then
                             Dim passed As Boolean = False
 
-                            Dim xstochDown As Integer = 0
-
                             ' With both sections ignored, the stock starts as passed and only the
                             ' ATR gate below can still reject it.
                             If cbEIgnore.Checked And cbSIgnore.Checked Then
@@ -673,11 +656,9 @@ Public Class frmFinder
                                     ' being the latest bar. Both ends of the band are exclusive
                                     ' after rounding to 2 places. Example: days = 2, above 20,
                                     ' below 34, latest two values 40.00 and 25.00 gives passed =
-                                    ' True and xstochDown = 1.
+                                    ' True.
                                     If Math.Round(CDbl(stparams(stparams.Count - i).Oscillator), 2) < txtSBelow.Text And Math.Round(CDbl(stparams(stparams.Count - i).Oscillator), 2) > txtSAbove.Text Then
                                         passed = True
-                                        stochCtr = stochCtr + 1
-                                        xstochDown = xstochDown + 1
                                     End If
 
                                 Next
@@ -740,13 +721,7 @@ Public Class frmFinder
                             End If
 
                             If passed Then
-                                Dim resStr As String = CStr(Math.Round(CDbl(stparams(stparams.Count - 1).Oscillator), 2)) + " @ " + CStr(stparams(stparams.Count - 1).Date)
-
-                                If xstochDown > 1 Then
-                                    resStr = resStr + " - " + xstochDown.ToString + " trade days ago"
-                                End If
                                 Dim st As StockItem = lstStocks.Find(Function(x) x.xSymbol = stk.xSymbol)
-                                resStr = resStr + " - " + st.xIndustry
 
                                 ' The grid is owned by the UI thread, so rows are added through
                                 ' Invoke.

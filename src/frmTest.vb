@@ -192,7 +192,6 @@ Public Class frmTest
             ' {"levels":[1.5,2.5,3.0]} splits into 3 pieces, giving 2, so x covers indexes 0 to 2.
             Dim levelPieces As String() = tst12.Split(",")
             countmydata = levelPieces.Count - 1
-            Dim stopbx As String = results12("levels")(0)
             For x = 0 To countmydata
                 ' Each support level is handed to the chart by its position in the levels array.
                 yctrCandles.AddSupport(x, results12("levels")(x))
