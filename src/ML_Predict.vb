@@ -339,7 +339,7 @@ Public Class ML_Predict
             sSecond(0) = sSecond(0).Replace("Using model to make single prediction", "")
 
             consoleControl.InternalRichTextBox.Text = consoleControl.InternalRichTextBox.Text & vbCrLf & sSecond(0)
-            Dim sArray() As String = consoleControl.InternalRichTextBox.Text.Split(Chr(10))
+            Dim sArray() As String = consoleControl.InternalRichTextBox.Text.Split(vbLf)
             consoleControl.InternalRichTextBox.Text = "==================================== Results ===================================" & vbCrLf
 
             For Each sStr As String In sArray
