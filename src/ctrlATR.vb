@@ -20,7 +20,7 @@ Public Class tl_ATR
     ''' <summary>
     ''' The constructor is private, so this shared field is the only instance.
     ''' </summary>
-    Public Shared MyAddSingleton As New tl_ATR()
+    Public Shared MyATRSingleton As New tl_ATR()
 
     Function TI_CallByName(ByVal name As String, ParamArray params() As Object) As Object
         Dim val_return As Object = 0

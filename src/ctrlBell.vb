@@ -11,13 +11,13 @@ Public Class ctrlBell
             New ChromiumWebBrowser(Application.StartupPath & "\pages\bellCounter.html") With {
             .Dock = DockStyle.Fill
         }
-        AddHandler xBrowser1.LoadingStateChanged, AddressOf OnLoadingStateChanged1
+        AddHandler xBrowser1.LoadingStateChanged, AddressOf OnLoadingStateChanged
         Me.Panel1.Controls.Add(xBrowser1)
         ' Keeps the wait image above the browser until loading ends.
         PictureBox1.BringToFront()
     End Sub
 
-    Public Sub OnLoadingStateChanged1(sender As Object, args As LoadingStateChangedEventArgs)
+    Public Sub OnLoadingStateChanged(sender As Object, args As LoadingStateChangedEventArgs)
 
         If args.IsLoading = False Then
             Try

@@ -33,15 +33,15 @@ Public Class ctrlCandles
                 xvVol = txtVol.Text
             End If
 
-            Dim xxLstTmp As CandleStick
-            xxLstTmp.xid = xx - 1
-            xxLstTmp.xDate = lstCandles(lstCandles.Count - xx).xDate
-            xxLstTmp.xHigh = lstCandles(lstCandles.Count - xx).xHigh
-            xxLstTmp.xLow = lstCandles(lstCandles.Count - xx).xLow
-            xxLstTmp.xOpen = lstCandles(lstCandles.Count - xx).xOpen
-            xxLstTmp.xClose = lstCandles(lstCandles.Count - xx).xClose
-            xxLstTmp.xVol = lstCandles(lstCandles.Count - xx).xVol
-            lstSmallStocks.Add(xxLstTmp)
+            Dim xxCandle As CandleStick
+            xxCandle.xid = xx - 1
+            xxCandle.xDate = lstCandles(lstCandles.Count - xx).xDate
+            xxCandle.xHigh = lstCandles(lstCandles.Count - xx).xHigh
+            xxCandle.xLow = lstCandles(lstCandles.Count - xx).xLow
+            xxCandle.xOpen = lstCandles(lstCandles.Count - xx).xOpen
+            xxCandle.xClose = lstCandles(lstCandles.Count - xx).xClose
+            xxCandle.xVol = lstCandles(lstCandles.Count - xx).xVol
+            lstSmallStocks.Add(xxCandle)
             xxP1 = xxP1 + Math.Round(lstCandles(lstCandles.Count - xx).xLow, 2)
 
             If xxP2 < lstCandles(lstCandles.Count - xx).xHigh Then

@@ -103,9 +103,9 @@ Public Class ctrlMessage1
     Sub DoNews()
 
         ' The start is the day before the picked date, which may fall in the month before.
-        Dim eyear As String = DateTimePicker1.Value.AddDays(-1).Year
-        Dim emonth As String = DateTimePicker1.Value.AddDays(-1).Month
-        Dim eday As String = DateTimePicker1.Value.AddDays(-1).Day
+        Dim syear As String = DateTimePicker1.Value.AddDays(-1).Year
+        Dim smonth As String = DateTimePicker1.Value.AddDays(-1).Month
+        Dim sday As String = DateTimePicker1.Value.AddDays(-1).Day
 
         Dim dtx As Date = Date.Today.AddDays(-1)
         Dim yyyy As String = dtx.Year
@@ -113,12 +113,12 @@ Public Class ctrlMessage1
         Dim xdd As String = dtx.Day
 
         ' Zero-padding builds yyyy-MM-dd strings, e.g. month 3 becomes "03".
-        If emonth.Length = 1 Then
-            emonth = "0" & emonth
+        If smonth.Length = 1 Then
+            smonth = "0" & smonth
         End If
 
-        If eday.Length = 1 Then
-            eday = "0" & eday
+        If sday.Length = 1 Then
+            sday = "0" & sday
         End If
 
         If xmm.Length = 1 Then
@@ -129,7 +129,7 @@ Public Class ctrlMessage1
             xdd = "0" & xdd
         End If
 
-        sDate = eyear & "-" & emonth & "-" & eday
+        sDate = syear & "-" & smonth & "-" & sday
         eDate = yyyy.ToString & "-" & xmm & "-" & xdd
 
         ' Every date change refetches, so the previous results are removed first.

@@ -94,10 +94,10 @@ Public Class ctrlNews
             Dim daysDiff As Integer = CInt(nItem.Datetime / 60 / 60 / 24)
 
             ' Datetime is read as Unix seconds, and only the date part is shown.
-            Dim Diff As DateTime = New DateTime(1970, 1, 1).AddSeconds(nItem.Datetime - 1)
+            Dim pubDate As DateTime = New DateTime(1970, 1, 1).AddSeconds(nItem.Datetime - 1)
             ' The three-character sequences are replaced before their two-character prefix, or only
             ' a dash would be left.
-            lblTitle.Text = nItem.Headline.Replace("â€™", "'") & " (" & Diff.Date.ToShortDateString & ")"
+            lblTitle.Text = nItem.Headline.Replace("â€™", "'") & " (" & pubDate.Date.ToShortDateString & ")"
             lblTitle.Text = lblTitle.Text.Replace("â€˜", "'")
             lblTitle.Text = lblTitle.Text.Replace("â€", "-")
             lblURL.Text = nItem.Url

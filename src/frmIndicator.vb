@@ -17,14 +17,14 @@ Public Class frmIndicator
         End If
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnEMA.Click
+    Private Sub btnEMA_Click(sender As Object, e As EventArgs) Handles btnEMA.Click
         ' The colour is sent as the signed Integer from ToArgb, so period 18 in opaque red gives
         ' "EMA|18|-65536".
         IndicatorToAdd = "EMA|" + txtEMAPeriod.Text + "|" & btnEMAColor.BackColor.ToArgb
         Me.Close()
     End Sub
 
-    Private Sub MetroSetButton2_Click(sender As Object, e As EventArgs) Handles btnSMA.Click
+    Private Sub btnSMA_Click(sender As Object, e As EventArgs) Handles btnSMA.Click
         IndicatorToAdd = "SMA|" + txtSMAPeriod.Text + "|" & btnSMAColor.BackColor.ToArgb
         Me.Close()
     End Sub
