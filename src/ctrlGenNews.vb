@@ -44,8 +44,8 @@ Public Class ctrlGenNews
             picSep2.SizeMode = PictureBoxSizeMode.StretchImage
 
             lblTitle.Width = pnlNews.Width - 20
-            lblTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
-            lblPara.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, CType(System.Drawing.FontStyle.Italic, System.Drawing.FontStyle))
+            lblTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline)
+            lblPara.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Italic)
             lblPara.Width = pnlNews.Width - 20
             lblPara.Height = 50
             lblLink.AutoSize = True

@@ -130,7 +130,7 @@ Public Class ctrlMessage1
         End If
 
         sDate = syear & "-" & smonth & "-" & sday
-        eDate = yyyy.ToString & "-" & xmm & "-" & xdd
+        eDate = yyyy & "-" & xmm & "-" & xdd
 
         ' Every date change refetches, so the previous results are removed first.
         DisposeControls(pnlNews)

@@ -43,7 +43,7 @@ Public Class frmTPAL
             Dim LowerSW As Double = Math.Abs((myNewCashVal * (My.Settings.LowWarn / 100)))
             Dim myLoss As Double = ((mymarketprice) - (LowerSW / myqty))
             Dim HiSW As Double = Math.Abs((myNewCashVal * (My.Settings.HiWarn / 100)))
-            Dim myProfit As Double = (HiSW / CInt(myqty)) + mymarketprice
+            Dim myProfit As Double = (HiSW / myqty) + mymarketprice
 
             txtTP.Text = Math.Round(myProfit, 2)
             txtSL.Text = Math.Round(myLoss, 2)
