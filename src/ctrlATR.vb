@@ -110,7 +110,7 @@ Public Class ctrlATR
 
         Dim quotes As IEnumerable(Of Quote) = sharedparams.lstXQ
         Dim atrr As IEnumerable(Of AtrResult) = Indicator.GetAtr(quotes, My.Settings.ATRPeriod)
-        Dim atr, atrp As List(Of Double)
+        Dim atr As List(Of Double)
         Dim lstdates As List(Of String)
 
         ' Areas and series are rebuilt on each call, so repeated calls do not stack series.
@@ -127,7 +127,6 @@ Public Class ctrlATR
         End With
 
         atr = New List(Of Double)
-        atrp = New List(Of Double)
         lstdates = New List(Of String)
 
         Dim ymn As Double
@@ -138,7 +137,6 @@ Public Class ctrlATR
         ' Walks backward from the newest result. J = 1 is the last element.
         For J As Integer = 1 To My.Settings.Days
             atr.Add(Math.Round(Convert.ToDouble(atrr(atrr.Count - J).Atr), 2))
-            atrp.Add(Math.Round(Convert.ToDouble(atrr(atrr.Count - J).Atrp), 2))
             lstdates.Add(atrr(atrr.Count - J).Date)
             ' A null Atr compares as Nothing, which If treats as False, so empty results never
             ' lower the minimum.
@@ -152,7 +150,6 @@ Public Class ctrlATR
 
         ' Values were collected newest first. Reversing puts the oldest on the left.
         atr.Reverse()
-        atrp.Reverse()
         lstdates.Reverse()
 
         ' adding formatting

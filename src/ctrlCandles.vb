@@ -9,7 +9,6 @@ Public Class ctrlCandles
 
         lstSmallStocks = New List(Of CandleStick)
         Dim xxP1 As Double = 0
-        Dim xxP2 As Double = 0
         ' Starts at 50000, so only lows below that are tracked as the minimum.
         Dim xxP3 As Double = 50000
         Chart1.Annotations.Clear()
@@ -44,9 +43,6 @@ Public Class ctrlCandles
             lstSmallStocks.Add(xxCandle)
             xxP1 = xxP1 + Math.Round(lstCandles(lstCandles.Count - xx).xLow, 2)
 
-            If xxP2 < lstCandles(lstCandles.Count - xx).xHigh Then
-                xxP2 = lstCandles(lstCandles.Count - xx).xHigh
-            End If
             If xxP3 > lstCandles(lstCandles.Count - xx).xLow Then
                 xxP3 = lstCandles(lstCandles.Count - xx).xLow
             End If
@@ -212,12 +208,10 @@ Public Class ctrlCandles
         End With
 
         Dim xlst As New List(Of Double)
-        Dim xlstdates As New List(Of String)
         ' Takes the newest xp results and reverses them to oldest-first to line up with the candle
         ' points. .Value throws if an entry in that range has no value.
         For x = 1 To xp
             xlst.Add(Convert.ToDouble(EMA(EMA.Count - x).Ema.Value))
-            xlstdates.Add(CStr(EMA(EMA.Count - x).Date))
         Next
         xlst.Reverse()
         For i = 1 To xp
@@ -254,10 +248,8 @@ Public Class ctrlCandles
         End With
 
         Dim xlst As New List(Of Double)
-        Dim xlstdates As New List(Of String)
         For x = 1 To xp
             xlst.Add(Convert.ToDouble(SMA(SMA.Count - x).Sma.Value))
-            xlstdates.Add(CStr(SMA(SMA.Count - x).Date))
         Next
 
         xlst.Reverse()
@@ -335,7 +327,6 @@ Public Class ctrlCandles
             .IsVisibleInLegend = False
         End With
         Dim xlst As New List(Of Double)
-        Dim xlstdates As New List(Of String)
         For x = 1 To xp
             xlst.Add(xval)
         Next

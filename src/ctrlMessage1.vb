@@ -142,16 +142,12 @@ Public Class ctrlMessage1
             Dim lblhl As New Label
             Dim lbldesc As New Label
             Dim lnklbl As New LinkLabel
-            Dim pic As New PictureBox
 
             lblhl.Width = Me.pnlNews.Width - 20
             lblhl.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Bold Or FontStyle.Underline)
             lbldesc.Width = Me.pnlNews.Width - 20
             lbldesc.Height = 50
             lnklbl.AutoSize = True
-            Dim epochs As Double = item.Datetime
-            Dim seconds As Double = (epochs / 60) / 60 / 24
-            Dim days As Integer = seconds
             Dim d As New Date(1970, 1, 1)
             ' Datetime is read as Unix seconds. Only the date part is shown, e.g. 86400 gives
             ' 23:59:59 on the first epoch day.

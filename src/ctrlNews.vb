@@ -91,8 +91,6 @@ Public Class ctrlNews
             lblText.Height = 50
             lblURL.AutoSize = True
 
-            Dim daysDiff As Integer = CInt(nItem.Datetime / 60 / 60 / 24)
-
             ' Datetime is read as Unix seconds, and only the date part is shown.
             Dim pubDate As DateTime = New DateTime(1970, 1, 1).AddSeconds(nItem.Datetime - 1)
             ' The three-character sequences are replaced before their two-character prefix, or only

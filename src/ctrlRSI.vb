@@ -51,7 +51,6 @@ Public Class ctrlRSI
             .IsVisibleInLegend = False
         End With
         Dim lstx As New List(Of Double)
-        Dim lsty As New List(Of Double)
         Dim lstz As New List(Of String)
         Dim lstSev As New List(Of Double)
         Dim lstThrt As New List(Of Double)
@@ -63,7 +62,6 @@ Public Class ctrlRSI
         ' at least Days entries, or Count - i goes negative and indexing throws.
         For i = 1 To My.Settings.Days
             lstx.Add(Math.Round(Convert.ToDouble(lstizReturn(lstizReturn.Count - i).Rsi), 2))
-            lsty.Add(Math.Round(Convert.ToDouble(lstizReturn(lstizReturn.Count - i).Rsi), 2))
             lstz.Add(lstizReturn(lstizReturn.Count - i).Date)
             lstSev.Add(70.0)
             lstThrt.Add(30.0)
@@ -76,7 +74,6 @@ Public Class ctrlRSI
         ' The lists were filled newest-first; reversing puts the oldest date on the left. The
         ' constant lists need no reversing.
         lstx.Reverse()
-        lsty.Reverse()
         lstz.Reverse()
         With Chart1.ChartAreas(0)
             .AxisX.MajorGrid.Interval = 5

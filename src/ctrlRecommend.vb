@@ -5,15 +5,11 @@ Public Class ctrlRecommend
 
     Public Sub DoNews()
 
-        Dim thisStock As StockItem = lstStocks.Find(Function(x) x.xSymbol = currSym)
-
         DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
 
         ' An empty list (no analysts for the symbol) leaves the labels blank.
         Dim newsData As List(Of FinnHubNet.Recommendation) = FinnHubNet.Get.Recommendations(settings, currSym)
-
-        Dim counter As Integer = 0
 
         ' The panel flows top-down without wrapping, so the order of the adds below is the order
         ' on screen.

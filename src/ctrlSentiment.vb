@@ -6,7 +6,6 @@ Public Class ctrlSentiment
     ''' appending.
     ''' </summary>
     Public Sub DoNews()
-        Dim getstock As sharedparams.StockItem = sharedparams.lstStocks.Find(Function(x) x.xSymbol = sharedparams.currSym)
         DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
         Dim fhnb = FinnHubNet.Get.Sentiment(sharedparams.settings, sharedparams.currSym)

@@ -45,8 +45,6 @@ Public Class ctrlStoch
         Dim dts = New List(Of String)
         Dim top = New List(Of Double)
         Dim bot = New List(Of Double)
-        Dim oldmin As Double = 99999
-        Dim oldmax As Double = 0
         ' Walks backwards from the newest result: i = 1 is the last item. This needs q.Count >=
         ' Days, or the index goes out of range.
         For i = 1 To My.Settings.Days
@@ -55,12 +53,6 @@ Public Class ctrlStoch
             dts.Add(q(q.Count - i).Date)
             top.Add(My.Settings.StochUpper)
             bot.Add(My.Settings.StochLower)
-            If q(q.Count - i).Oscillator < oldmin Then
-                oldmin = Math.Floor(CDbl(q(q.Count - i).Oscillator / 10) * 10)
-            End If
-            If q(q.Count - i).Oscillator > oldmax Then
-                oldmax = Math.Ceiling(CDbl(q(q.Count - i).Oscillator / 10) * 10)
-            End If
 
         Next
         ' Reversing puts the dates in time order. The band lists hold one constant value each, so

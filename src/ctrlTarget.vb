@@ -4,7 +4,6 @@ Public Class ctrlTarget
     ''' everything shown before.
     ''' </summary>
     Sub DoNews()
-        Dim lstTargets = sharedparams.lstStocks.Find(Function(x) x.xSymbol = sharedparams.currSym)
         DisposeControls(pnlNews)
         pnlNews.Controls.Clear()
         Dim targets = FinnHubNet.Get.Target(sharedparams.settings, sharedparams.currSym)

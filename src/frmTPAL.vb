@@ -96,12 +96,6 @@ Public Class frmTPAL
         Try
             Dim mymarketprice As Double = txtCP.Text
             Dim myqty As Integer = txtQTY.Text
-            Dim myNewCashVal As Double = My.Settings.CashVal
-
-            Dim LowerSW As Double = Math.Abs((myNewCashVal * (My.Settings.LowWarn / 100)))
-            Dim myLoss As Double = ((mymarketprice) - (LowerSW / myqty))
-            Dim HiSW As Double = Math.Abs((myNewCashVal * (My.Settings.HiWarn / 100)))
-            Dim myProfit As Double = ((HiSW / myqty) + mymarketprice)
 
             ' Checks the levels now in the text boxes, so values the user typed are what get
             ' compared with the ATR.
