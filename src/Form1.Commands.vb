@@ -91,7 +91,7 @@ Partial Public Class Form1
                     wbPortfolio.ReleaseLock()
 
                     If blnFoundRows Then
-                        frmHistoricl.SetNew(currSym, x, z, y)
+                        frmHistorical.SetNew(currSym, x, z, y)
                     Else
                         MetroSetMessageBox.Show(Me, "No previous trades found", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -222,7 +222,7 @@ Partial Public Class Form1
                     wbPortfolio.ReleaseLock()
 
                     If blnFoundRows Then
-                        frmHistoricl.SetNew(currPortfolioSym, x, z, y)
+                        frmHistorical.SetNew(currPortfolioSym, x, z, y)
                     Else
                         MetroSetMessageBox.Show(Me, "No previous trades found", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If

@@ -35,7 +35,7 @@ Partial Class Form1
     Private lstCtrlHeights As List(Of Integer)
     Public Shared frmTechIndicators As frmTest
     Public Shared lvFrmTechIndicators As ListViewItem
-    Public Shared frmHistoricl As frmHistory
+    Public Shared frmHistorical As frmHistory
     Public Shared lvFrmHistorical As ListViewItem
     Private got5 As Boolean
     Private components As System.ComponentModel.IContainer

@@ -71,16 +71,16 @@ Partial Public Class Form1
         If boolFound = True Then 'if no historical then this will be false
             ' Only one history window exists at a time. A later click, even for another symbol,
             ' brings the existing window forward without rebuilding its lists.
-            If frmHistoricl Is Nothing Then
+            If frmHistorical Is Nothing Then
                 Dim frmx As New frmHistory(currSym, lstTTypes, lstinfo, lstPrice)
-                frmHistoricl = frmx
+                frmHistorical = frmx
                 lvFrmHistorical = New System.Windows.Forms.ListViewItem()
                 lvFrmHistorical.ImageIndex = 2
                 lvFrmHistorical.ToolTipText = "Historical Indicators"
                 lvWindows.Items.Add(lvFrmHistorical)
                 frmx.Show()
             Else
-                frmHistoricl.BringToFront()
+                frmHistorical.BringToFront()
             End If
         Else
             MetroSet_UI.Forms.MetroSetMessageBox.Show(Me, "No previous trades found", "MiPro", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -377,7 +377,7 @@ Public Class frmHistory
     End Sub
 
     Private Sub frmHistory_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        Form1.frmHistoricl = Nothing
+        Form1.frmHistorical = Nothing
         Dim I As Integer = 0
         For Each lv As ListViewItem In Form1.lvWindows.Items
             If lv.ImageIndex = 2 Then Exit For

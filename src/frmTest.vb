@@ -40,7 +40,7 @@ Public Class frmTest
         End If
         ' The list is recreated on every check, so it only holds heights from the latest fill.
         lstCtrlHeights = New List(Of Integer)
-        Dim tst As String = CurlyPostxxx(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/pattern?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
+        Dim tst As String = CurlyPost(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/pattern?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
         Dim results = JsonConvert.DeserializeObject(tst)
 
         ' Splitting on "{" yields one piece before the outer object plus one per brace, so
@@ -124,7 +124,7 @@ Public Class frmTest
 
 
             fPanelSug.Controls.Add(xxpicy)
-            Dim tst1 As String = CurlyPostxxx(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/technical-indicator?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
+            Dim tst1 As String = CurlyPost(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/technical-indicator?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
             Dim results1 = JsonConvert.DeserializeObject(tst1)
 
             Dim sug_buy As String = "Buy: " & results1("technicalAnalysis")("count")("buy")
@@ -185,7 +185,7 @@ Public Class frmTest
                 fPanelSug.Controls.Add(lbladx)
                 fPanelSug.Controls.Add(lbltres)
 
-            Dim tst12 As String = CurlyPostxxx(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/support-resistance?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
+            Dim tst12 As String = CurlyPost(RestSharp.Method.GET, "https://finnhub.io/api/v1/scan/support-resistance?symbol=" & currSym & "&resolution=D&token=YOUR_FINNHUB_TOKEN")
             Dim results12 = JsonConvert.DeserializeObject(tst12)
 
             ' Each comma adds one piece, and the loop below runs inclusively from 0. Example:

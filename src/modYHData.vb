@@ -713,7 +713,7 @@ Module modYHData
         My.Computer.Audio.Stop()
     End Sub
 
-    Function CurlyPostxxx(postorget As Method, curluri As String) As String
+    Function CurlyPost(postorget As Method, curluri As String) As String
         Dim client As New RestClient(curluri)
         Dim request As New RestRequest(postorget)
         Dim response As IRestResponse = client.Execute(request)
@@ -735,7 +735,7 @@ Module modYHData
     End Structure
 
     Function GetIEXDat(sym As String) As CurrShareDat
-        Dim jsDoc As String = CurlyPostxxx(Method.Get, "https://cloud.iexapis.com/stable/tops?token=YOUR_IEX_TOKEN&symbols=" & sym.ToLower)
+        Dim jsDoc As String = CurlyPost(Method.Get, "https://cloud.iexapis.com/stable/tops?token=YOUR_IEX_TOKEN&symbols=" & sym.ToLower)
         jsDoc = jsDoc.Replace("[", "")
         jsDoc = jsDoc.Replace("]", "")
         jsDoc = jsDoc.Replace("{", "")
@@ -805,7 +805,7 @@ Module modYHData
             End If
             If itm.ImageIndex = 2 Then
                 Try
-                    Form1.frmHistoricl.BringToFront()
+                    Form1.frmHistorical.BringToFront()
                 Catch ex As Exception
 
                 End Try

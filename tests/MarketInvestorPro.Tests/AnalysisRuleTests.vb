@@ -143,7 +143,7 @@ Public Class AnalysisRuleTests
                 Reply("OK")
                 main.btnHistoricalIndicators.PerformClick()
                 Assert.Equal("No previous trades found", Seen.Last())
-                Assert.Null(Form1.frmHistoricl)
+                Assert.Null(Form1.frmHistorical)
                 ' A trade recorded while no indicator window is open has no snapshot.
                 ShowPortfolio(main)
                 Trade(main, True, 100, 10, "Yes")
@@ -151,7 +151,7 @@ Public Class AnalysisRuleTests
                 Reply("OK")
                 main.btnHistoricalIndicators.PerformClick()
                 Assert.Equal("Could not locate historical technical indicators for this Trade", Seen.Last())
-                Dim hist = Form1.frmHistoricl
+                Dim hist = Form1.frmHistorical
                 Assert.Equal({today & " -> Open Trade"}, hist.txtPeriod.Items.Cast(Of String)())
                 Assert.Equal("QTY: 10 - Cost: 100", hist.lblData.Text)
                 Assert.Equal("Recorded Indicators for: MSFT on " & today, hist.Text)

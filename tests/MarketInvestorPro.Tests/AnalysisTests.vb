@@ -148,7 +148,7 @@ Public Class AnalysisTests
                 Trade(main, False, 110, 10, "Yes")
                 Settle(main)
                 main.btnHistoricalIndicators.PerformClick()
-                Dim hist = Form1.frmHistoricl
+                Dim hist = Form1.frmHistorical
                 Assert.Equal({today & " to " & today}, hist.txtPeriod.Items.Cast(Of String)())
                 Assert.Equal("Recorded Indicators for: AAPL on " & today, hist.Text)
                 Assert.Equal("QTY: 10 - Cost: 100 - Sold: 110 - Profit / Loss: 100 - Duration: in 0 Day(s)", hist.lblData.Text)
