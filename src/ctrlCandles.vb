@@ -343,7 +343,7 @@ Public Class ctrlCandles
 
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnIndicators.Click
+    Private Sub btnIndicators_Click_1(sender As Object, e As EventArgs) Handles btnIndicators.Click
         Dim xfrm = New frmIndicator
         xfrm.ShowDialog()
         If IndicatorToAdd <> "" Then
@@ -361,7 +361,7 @@ Public Class ctrlCandles
         End If
     End Sub
 
-    Private Sub MetroSetButton2_Click(sender As Object, e As EventArgs) Handles btnSaveIndicators.Click
+    Private Sub btnSaveIndicators_Click_1(sender As Object, e As EventArgs) Handles btnSaveIndicators.Click
         ' With no indicators the saved value stays "NA" (length 2), which GenChart skips through
         ' its Length > 5 test.
         Dim xResultIn As String = "NA"

@@ -174,7 +174,7 @@ Public Class frmTPAL
         PotentialPL()
     End Sub
 
-    Private Sub MetroSetButton1_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
         TPSLUpdate = True
         ' A whole number such as "54" becomes "54.00".
         If txtTP.Text.Contains(".") = False Then
